@@ -1,0 +1,47 @@
+Imports galdelix.Core
+
+
+Public Class FormSettingMenu
+
+    '--------------------------------------------------------------------------------
+    Private Sub formDefault_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Any setup failure is shown in a message box, and the form still opens.
+        Try
+            PageNavigator1.SetDataSource("SELECT * FROM [SET_Menu] WHERE {0}={1}", 0, False)
+            Fill.Images(Image, ".\images\")
+            MyForm.LoadTabPages(groupTabs, New String() {"Архив"}, Nothing)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    '--------------------------------------------------------------------------------
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles groupTabs.SelectedIndexChanged
+        With groupTabs
+            Select Case .SelectedIndex
+                ' The grid is set up again on every switch to this tab, not once at load.
+                Case 1 'properties
+                    With PageDataGrid_MenuProperties
+                        .Setting("Setting_Main_MenuProperties", "", 0, True, False)
+                        .PageNavigator1.SetDefaultButtons(True, False, False, True, False, False, False, True, True)
+                    End With
+                Case 2 'archive
+                    MyForm.LoadTabPages(groupTabs, New String() {"Архив"}, Nothing)
+            End Select
+        End With
+    End Sub
+
+    '--------------------------------------------------------------------------------
+    Private Sub Image_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Image.SelectedIndexChanged
+        ' The preview uses the images folder beside the executable; a missing file or no selection
+        ' gives a folder path that fails File.Exists, so the picture is cleared.
+        Dim path As String = My.Application.Info.DirectoryPath & "\images\" & Image.SelectedValue
+        If System.IO.File.Exists(path) Then
+            Logo.Image = System.Drawing.Image.FromFile(path)
+        Else
+            Logo.Image = Nothing
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Public Class Words
+    Public WordKey As String
+    Public WordValue As String
+End Class
