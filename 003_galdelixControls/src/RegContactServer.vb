@@ -18,8 +18,8 @@ Friend NotInheritable Class RegContactServer
         Try
 
 
-            Dim l_body As String = RegSecurity.EncryptBody(Me.hardwareInfo)
-            Dim l_md5hash As String = RegSecurity.getMD5Hash(l_body)
+            Dim l_body As String = CoreSecurity.EncryptBody(Me.hardwareInfo)
+            Dim l_md5hash As String = CoreSecurity.getMD5Hash(l_body)
 
 
             ' Create the new request
@@ -29,7 +29,7 @@ Friend NotInheritable Class RegContactServer
             l_strPostData.Append("email=" + HttpUtility.UrlEncode(hardwareInfo("RegEmail").ToString) + "&")
             l_strPostData.Append("phone=" + HttpUtility.UrlEncode(hardwareInfo("RegPhone").ToString) + "&")
             l_strPostData.Append("reguser=" + HttpUtility.UrlEncode(hardwareInfo("RegUser").ToString) + "&")
-            l_strPostData.Append("prefix=" + HttpUtility.UrlEncode(RegSecurity.EncryptMd5(l_md5hash)))
+            l_strPostData.Append("prefix=" + HttpUtility.UrlEncode(CoreSecurity.EncryptMd5(l_md5hash)))
             Dim l_strPostDataFinal As String = l_strPostData.ToString
             Dim l_reguest As HttpWebRequest = CType(HttpWebRequest.Create(Me.caller.WebSite), HttpWebRequest)
             l_reguest.ContentType = "application/x-www-form-urlencoded"
@@ -61,7 +61,7 @@ Friend NotInheritable Class RegContactServer
                     Dim l_strcript As String = l_array2(0)
                     Dim lk As Integer
                     For lk = 0 To 1
-                        l_strcript = RegSecurity.Decrypt(l_strcript, Me.hardwareInfo("GuidId").ToString)
+                        l_strcript = CoreSecurity.Decrypt(l_strcript, Me.hardwareInfo("GuidId").ToString)
                     Next
                     Dim l_array3() As String = Split(l_strcript, vbTab)
                     Me.caller.Invoke(Me.caller.ServerNotification, l_array3(0), l_array3(1), l_array3(2))

@@ -18,6 +18,13 @@ Imports System.ComponentModel
 ''' </summary>
 Public Class INIT
 
+    ''' <summary>
+    ''' Соединения по назначению: ИмяКлАБДДляЧтения - база интерфейса (ConnectionID = 0).
+    ''' </summary>
+    Public Enum ConnectionModeEnum
+        ИмяКлАБДДляЧтения = 0
+    End Enum
+
     Public Shared AllTables As New List(Of Tables)
     Public Shared AllPrograms As New List(Of Programs)
     Public Shared AllMenu As New List(Of Menus)
@@ -75,7 +82,7 @@ Public Class INIT
     ''' ControlCollection.Find over all descendants, so AllControls must then be a
     ''' ControlCollection.
     ''' </summary>
-    Public Shared ReadOnly Property FindControl(ByVal AllControls, ByVal NameControl As String) As Control
+    Public Shared ReadOnly Property FindControl(ByVal AllControls As Object, ByVal NameControl As String) As Control
         Get
             If NameControl Is Nothing Then
                 Return Nothing

@@ -5,7 +5,7 @@ Imports System.IO
 Imports System.Drawing.Drawing2D
 Imports System.Security.Cryptography
 
-Public Class RegSecurity
+Public Class CoreSecurity
 
     Protected Shared keys() As String = {"RegKey", "RegCPU", "RegMAC", "RegUser", "RegPhone", "RegEmail", "RegProgId", "RegDomenAndUser"}
 
@@ -82,6 +82,17 @@ Public Class RegSecurity
         Dim t As String = System.Text.Encoding.UTF8.GetString(ktemp1)
         szDecrypted = Decrypt(prefix, ktemp)
         Return szDecrypted
+    End Function
+
+    ''' <summary>
+    ''' Шифрует хранимые пароли и строки подключения ключом программы (обратимо, см. DecryptString).
+    ''' </summary>
+    Public Shared Function EncryptString(ByVal strText As String) As String
+        Return Encrypt(strText, ktemp)
+    End Function
+
+    Public Shared Function DecryptString(ByVal strText As String) As String
+        Return Decrypt(strText, ktemp)
     End Function
 
     ' Encrypt
