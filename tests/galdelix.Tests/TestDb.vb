@@ -1,0 +1,63 @@
+Imports System.IO
+Imports System.Threading
+Imports galdelix.Core
+
+' Тесты делят общее состояние INIT: параллельный запуск выключен.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Свежие базы из поставляемых скриптов в App_Data вывода тестов и перезагрузка INIT.
+''' Окна сообщений (MsgBox) закрываются сами и запоминаются в Shown, чтобы тест не висел под Xvfb.
+''' </summary>
+Public Module TestDb
+    Public ReadOnly Shown As New List(Of String)
+    Private _closer As Timer
+
+    Public ReadOnly Property OutDir As String
+        Get
+            Return AppDomain.CurrentDomain.BaseDirectory
+        End Get
+    End Property
+
+    Public Sub Fresh()
+        StartCloser()
+        ' Журнал My.Application.Log - один файл на пользователя, его держат и другие процессы testhost.
+        Log.IsLog = False
+        Make("galdelix_Interface_1.sql", "galdelix_Interface_1.mdb")
+        Make("galdelix_Work.sql", "galdelix_Work.mdb")
+        INIT.LoadALL()
+        If INIT.ErrorText <> "" Then Throw New InvalidOperationException(INIT.ErrorText)
+        Shown.Clear()
+    End Sub
+
+    Private Sub Make(ByVal script As String, ByVal target As String)
+        Dim db As String = Path.Combine(OutDir, "App_Data", target)
+        File.Delete(db)
+        Dim psi As New ProcessStartInfo("sqlite3", """" & db & """") With {.UseShellExecute = False, .RedirectStandardInput = True}
+        Using p As Process = Process.Start(psi)
+            p.StandardInput.Write(File.ReadAllText(Path.Combine(OutDir, "Scripts", script)))
+            p.StandardInput.Close()
+            p.WaitForExit()
+            If p.ExitCode <> 0 Then Throw New InvalidOperationException("sqlite3 " & script)
+        End Using
+    End Sub
+
+    Private Sub StartCloser()
+        If _closer IsNot Nothing Then Return
+        _closer = New Timer(AddressOf CloseBoxes, Nothing, 300, 300)
+    End Sub
+
+    Private Sub CloseBoxes(ByVal state As Object)
+        Try
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                If f.GetType.Name.Contains("MessageBox") Then
+                    SyncLock Shown
+                        Shown.Add(f.Text)
+                    End SyncLock
+                    f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                End If
+            Next
+        Catch
+        End Try
+    End Sub
+End Module
