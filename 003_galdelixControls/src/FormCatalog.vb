@@ -11,7 +11,7 @@ Public Class FormCatalog
     Public Parameters_Tab2 As galdelix.Core.AdapterParameters
     Event OnSetFilter(ByVal MyFilterSQL As Hashtable)
     Dim frmLoading As New FormLoading
-    Private WithEvents frmProgress2 As New galdelix.Core.frmProgress
+    Private WithEvents frmProgress2 As New FormLoading
     '-----------------------------------------------------
     '     LoadMenu
     '-----------------------------------------------------

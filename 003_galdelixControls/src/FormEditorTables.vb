@@ -119,6 +119,21 @@ Public Class FormEditorTables
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Выбирает справочник пункта меню (Tag - имя таблицы): отмечает пункт фоном и загружает
+    ''' таблицу в сетку.
+    ''' </summary>
+    Public Sub LoadItemMenu(ByVal item As ToolStripItem)
+        If PrevItemMenu IsNot Nothing Then PrevItemMenu.BackgroundImage = BackgroundSelect(0)
+        PrevItemMenu = CType(item, ToolStripMenuItem)
+        PrevItemMenu.BackgroundImage = BackgroundSelect(1)
+        MyTable = CStr(item.Tag)
+        Dim T As Tables = UserTables.Find(Function(p) p.TableName = MyTable)
+        If T IsNot Nothing Then ConnectionID1 = T.ConnectionID
+        SelectSQL = String.Format(MySQL, MyTable)
+        PageDataGrid_UserTable.LoadRecordSource(ConnectionID1, SelectSQL, CommandType.Text, False)
+    End Sub
+
     Private Sub Menu1ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu1ToolStripMenuItem.Click
         Dim m As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
         LoadItemMenu(m)
@@ -157,7 +172,7 @@ Public Class FormEditorTables
                 ' An Integer used as a condition, so any nonzero count takes this branch.
                 If CountNewRow Then
                     MsgBox("Импортировано " & CountNewRow & " записей. Данные будут обновлены автоматически.", MsgBoxStyle.Information, "Обновление")
-                    PageDataGrid_UserTable.PageNavigator1.Record_Refresh(Nothing)
+                    PageDataGrid_UserTable.PageNavigator1.Record_Refresh()
                 Else
                     MsgBox("Нет новых данных для импорта!", MsgBoxStyle.Information, "Обновление")
                 End If

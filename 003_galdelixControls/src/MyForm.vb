@@ -14,11 +14,11 @@ Public Class MyForm
 
     Public Shared Sub ShowProgress(frmMain As Form, ByVal IsVisible As Boolean)
 
-        Dim frmProgress1 As frmProgress
+        Dim frmProgress1 As FormLoading
         Dim Key As String = frmMain.Name
         Try
             If IsVisible = True Then
-                frmProgress1 = New frmProgress()
+                frmProgress1 = New FormLoading()
                 frmProgress1.Name = frmMain.Name
                 frmProgress1.Show()
                 frmMain.Cursor = Cursors.WaitCursor
@@ -44,10 +44,10 @@ Public Class MyForm
 
     Public Shared Sub ShowProgress(ByVal Key As String, ByVal IsVisible As Boolean)
 
-        Dim frmProgress1 As frmProgress
+        Dim frmProgress1 As FormLoading
         Try
             If IsVisible = True Then
-                frmProgress1 = New frmProgress()
+                frmProgress1 = New FormLoading()
                 frmProgress1.Name = Key
                 frmProgress1.Show()
                 Application.DoEvents()
@@ -265,7 +265,7 @@ Public Class MyForm
 
 
     Private Shared Sub ИзменитьToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        MyEvents.OpenFormByTag("MyForm_Combobox_Edit", DirectCast(sender.tag, Object()))
+        MyEvents.OpenFormByTag("FormMyCombobox_Edit", DirectCast(sender.tag, Object()))
     End Sub
 
     Public Shared Function GetControl(ByVal obj As Object, ByVal ControlName As String) As Control

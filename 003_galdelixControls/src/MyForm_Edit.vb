@@ -81,7 +81,7 @@ Public Class MyForm_Edit
                     End If
                 End If
                 ' загружаем комбобоксы
-                RowSource(Me.Controls, ConnectionID, "Combobox_ALL_")
+                RowSource(Me.Controls, ConnectionID, {"Combobox_ALL_"})
                 PageNavigator1.LoadDataBindings(Nothing)
 
                 System.Windows.Forms.Application.DoEvents()
@@ -220,7 +220,7 @@ Public Class MyForm_Edit
                         lookup.Format = DateTimePickerFormat.Custom
                         TableALL.Controls.Add(lookup, 0, NumerRow + 1)
                     Else
-                        Dim c As Control = MyForm.GetControl(col.Name, ConnectionID, "Combobox_ALL_")
+                        Dim c As Control = MyForm.GetControl(col.Name, ConnectionID, {"Combobox_ALL_"})
                         c.Name = col.Name
                         ' Every generated field takes the width of the hidden Value0 box.
                         c.Width = Value0.Width

@@ -80,7 +80,7 @@ Public Class MyForm_Email
                     If arr.Length = 3 Then
                         EmailALL.Add(New EmailList(True, arr(1), arr(0)))
                     Else
-                        EmailALL.Add(New EmailList(True, item))
+                        EmailALL.Add(New EmailList(True, item, ""))
                     End If
                 Next
                 Load_EmailALL()
@@ -125,7 +125,7 @@ Public Class MyForm_Email
         Try
             If PageDataGrid1 IsNot Nothing Then
                 With PageDataGrid1
-                    .LoadRecordSource(EmailALL)
+                    .LoadRecordSource(EmailALL, False)
                     .DataGridView1.Columns("IsOn").HeaderText = "Включить"
                     .DataGridView1.Columns("Email").HeaderText = "Адрес почты"
                     .DataGridView1.Columns("Notes").HeaderText = "Комментарий"

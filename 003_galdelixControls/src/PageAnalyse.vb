@@ -175,7 +175,7 @@ Public Class PageAnalyse
             Next
             Dim myTable As Integer = da.Update(ds)
             da.Dispose()
-            Me.PageDataGrid1.PageNavigator1.Record_Refresh(Nothing)
+            Me.PageDataGrid1.PageNavigator1.Record_Refresh()
         Catch ex As Exception
             MsgBox(ex.Message.ToString(), vbCritical, "PageProperties.frmSelect_OnReturnDataTable")
             Exit Sub

@@ -1015,7 +1015,7 @@ Public Class PageNavigator
                     MsgBox(CopyAdapter.CurrentError)
                     Exit Sub
                 End If
-                Dim da As System.Data.OleDb.OleDbDataAdapter = TryCast(CopyAdapter.CurrentAdapter, System.Data.OleDb.OleDbDataAdapter)
+                Dim da As System.Data.Common.DbDataAdapter = TryCast(CopyAdapter.CurrentAdapter, System.Data.Common.DbDataAdapter)
                 Try
                     Dim dt As New DataTable
                     da.Fill(dt)
@@ -1026,10 +1026,10 @@ Public Class PageNavigator
                     dr.ItemArray = drCopy.ItemArray
                     Dim b As Integer
                     b = da.Update(dt)
-                Catch ex As System.Data.OleDb.OleDbException
+                Catch ex As System.Data.Common.DbException
                     MessageBox.Show(ex.Message)
                 Finally
-                    ' This relies on the adapter being an OleDbDataAdapter with an insert command.
+                    ' This relies on the adapter having an insert command.
                     ' The connection is closed here even when the insert failed.
                     If da.InsertCommand.Connection.State <> ConnectionState.Closed Then
                         da.InsertCommand.Connection.Close()
@@ -1078,7 +1078,7 @@ Public Class PageNavigator
                     MsgBox(AddAdapter.CurrentError)
                     Exit Sub
                 End If
-                Dim da As OleDb.OleDbDataAdapter = TryCast(AddAdapter.CurrentAdapter, OleDb.OleDbDataAdapter)
+                Dim da As System.Data.Common.DbDataAdapter = TryCast(AddAdapter.CurrentAdapter, System.Data.Common.DbDataAdapter)
                 Try
                     Dim dt As New DataTable
                     da.Fill(dt)
@@ -1089,7 +1089,7 @@ Public Class PageNavigator
                     If PageDataGrid1 IsNot Nothing Then PageDataGrid1.DataGridView1_DefaultValuesNeeded(dr)
                     RaiseEvent OnDefaultValuesNeeded(Me, dr)
                     da.Update(dt)
-                Catch ex As OleDb.OleDbException
+                Catch ex As System.Data.Common.DbException
                     MessageBox.Show(ex.Message)
                 Finally
                     If da.InsertCommand.Connection.State <> ConnectionState.Closed Then

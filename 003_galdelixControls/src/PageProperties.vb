@@ -176,7 +176,7 @@ Public Class PageProperties
             da.Update(ds)
             da.Dispose()
             ' Reloads the grid so the inserted rows appear.
-            PageDataGrid1.PageNavigator1.Record_Refresh(Nothing)
+            PageDataGrid1.PageNavigator1.Record_Refresh()
         Catch ex As Exception
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, "PageProperties.frmSelect_OnReturnDataTable")
         End Try

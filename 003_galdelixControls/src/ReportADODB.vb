@@ -28,7 +28,7 @@ Public Class ReportADODB
         cm.ActiveConnection = cn
         ' The match ignores case and finds "SELECT " anywhere in the text; any other text is
         ' run as a stored procedure name.
-        If InStr(QuerySQL, "SELECT ", 1) > 0 Then
+        If InStr(QuerySQL, "SELECT ", CompareMethod.Text) > 0 Then
             cm.CommandText = QuerySQL
             cm.CommandType = adoCmdText
         Else

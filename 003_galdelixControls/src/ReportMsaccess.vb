@@ -193,7 +193,7 @@ Public Class ReportMsAccess
         Return ""
     End Function
 
-    Public Function OpenReport(ByVal rpt As galdelix.Core.ReportInit) As String
+    Public Function OpenReport(ByVal rpt As ReportInit) As String
         If oAccess Is Nothing Then OpenDatabase()
 
         Try
@@ -217,7 +217,7 @@ Public Class ReportMsAccess
         Return ""
     End Function
 
-    Public Function OpenQuery(ByVal rpt As galdelix.Core.ReportInit) As String
+    Public Function OpenQuery(ByVal rpt As ReportInit) As String
         If oAccess Is Nothing Then OpenDatabase()
         Dim err As String
         Try
@@ -253,7 +253,7 @@ Public Class ReportMsAccess
         Return err
     End Function
 
-    Public Function OpenTable(ByVal rpt As galdelix.Core.ReportInit) As String
+    Public Function OpenTable(ByVal rpt As ReportInit) As String
         If oAccess Is Nothing Then OpenDatabase()
         Dim err As String
         Try

@@ -1,0 +1,80 @@
+Option Compare Text
+Imports System.Reflection
+
+''' <summary>
+''' Общие события программы: открытие форм по имени, пунктов меню и кнопок верхней панели.
+''' </summary>
+Public Module MyEvents
+
+    ''' <summary>
+    ''' Открывает форму по имени: сначала из программы (galdelix.имя), затем из Controls
+    ''' (galdelix.Controls.имя). В Tag формы кладутся переданные аргументы (Tag(0), Tag(1), ...).
+    ''' </summary>
+    Public Sub OpenFormByTag(ByVal FormName As String, ByVal ParamArray Args() As Object)
+        Try
+            Select Case FormName
+                Case "Login" : FormName = "MyForm_Login"
+                Case "FormMain" : FormName = "MyForm_Main"
+            End Select
+            Dim T As Type = Nothing
+            Dim Main As Assembly = Assembly.GetEntryAssembly()
+            If Main IsNot Nothing Then T = Main.GetType("galdelix." & FormName, False, True)
+            If T Is Nothing Then T = GetType(MyEvents).Assembly.GetType("galdelix.Controls." & FormName, False, True)
+            If T Is Nothing OrElse Not GetType(Form).IsAssignableFrom(T) Then
+                MsgBox("Форма '" & FormName & "' не найдена!", MsgBoxStyle.Critical, "OpenFormByTag")
+                Exit Sub
+            End If
+            Dim frm As Form = CType(Activator.CreateInstance(T), Form)
+            frm.Tag = Args
+            frm.Show()
+        Catch ex As Exception
+            MsgBox("OpenFormByTag: " & ex.Message, MsgBoxStyle.Critical, "Админ")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Пункт меню: открывает каталог (FormCatalog) с Tag = {MenuID, AdapterParameters}.
+    ''' </summary>
+    Public Sub MenuOpen_Click(ByVal MenuID As Integer)
+        Try
+            Dim Menu As Menus = INIT.MenuInfo(MenuID)
+            If Menu Is Nothing Then
+                MsgBox("Меню с кодом " & MenuID & " не найдено!", MsgBoxStyle.Critical, "Админ")
+                Exit Sub
+            End If
+            Dim Par As New AdapterParameters
+            Par.ConnectionID = Menu.ConnectionID
+            Par.SQL = Menu.SQL_Catalog
+            Par.MainTable = Menu.MainTable
+            Par.MyMenu = Menu
+            Par.IsReadOnly = INIT.GetMenuReadOnly(MenuID)
+            OpenFormByTag("FormCatalog", MenuID, Par)
+        Catch ex As Exception
+            MsgBox("MenuOpen_Click: " & ex.Message, MsgBoxStyle.Critical, "Админ")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Кнопка верхней панели каталога; ButtonName - имя файла картинки кнопки в нижнем регистре.
+    ''' Поведение кнопок подключается задачей запуска программы.
+    ''' </summary>
+    Public Sub TopButtonClick(ByVal frm As Form, ByVal ButtonName As String)
+    End Sub
+
+    ''' <summary>
+    ''' Вызывает обработчик программы с именем ProcName (Public Shared Sub ProcName(sender, e)
+    ''' в любом модуле программы), если он есть.
+    ''' </summary>
+    Public Sub RunMain(ByVal ProcName As String, ByVal sender As Object, ByVal e As EventArgs)
+        Dim Main As Assembly = Assembly.GetEntryAssembly()
+        If Main Is Nothing Then Exit Sub
+        For Each T As Type In Main.GetTypes()
+            Dim M As MethodInfo = T.GetMethod(ProcName, BindingFlags.Public Or BindingFlags.Static)
+            If M IsNot Nothing AndAlso M.GetParameters().Length = 2 Then
+                M.Invoke(Nothing, New Object() {sender, e})
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+End Module
