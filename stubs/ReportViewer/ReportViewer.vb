@@ -38,8 +38,13 @@ Namespace Microsoft.Reporting.WinForms
             _text.Text = ""
         End Sub
 
+        ' As the viewer does, a processing error is shown in the control, not thrown.
         Public Sub RefreshReport()
-            _text.Text = Encoding.UTF8.GetString(LocalReport.Render("PDF")).TrimStart(ChrW(&HFEFF))
+            Try
+                _text.Text = Encoding.UTF8.GetString(LocalReport.Render("PDF")).TrimStart(ChrW(&HFEFF))
+            Catch ex As Exception
+                _text.Text = ex.Message
+            End Try
         End Sub
     End Class
 
