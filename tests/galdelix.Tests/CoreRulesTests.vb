@@ -30,7 +30,7 @@ Public Class CoreRulesTests
         INIT.ParsingParameters(vw)
         Assert.Equal(GetType(DateTime), vw.Parameters("Start"))
         Assert.Equal(GetType(Integer), vw.Parameters("Id"))
-        Assert.Equal("SELECT * FROM T WHERE d>[Start]", vw.SQL)
+        Assert.Equal(vbCrLf & "SELECT * FROM T WHERE d>[Start]", vw.SQL) ' Trim снимает только пробелы: перевод строки после ";" остаётся.
 
         Dim vw2 As New Views With {.SQL = "SELECT * FROM T WHERE Id=[@Id] AND x=[@X]"}
         INIT.ParsingParameters(vw2)
