@@ -102,7 +102,7 @@ Partial Class formРезультаты
         Me.idРезультатКонтакта.My_ConnectionID = -1
         Me.idРезультатКонтакта.My_Fields = Nothing
         Me.idРезультатКонтакта.My_Format = Nothing
-        Me.idРезультатКонтакта.My_FormatType = galdelix.Controls.MyTextbox.FormatType.None
+        Me.idРезультатКонтакта.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.idРезультатКонтакта.My_IsMultiselect = False
         Me.idРезультатКонтакта.My_Name = "idКонтЛицо"
         Me.idРезультатКонтакта.My_RegularExpression = ""
@@ -128,7 +128,7 @@ Partial Class formРезультаты
         Me.Caption.My_ConnectionID = -1
         Me.Caption.My_Fields = Nothing
         Me.Caption.My_Format = Nothing
-        Me.Caption.My_FormatType = galdelix.Controls.MyTextbox.FormatType.None
+        Me.Caption.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.Caption.My_IsMultiselect = False
         Me.Caption.My_Name = "ФИО"
         Me.Caption.My_RegularExpression = ""
@@ -204,7 +204,7 @@ Partial Class formРезультаты
         Me.MyPanelTable2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MyPanelTable2.Location = New System.Drawing.Point(0, 0)
         Me.MyPanelTable2.My_AutoFormat = False
-        Me.MyPanelTable2.My_Command = galdelix.Controls.MyPanelTable.ObjectCommand.Insert
+        Me.MyPanelTable2.My_Command = galdelix.Controls.MyPanelTable.ObjectCommand.Выполнить_форматирование
         Me.MyPanelTable2.My_GroupID = Nothing
         Me.MyPanelTable2.Name = "MyPanelTable2"
         Me.MyPanelTable2.RowCount = 14
@@ -237,7 +237,7 @@ Partial Class formРезультаты
         Me.Категория.My_Filter = ""
         Me.Категория.My_Name = "Категория"
         Me.Категория.My_SQL = ""
-        Me.Категория.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.My_Empty
+        Me.Категория.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Без_меню
         Me.Категория.Name = "Категория"
         Me.Категория.Size = New System.Drawing.Size(671, 25)
         Me.Категория.TabIndex = 13
@@ -255,7 +255,7 @@ Partial Class formРезультаты
         Me.idРезультатСтатус.My_Filter = ""
         Me.idРезультатСтатус.My_Name = "idРезультатСтатус"
         Me.idРезультатСтатус.My_SQL = ""
-        Me.idРезультатСтатус.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.PermanentSearchAndAdd
+        Me.idРезультатСтатус.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
         Me.idРезультатСтатус.Name = "idРезультатСтатус"
         Me.idРезультатСтатус.Size = New System.Drawing.Size(671, 25)
         Me.idРезультатСтатус.TabIndex = 14
@@ -272,7 +272,7 @@ Partial Class formРезультаты
         Me.ОписаниеСледКонтакта.My_ConnectionID = -1
         Me.ОписаниеСледКонтакта.My_Fields = Nothing
         Me.ОписаниеСледКонтакта.My_Format = Nothing
-        Me.ОписаниеСледКонтакта.My_FormatType = galdelix.Controls.MyTextbox.FormatType.None
+        Me.ОписаниеСледКонтакта.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.ОписаниеСледКонтакта.My_IsMultiselect = False
         Me.ОписаниеСледКонтакта.My_Name = "ОписаниеСледКонтакта"
         Me.ОписаниеСледКонтакта.My_RegularExpression = ""
@@ -306,7 +306,7 @@ Partial Class formРезультаты
         Me.idМенеджер.My_Filter = ""
         Me.idМенеджер.My_Name = "idМенеджер"
         Me.idМенеджер.My_SQL = ""
-        Me.idМенеджер.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.My_Empty
+        Me.idМенеджер.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Без_меню
         Me.idМенеджер.Name = "idМенеджер"
         Me.idМенеджер.Size = New System.Drawing.Size(671, 25)
         Me.idМенеджер.TabIndex = 6
@@ -323,7 +323,7 @@ Partial Class formРезультаты
         Me.idСпособКонтакта.My_Filter = ""
         Me.idСпособКонтакта.My_Name = "idСпособКонтакта"
         Me.idСпособКонтакта.My_SQL = ""
-        Me.idСпособКонтакта.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.PermanentSearchAndAdd
+        Me.idСпособКонтакта.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
         Me.idСпособКонтакта.Name = "idСпособКонтакта"
         Me.idСпособКонтакта.Size = New System.Drawing.Size(671, 25)
         Me.idСпособКонтакта.TabIndex = 8
@@ -340,7 +340,7 @@ Partial Class formРезультаты
         Me.idСпособСледКонтакта.My_Filter = ""
         Me.idСпособСледКонтакта.My_Name = "idСпособСледКонтакта"
         Me.idСпособСледКонтакта.My_SQL = ""
-        Me.idСпособСледКонтакта.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.PermanentSearchAndAdd
+        Me.idСпособСледКонтакта.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
         Me.idСпособСледКонтакта.Name = "idСпособСледКонтакта"
         Me.idСпособСледКонтакта.Size = New System.Drawing.Size(671, 25)
         Me.idСпособСледКонтакта.TabIndex = 9
@@ -357,7 +357,7 @@ Partial Class formРезультаты
         Me.idВидКонтакта.My_Filter = ""
         Me.idВидКонтакта.My_Name = "idВидКонтакта"
         Me.idВидКонтакта.My_SQL = ""
-        Me.idВидКонтакта.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.PermanentSearchAndAdd
+        Me.idВидКонтакта.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
         Me.idВидКонтакта.Name = "idВидКонтакта"
         Me.idВидКонтакта.Size = New System.Drawing.Size(671, 25)
         Me.idВидКонтакта.TabIndex = 10
@@ -374,7 +374,7 @@ Partial Class formРезультаты
         Me.idКонтЛицо.My_Filter = "idФирма"
         Me.idКонтЛицо.My_Name = "idКонтЛицо"
         Me.idКонтЛицо.My_SQL = ""
-        Me.idКонтЛицо.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.My_Empty
+        Me.idКонтЛицо.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Без_меню
         Me.idКонтЛицо.Name = "idКонтЛицо"
         Me.idКонтЛицо.Size = New System.Drawing.Size(671, 25)
         Me.idКонтЛицо.TabIndex = 11
@@ -389,7 +389,7 @@ Partial Class formРезультаты
         Me.РезультатКонтакта.My_ConnectionID = -1
         Me.РезультатКонтакта.My_Fields = Nothing
         Me.РезультатКонтакта.My_Format = Nothing
-        Me.РезультатКонтакта.My_FormatType = galdelix.Controls.MyTextbox.FormatType.None
+        Me.РезультатКонтакта.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.РезультатКонтакта.My_IsMultiselect = False
         Me.РезультатКонтакта.My_Name = "РезультатКонтакта"
         Me.РезультатКонтакта.My_RegularExpression = ""
@@ -473,7 +473,7 @@ Partial Class formРезультаты
         Me.idФирма.My_Filter = ""
         Me.idФирма.My_Name = "idФирма"
         Me.idФирма.My_SQL = ""
-        Me.idФирма.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.PermanentSearchAndAdd_ALLOBJECTS
+        Me.idФирма.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
         Me.idФирма.Name = "idФирма"
         Me.idФирма.Size = New System.Drawing.Size(671, 25)
         Me.idФирма.TabIndex = 1
@@ -491,7 +491,7 @@ Partial Class formРезультаты
         Me.idФирма1.My_Filter = ""
         Me.idФирма1.My_Name = "idФирма"
         Me.idФирма1.My_SQL = ""
-        Me.idФирма1.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.PermanentSearchAndAdd_ALLOBJECTS
+        Me.idФирма1.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
         Me.idФирма1.Name = "idФирма1"
         Me.idФирма1.Size = New System.Drawing.Size(671, 25)
         Me.idФирма1.TabIndex = 15
