@@ -35,7 +35,12 @@ Public Module TestDb
         File.Delete(db)
         Dim psi As New ProcessStartInfo("sqlite3", """" & db & """") With {.UseShellExecute = False, .RedirectStandardInput = True}
         Using p As Process = Process.Start(psi)
+            ' Скрипт базы и следующие за ним <имя>_*.sql, как в App_Data.targets
+            Dim name As String = Path.GetFileNameWithoutExtension(script)
             p.StandardInput.Write(File.ReadAllText(Path.Combine(OutDir, "Scripts", script)))
+            For Each part As String In Directory.GetFiles(Path.Combine(OutDir, "Scripts"), name & "_*.sql").OrderBy(Function(f) f, StringComparer.Ordinal)
+                p.StandardInput.Write(File.ReadAllText(part))
+            Next
             p.StandardInput.Close()
             p.WaitForExit()
             If p.ExitCode <> 0 Then Throw New InvalidOperationException("sqlite3 " & script)
