@@ -33,7 +33,7 @@ Public Class MenuItemMain
             Me.MenuNotes.Text = MenuData.MenuNotes
 
             '-------------------------------------------------------------------------------
-            Dim pictureFIles As String = My.Application.Info.DirectoryPath & "\images\" & MenuData.Image
+            Dim pictureFIles As String = My.Application.Info.DirectoryPath & "/images/" & MenuData.Image
             ' A missing file leaves the picture empty.
             If System.IO.File.Exists(pictureFIles) Then Me.MenuImage.Image = Image.FromFile(pictureFIles)
 

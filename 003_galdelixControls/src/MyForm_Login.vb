@@ -55,7 +55,7 @@ Public Class MyForm_Login
         Dim str As String
         Dim FileNames As String() = {"Logo_300.png", "Logo_400.png"}
         For Each s As String In FileNames
-            str = My.Application.Info.DirectoryPath & "\images\" & s
+            str = My.Application.Info.DirectoryPath & "/images/" & s
 
             If System.IO.File.Exists(str) Then
                 Me.LogoPictureBox.Image = Image.FromFile(str)
@@ -124,7 +124,7 @@ Public Class MyForm_Login
         core.INIT.LoginConnectionID = Me.ConnectionID.SelectedValue
         'Запускаем поток
         thread.Start()
-        While thread.ThreadState = Threading.ThreadState.Running
+        While thread.IsAlive
             Application.DoEvents()
         End While
         Waiting(False)

@@ -71,7 +71,7 @@ Public Class MyForm_LoginUsers
             GroupBox1.Text = ""
             Photo.Image = Nothing
             For Each FileNm As String In New String() {"Logo_300.png", "Logo_400.png"}
-                Dim NewFile As String : NewFile = My.Application.Info.DirectoryPath & "\images\" & FileNm
+                Dim NewFile As String : NewFile = My.Application.Info.DirectoryPath & "/images/" & FileNm
                 If IO.File.Exists(NewFile) Then Photo.Image = Image.FromFile(NewFile) : Exit For
             Next
         End If

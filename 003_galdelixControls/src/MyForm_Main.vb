@@ -59,7 +59,7 @@ Public Class MyForm_Main
                                         "Logo_900.png",
                                         "Logo.png",
                                         "Logo_400.png"}
-                Path = My.Application.Info.DirectoryPath & "\images\" & item
+                Path = My.Application.Info.DirectoryPath & "/images/" & item
                 If IO.File.Exists(Path) Then
                     ButLogo.Image = Image.FromFile(Path)
                     Exit For

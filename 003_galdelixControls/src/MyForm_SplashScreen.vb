@@ -81,7 +81,7 @@ Public Class MyForm_SplashScreen
         ' The first file found in this order wins. If none exists, SplashImage keeps the last
         ' candidate's path, so the check below fails and the name label is shown instead.
         For Each im As String In New String() {"Logo_600.png", "Logo_700.png", "Logo_900.png", "Logo.png", "Logo_400.png"}
-            SplashImage = My.Application.Info.DirectoryPath & "\images\" & im
+            SplashImage = My.Application.Info.DirectoryPath & "/images/" & im
             If File.Exists(SplashImage) Then
                 Exit For
             End If
