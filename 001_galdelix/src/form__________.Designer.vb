@@ -104,7 +104,7 @@ Partial Class formРезультаты
         Me.idРезультатКонтакта.My_Format = Nothing
         Me.idРезультатКонтакта.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.idРезультатКонтакта.My_IsMultiselect = False
-        Me.idРезультатКонтакта.My_Name = "idКонтЛицо"
+        Me.idРезультатКонтакта.My_Name = "idРезультатКонтакта"
         Me.idРезультатКонтакта.My_RegularExpression = ""
         Me.idРезультатКонтакта.My_SQL = ""
         Me.idРезультатКонтакта.My_WaterMarkColor = System.Drawing.Color.Gray

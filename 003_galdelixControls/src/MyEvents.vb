@@ -34,6 +34,9 @@ Public Module MyEvents
 
     ''' <summary>
     ''' Пункт меню: открывает каталог (FormCatalog) с Tag = {MenuID, AdapterParameters}.
+    ''' Сетка каталога настраивается по меню (колонки SET_Columns по тегу меню, главная таблица,
+    ''' ключ и форма правки), а в Tag идут параметры её навигатора: запрос SQL_Catalog,
+    ''' соединение и признак "только чтение" меню.
     ''' </summary>
     Public Sub MenuOpen_Click(ByVal MenuID As Integer)
         Try
@@ -42,23 +45,44 @@ Public Module MyEvents
                 MsgBox("Меню с кодом " & MenuID & " не найдено!", MsgBoxStyle.Critical, "Админ")
                 Exit Sub
             End If
-            Dim Par As New AdapterParameters
-            Par.ConnectionID = Menu.ConnectionID
-            Par.SQL = Menu.SQL_Catalog
-            Par.MainTable = Menu.MainTable
-            Par.MyMenu = Menu
-            Par.IsReadOnly = INIT.GetMenuReadOnly(MenuID)
-            OpenFormByTag("FormCatalog", MenuID, Par)
+            INIT.CurrentMenu = Menu
+            Dim frm As New FormCatalog
+            frm.PageDataGrid1.Setting(Menu.Tag, Menu.SQL_Catalog, Menu.ConnectionID, False, INIT.GetMenuReadOnly(MenuID))
+            frm.Tag = New Object() {MenuID, frm.PageDataGrid1.PageNavigator1.Parameters}
+            frm.Show()
         Catch ex As Exception
             MsgBox("MenuOpen_Click: " & ex.Message, MsgBoxStyle.Critical, "Админ")
         End Try
     End Sub
 
     ''' <summary>
-    ''' Кнопка верхней панели каталога; ButtonName - имя файла картинки кнопки в нижнем регистре.
-    ''' Поведение кнопок подключается задачей запуска программы.
+    ''' Кнопка верхней панели каталога; ButtonName - имя файла картинки кнопки в нижнем регистре
+    ''' (SET_Properties: FormName frmCatalog, ControlName TopButton). Кнопки работают с
+    ''' навигатором сетки этого каталога: new, copy, delete, edit, refresh; excel - выгрузка
+    ''' сетки (FormExportExcel); admin - настройка меню каталога (FormSettingMenu).
     ''' </summary>
     Public Sub TopButtonClick(ByVal frm As Form, ByVal ButtonName As String)
+        Try
+            Dim Catalog As FormCatalog = TryCast(frm, FormCatalog)
+            If Catalog Is Nothing Then Exit Sub
+            Dim Navigator As PageNavigator = Catalog.PageDataGrid1.PageNavigator1
+            INIT.CurrentMenu = INIT.MenuInfo(Catalog.MenuID_Tab1)
+            Select Case ButtonName
+                Case "new" : Navigator.Button_OnClick("butadd")
+                Case "copy" : Navigator.Button_OnClick("butcopy")
+                Case "delete" : Navigator.Button_OnClick("butdelete")
+                Case "edit" : Navigator.Record_Edit()
+                Case "refresh" : Navigator.Record_Refresh()
+                Case "excel" : Catalog.PageDataGrid1.ЭкспортВExcelToolStripMenuItem.PerformClick()
+                Case "admin"
+                    ' FormSettingMenu берёт строку SET_Menu по позиции навигатора из Tag(0).
+                    Dim MenuNavigator As New PageNavigator
+                    MenuNavigator.Parameters.CurrentPosition.Add("MenuID", Catalog.MenuID_Tab1)
+                    OpenFormByTag("FormSettingMenu", MenuNavigator, "edit")
+            End Select
+        Catch ex As Exception
+            MsgBox("TopButtonClick: " & ex.Message, MsgBoxStyle.Critical, "Админ")
+        End Try
     End Sub
 
     ''' <summary>
