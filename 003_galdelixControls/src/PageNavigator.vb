@@ -431,6 +431,18 @@ Public Class PageNavigator
     End Sub
 
     ''' <summary>
+    ''' The grid is bound again when the binding source gets a new list (a load, a filter, a
+    ''' page): otherwise Mono's DataGridView leaves its columns unmapped to the new list's fields,
+    ''' and every cell shows empty.
+    ''' </summary>
+    Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
+        If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+            DataGridView1.DataSource = Nothing
+            DataGridView1.DataSource = BindingSource1
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Changes are saved automatically only when all of these hold: the navigator is in a
     ''' PageDataGrid whose active control is a MyEditorTable, the editor is not of Form type, no
     ''' adapter error is pending, and the current menu's EditorDataGrid property is true.
