@@ -433,12 +433,17 @@ Public Class PageNavigator
     ''' <summary>
     ''' The grid is bound again when the binding source gets a new list (a load, a filter, a
     ''' page): otherwise Mono's DataGridView leaves its columns unmapped to the new list's fields,
-    ''' and every cell shows empty.
+    ''' and every cell shows empty. Mono also leaves a bound column's ValueType unset, so it gets
+    ''' its field's type here, as the .NET grid gives it.
     ''' </summary>
     Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
         If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = BindingSource1
+            For Each col As DataGridViewColumn In DataGridView1.Columns
+                Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
+                If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType
+            Next
         End If
     End Sub
 

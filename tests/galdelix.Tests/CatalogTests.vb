@@ -47,4 +47,19 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    <Fact>
+    Public Sub J6_QuickSearchFiltersCatalogAndShowAllReturnsRows()
+        Dim frm As FormCatalog = OpenCatalog(1)
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        frm.SetFilter(FilterCode.GetFilterByText(g, "прайс"))
+        frm.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        Assert.Equal(1, g.Rows.Count)
+        Assert.Equal(2, g.Rows(0).Cells("idРезультатКонтакта").Value)
+        frm.SetFilter("")
+        Pump()
+        Assert.Equal(3, g.Rows.Count)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class
