@@ -1053,8 +1053,9 @@ Public Class PageNavigator
                     End If
                 End Try
                 ' The new record is found through the copy adapter's CurrentPosition, filtered
-                ' into the catalog and then opened in the edit form.
+                ' into the catalog and, once the catalog has reloaded, opened in the edit form.
                 Record_RefreshByFilter(CopyAdapter.CurrentPosition)
+                WaitLoading()
                 Record_Edit()
             Case "butdelete"
                 If DataGridView1.CurrentRow Is Nothing Then
@@ -1114,6 +1115,7 @@ Public Class PageNavigator
                     End If
                 End Try
                 Record_RefreshByFilter(AddAdapter.CurrentPosition)
+                WaitLoading()
                 Record_Edit()
         End Select
 
