@@ -99,7 +99,8 @@ Public Class MyForm_Edit
 
     Public Function GetUserControl(ByVal MyTag As String) As Control
         Try
-            Dim assemble As System.Reflection.Assembly = System.Reflection.Assembly.GetEntryAssembly()
+            ' Without an entry assembly (a host that is not a .NET program) the search starts in this assembly.
+            Dim assemble As System.Reflection.Assembly = If(System.Reflection.Assembly.GetEntryAssembly(), System.Reflection.Assembly.GetExecutingAssembly())
             Dim TypeForm As Type, TypeFrom2 As Type, namespaceName As String
             ' Tries these prefixes in this order, with case ignored, in the entry assembly first
             ' and then in this assembly. The first match wins. The type needs a parameterless

@@ -1,0 +1,43 @@
+-- Формы записи (J11-J13), меню 10-19: контрагенты в MyForm_Edit (списки, форматы, даты, Свойства, Архив)
+-- и страницы, которые MyForm_Edit размещает по Tag меню (PageBank, PageAnalyse, PageDocuments, PageTables).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (10, 1, 1, 10, 'Контрагенты', 'Контрагенты: банк из справочника, сумма, дата договора', 1, 'menu_clients.png', 'Каталог_Контрагенты', 0, 'Контрагенты', 'idКонтрагент', 'MyForm_Edit', 'SELECT * FROM [Контрагенты]', '');
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (11, 1, 1, 11, 'Счета контрагентов', 'Карточка контрагента со счетами в банках (PageBank)', 1, 'menu_bank.png', 'PageBank', 0, 'Контрагенты', 'idКонтрагент', 'MyForm_Edit', 'SELECT * FROM [Контрагенты]', '');
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (12, 1, 1, 12, 'Проводки контрагентов', 'Карточка контрагента с проводками (PageAnalyse)', 1, 'menu_analyse.png', 'PageAnalyse', 0, 'Контрагенты', 'idКонтрагент', 'MyForm_Edit', 'SELECT * FROM [Контрагенты]', '');
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (13, 1, 1, 13, 'Документы контрагентов', 'Карточка контрагента с документами (PageDocuments)', 1, 'menu_documents.png', 'PageDocuments', 0, 'Контрагенты', 'idКонтрагент', 'MyForm_Edit', 'SELECT * FROM [Контрагенты]', '');
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (14, 1, 1, 14, 'Таблицы справочников', 'Справочники рабочей базы (PageTables)', 1, 'menu_tables.png', 'PageTables', 0, 'Контрагенты', 'idКонтрагент', 'MyForm_Edit', 'SELECT * FROM [Контрагенты]', '');
+-- Не плитки: настройки сеток вкладок Анализ и Документы (INIT.MenuTagInfo).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (15, 0, 1, 90, 'Анализ', 'Проводки (вкладка Анализ)', 1, '', 'Каталог_Анализ', 0, 'АНАЛИЗ проводки', 'ФинансыID', '-', 'SELECT * FROM [АНАЛИЗ проводки]', '');
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (16, 0, 1, 91, 'Документы', 'Документы (вкладка Документы)', 1, '', 'Каталог_Вкладка_Документы', 0, 'Документы', 'idДокумент', '-', 'SELECT * FROM [Документы]', 'SELECT * FROM [Документы]');
+
+-- Колонки сеток (PageDataGrid.Setting по GroupID = Tag меню).
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 1, 'Название', 'Название', 200, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 2, 'Email', 'Email', 150, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 3, 'ДатаДоговора', 'Дата договора', 100, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 1, 'Документ', 'Документ', 250, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 2, 'Дата', 'Дата', 100, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 3, 'Примечание', 'Примечание', 250, 0);
+
+-- Записи меню 10-14 редактируются.
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (10, 'frmCatalog', '', 'ReadOnly', 'False', 0);
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (11, 'frmCatalog', '', 'ReadOnly', 'False', 0);
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (12, 'frmCatalog', '', 'ReadOnly', 'False', 0);
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (13, 'frmCatalog', '', 'ReadOnly', 'False', 0);
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (14, 'frmCatalog', '', 'ReadOnly', 'False', 0);
+
+-- Представления, которые ищут формы (INIT.AllViews - представления этой базы); запрос выполняется в рабочей базе.
+CREATE VIEW [Combobox_ALL_idБанк] AS
+SELECT [idБанк], [Название банка] FROM [Банки] ORDER BY [Название банка];
+
+CREATE VIEW [AutoComplete_Название] AS
+SELECT DISTINCT [Название] FROM [Контрагенты];
+
+-- Справочники рабочей базы для PageTables (меню 14).
+INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Банки', '', 1, 'SELECT * FROM [Банки]', 'Справочник', '', 'Банки', '');
+INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Документы', '', 1, 'SELECT * FROM [Документы]', 'Справочник', '', 'Документы', '');

@@ -1,0 +1,68 @@
+Imports galdelix.Core
+Imports galdelix.Controls
+
+''' <summary>
+''' Формы записи (J11-J13) на поставляемых данных: меню 10-16 (galdelix_Interface_1_forms.sql, galdelix_Work_forms.sql).
+''' </summary>
+Public Class FormsTests
+
+    ' Навигатор каталога меню на записи RowIndex, как его передает PageNavigator.Record_Edit.
+    Private Function Catalog(ByVal MenuID As Integer, ByVal RowIndex As Integer) As PageNavigator
+        Dim Menu As Menus = INIT.MenuInfo(MenuID)
+        INIT.CurrentMenu = Menu
+        Dim pn As New PageNavigator
+        pn.LoadRecordSource(Menu.ConnectionID, Menu.SQL_Catalog, CommandType.Text, INIT.GetMenuReadOnly(MenuID), False)
+        pn.WaitLoading()
+        pn.BindingSource1.Position = RowIndex
+        Return pn
+    End Function
+
+    ' Форма редактирования, открытая по имени, как PageNavigator.Record_Edit открывает FormNameEdit.
+    Private Function OpenEdit(ByVal pn As PageNavigator) As MyForm_Edit
+        MyEvents.OpenFormByTag(INIT.CurrentMenu.FormNameEdit, pn, "edit")
+        Dim frm As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
+        Nav(frm).WaitLoading()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Private Function Nav(ByVal frm As Form) As PageNavigator
+        Return frm.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).First
+    End Function
+
+    ' Данные сетки страницы: записи BindingSource её навигатора после загрузки.
+    Private Function Data(ByVal c As Control) As List(Of DataRow)
+        Dim pn As PageNavigator = c.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).First
+        pn.WaitLoading()
+        Application.DoEvents()
+        Return pn.BindingSource1.List.Cast(Of DataRowView).Select(Function(v) v.Row).ToList
+    End Function
+
+    <Fact>
+    Public Sub J13_GetUserControl_ChoosesPageByMenuTag()
+        TestDb.Fresh()
+        Dim frm As New MyForm_Edit
+        Assert.IsType(Of PageBank)(frm.GetUserControl("PageBank"))
+        Assert.IsType(Of PageAnalyse)(frm.GetUserControl("pageanalyse"))
+        Assert.IsType(Of PageDocuments)(frm.GetUserControl("PageDocuments"))
+        Assert.IsType(Of PageTables)(frm.GetUserControl("PageTables"))
+        Assert.Null(frm.GetUserControl("Каталог_Контрагенты"))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J13_MyFormEdit_HostsPageBank_WithAccountsOfRecord()
+        TestDb.Fresh()
+        Dim frm As MyForm_Edit = OpenEdit(Catalog(11, 0))
+        Try
+            Dim page As PageBank = frm.Controls.Find("PageBank", True).OfType(Of PageBank).Single
+            FormEvents.formDefault_Load(frm, EventArgs.Empty)
+            Dim r = Data(page)
+            Assert.Equal({"40702810900000000001", "40702810500000000002"}, r.Select(Function(x) x("Счет") & "").OrderByDescending(Function(x) x).ToArray)
+            Assert.Empty(TestDb.Shown)
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
+End Class
