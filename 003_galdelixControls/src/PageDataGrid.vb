@@ -70,6 +70,7 @@ Partial Public Class PageDataGrid
             edt_MainTable = Myquery.MainTable
             edt_FieldID = Myquery.FieldID
             edt_FormNameEdit = Myquery.FormNameEdit
+            edt_FormControlName = Myquery.Tag
             edt_ConnectionID = Myquery.ConnectionID
 
             If SQL = "" Then edt_SelectSQL = Myquery.SQL_Form(Me.FindForm) Else edt_SelectSQL = SQL

@@ -1018,6 +1018,10 @@ Public Class INIT
                         End If
 
                     Next
+                    ' Свойства с колонкой того же имени (Menus.SQL_Catalog, SQL_Form, Reports.Caption) читаются так же.
+                    For Each pr As PropertyInfo In typeInfo.GetProperties
+                        If pr.CanWrite AndAlso ds.Tables(0).Columns.Contains(pr.Name) Then pr.SetValue(op, DeValue(dtr.Item(pr.Name) & ""), If(pr.GetIndexParameters.Length = 0, Nothing, New Object() {Nothing}))
+                    Next
                 Next ' по row
 
             Next

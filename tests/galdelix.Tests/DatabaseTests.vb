@@ -31,11 +31,13 @@ Public Class DatabaseTests
         INIT.LoadALL()
         Assert.Equal("", INIT.ErrorText)
         Assert.Equal("galdelix", INIT.ProgramInfo(1).ProgramName)
-        Assert.Equal(New String() {"Первое", "Второе"}, INIT.AllMenu.Select(Function(m) m.MenuName).ToArray)
-        Assert.True(INIT.AllMenu(0).IsOn)
-        Assert.Single(INIT.AllTables) : Assert.Single(INIT.AllProperties) : Assert.Single(INIT.AllRequirements)
-        Assert.Single(INIT.AllReports) : Assert.Single(INIT.AllUsers) : Assert.Single(INIT.AllUsersRoles) : Assert.Single(INIT.AllWords)
-        Assert.Equal(1L, INIT.AllRequirements(0).Pos)
+        ' Поставляемые строки областей (App_Data/*_<область>.sql) остаются рядом с добавленными здесь.
+        Assert.Equal(New String() {"Первое", "Второе"}, INIT.AllMenu.Where(Function(m) m.Tag = "m1" Or m.Tag = "m2").Select(Function(m) m.MenuName).ToArray)
+        Assert.True(INIT.MenuTagInfo("m1").IsOn)
+        Assert.Single(INIT.AllTables, Function(t) t.TableName = "T") : Assert.Single(INIT.AllProperties, Function(p) p.PropertyName = "P")
+        Assert.Single(INIT.AllReports, Function(r) r.ReportName = "Отчёт") : Assert.Single(INIT.AllUsers, Function(u) u.Login = "u")
+        Assert.Single(INIT.AllUsersRoles, Function(r) r.ObjectName = "o") : Assert.Single(INIT.AllWords, Function(w) w.WordKey = "k")
+        Assert.Equal(1L, INIT.AllRequirements.Single(Function(r) r.Requirement = "R").Pos)
         Assert.Contains(INIT.AllViews, Function(v) v.Name = "SET_Columns_GroupID_Qry" AndAlso v.TableName = "SET_Columns")
         ' Строка соединения расшифрована, ".\App_Data\" заменён папкой программы.
         Assert.Equal("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & INIT.Folder_Application & "\App_Data\galdelix_Work.mdb",
@@ -155,7 +157,7 @@ Public Class DatabaseTests
         Assert.Equal("WordKey", idx.Rows(0)("column_name"))
         Assert.True(idx.Rows(0)("PRIMARY_KEY"))
         Dim tables As DataTable = Schema.GetSchemaObjects(Work)
-        Assert.Equal(New String() {"Adm_LoginUsers", "MyData_BUFFER"}, tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME"))).ToArray)
+        Assert.Subset(New HashSet(Of String)(tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME")))), New HashSet(Of String) From {"Adm_LoginUsers", "MyData_BUFFER"})
         Assert.Empty(TestDb.Shown)
     End Sub
 

@@ -65,4 +65,41 @@ Public Class FormsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub J13_MyFormEdit_HostsPageAnalyse_PageDocuments_PageTables()
+        TestDb.Fresh()
+        ' Анализ: проводки записи 1 меню 12
+        Dim frm As MyForm_Edit = OpenEdit(Catalog(12, 0))
+        Try
+            Dim page As PageAnalyse = frm.Controls.Find("PageAnalyse", True).OfType(Of PageAnalyse).Single
+            FormEvents.formDefault_Load(frm, EventArgs.Empty)
+            Assert.Equal({"Оплата по счету 15"}, Data(page).Select(Function(x) x("Описание") & "").ToArray)
+        Finally
+            frm.Close()
+        End Try
+        ' Документы: сетка по настройке Каталог_Вкладка_Документы
+        frm = OpenEdit(Catalog(13, 1))
+        Try
+            Dim page As PageDocuments = frm.Controls.Find("PageDocuments", True).OfType(Of PageDocuments).Single
+            FormEvents.formDefault_Load(frm, EventArgs.Empty)
+            Assert.Equal({"Договор поставки № 15", "Акт сверки"}, Data(page).Select(Function(x) x("Документ") & "").ToArray)
+        Finally
+            frm.Close()
+        End Try
+        ' Таблицы: список SET_Tables рабочей базы, первая таблица в сетке
+        frm = OpenEdit(Catalog(14, 0))
+        Try
+            Dim page As PageTables = frm.Controls.Find("PageTables", True).OfType(Of PageTables).Single
+            FormEvents.formDefault_Load(frm, EventArgs.Empty)
+            Dim list As ComboBox = page.Controls.Find("ComboBoxList", True).OfType(Of ComboBox).Single
+            Assert.Equal({"Банки", "Документы"}, list.Items.Cast(Of String).ToArray)
+            Assert.Equal(3, Data(page).Count)
+            list.SelectedIndex = 1
+            Assert.Equal(2, Data(page).Count)
+        Finally
+            frm.Close()
+        End Try
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class

@@ -41,3 +41,13 @@ SELECT DISTINCT [Название] FROM [Контрагенты];
 -- Справочники рабочей базы для PageTables (меню 14).
 INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Банки', '', 1, 'SELECT * FROM [Банки]', 'Справочник', '', 'Банки', '');
 INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Документы', '', 1, 'SELECT * FROM [Документы]', 'Справочник', '', 'Документы', '');
+
+-- Колонки вкладок Анализ (Каталог_Анализ) и Свойства (ВСЕ_Свойства).
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 1, 'Nдок', '№', 50, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 2, 'Дата', 'Дата', 90, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 3, 'СчетДебет', 'Дебет', 90, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 4, 'СчетКредит', 'Кредит', 90, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 5, 'Сумма', 'Сумма', 90, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 6, 'Описание', 'Описание', 250, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 1, 'Свойство', 'Свойство', 200, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 2, 'Значение', 'Значение', 300, 0);
