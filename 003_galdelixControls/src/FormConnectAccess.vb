@@ -90,6 +90,7 @@ Public Class FormConnectAccess
         SaveConnection = False
         Try
             Dim ConnectionStringAccess As String = Path.Combine(DatabaseFolder.Text, DatabaseName.Text)
+            If Path.GetExtension(ConnectionStringAccess) = "" Then ConnectionStringAccess += ".mdb"
             Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;" & _
                                              "Data Source=" & ConnectionStringAccess
 
@@ -129,7 +130,7 @@ Public Class FormConnectAccess
 
                 i = CMsAccess.Update(ds)
                 If CMsAccess.CurrentError <> "" Then
-                    MsgBox(Err.Description, MsgBoxStyle.Critical, "Ошибка")
+                    MsgBox(CMsAccess.CurrentError, MsgBoxStyle.Critical, "Ошибка")
                     Return False
                 End If
                 SaveConnection = True

@@ -131,6 +131,8 @@ Public Class FormEditorTables
         Dim T As Tables = UserTables.Find(Function(p) p.TableName = MyTable)
         If T IsNot Nothing Then ConnectionID1 = T.ConnectionID
         SelectSQL = String.Format(MySQL, MyTable)
+        ' Книга справочника для импорта: Templates\Excel\<таблица>.xls(x).
+        Fill.Files(FileNameExcel, ".\Templates\Excel", New String() {MyTable & ".xls*"})
         PageDataGrid_UserTable.LoadRecordSource(ConnectionID1, SelectSQL, CommandType.Text, False)
     End Sub
 

@@ -73,6 +73,7 @@ Namespace Global.System.Data.OleDb
             If _connection Is Nothing OrElse _connection.State <> ConnectionState.Open Then Throw New InvalidOperationException("Соединение не открыто.")
             Dim count As Integer = 0
             Dim sql As String = JetSql.Translate(CommandText, CommandType, count)
+            If _connection.IsSqlServer Then sql = SqlServerFiles.Translate(sql, _connection)
             Dim cmd As New SqliteCommand(sql, _connection.Inner)
             For i As Integer = 0 To _parameters.Count - 1
                 Dim p As OleDbParameter = _parameters(i)

@@ -123,20 +123,46 @@ Namespace Global.System.Data.OleDb
         End Property
 
         ' Путь файла: обратные слэши Windows переводятся в разделитель этой системы; файла нет - ошибка, как у Jet.
+        ' У SQL Server (SQLOLEDB) файл - база текущего каталога в папке SqlServerFiles.
+        Friend SqlFile As String
         Private ReadOnly Property FilePath As String
             Get
+                If SqlFile IsNot Nothing Then Return SqlFile
                 Return DataSource.Replace("\"c, Path.DirectorySeparatorChar)
+            End Get
+        End Property
+
+        ' Provider=SQLOLEDB: сервер SQL Server, базы (Initial Catalog) - файлы SQLite в папке SqlServerFiles.Folder.
+        Friend ReadOnly Property IsSqlServer As Boolean
+            Get
+                Return Provider.ToUpperInvariant.StartsWith("SQLOLEDB")
             End Get
         End Property
 
         Public Overrides Sub Open()
             If State = ConnectionState.Open Then Throw New InvalidOperationException("Соединение уже открыто.")
             JetFunctions.Register()
+            Dim cs As New OleDbConnectionStringBuilder(_cs)
+            Dim ext As Object = Nothing
+            If cs.TryGetValue("Extended Properties", ext) AndAlso CStr(ext).IndexOf("Excel", StringComparison.OrdinalIgnoreCase) >= 0 Then
+                Inner = ExcelWorkbook.Load(FilePath, Not CStr(ext).ToUpperInvariant.Replace(" ", "").Contains("HDR=NO"))
+                Return
+            End If
+            If IsSqlServer Then
+                Dim cat As Object = Nothing
+                If Not cs.TryGetValue("Initial Catalog", cat) Then cs.TryGetValue("Database", cat)
+                SqlFile = SqlServerFiles.FileOf(CStr(If(cat, "")))
+            End If
+            UseFile(FilePath)
+        End Sub
+
+        Friend Sub UseFile(ByVal file As String)
             Dim b As New SqliteConnectionStringBuilder
-            b.DataSource = FilePath
+            b.DataSource = file
             b.FailIfMissing = True
             Dim c As New SqliteConnection(b.ConnectionString)
             c.Open()
+            If Inner IsNot Nothing Then Inner.Dispose()
             Inner = c
         End Sub
 

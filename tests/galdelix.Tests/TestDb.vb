@@ -25,6 +25,7 @@ Public Module TestDb
         Log.IsLog = False
         Make("galdelix_Interface_1.sql", "galdelix_Interface_1.mdb")
         Make("galdelix_Work.sql", "galdelix_Work.mdb")
+        Make("galdelix_Import.sql", "galdelix_Import.mdb")
         INIT.LoadALL()
         If INIT.ErrorText <> "" Then Throw New InvalidOperationException(INIT.ErrorText)
         Shown.Clear()

@@ -1,0 +1,22 @@
+-- Настройки и источники данных (J14-J18): FormSetting, соединение [ИМПОРТ] и запросы ИМПОРТ_*, справочник для импорта из Excel.
+-- SET_Menu: MenuID 20-29.
+
+-- Меню "Глобальные настройки" (FormSetting берёт свой MenuID по Tag): не плитка главного окна (ProgramID 0).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [ProgramID], [Image], [Tag], [MainTable], [FieldID])
+VALUES (20, 1, 0, 900, 'Глобальные настройки', 0, 'Setting.png', 'FormSetting', 'SET_Menu', 'MenuID');
+
+-- База импорта для синхронизации (MyForm_Main, кнопка Sync): строки её таблиц переносятся в рабочую базу.
+INSERT INTO [SET_ConnectionStrings] ([ConnectionID], [ProgramID], [IsOn], [Caption], [ConnectionString], [ConnectionStringAccess], [Provider], [ProviderInvariantName], [DateCreated])
+VALUES (2, 1, 1, '[ИМПОРТ]', '(@@@)Provider=Microsoft.Jet.OLEDB.4.0;Data Source=.\App_Data\galdelix_Import.mdb', '-', 'Microsoft.Jet.OLEDB.4.0', 'System.Data.OleDb', '2024-01-01 00:00:00');
+
+-- Кнопка синхронизации в главном окне.
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue])
+VALUES (0, 'MyForm_Main', 'But_Sync', 'But_Sync', 'True');
+
+-- Таблицы для синхронизации: ИМПОРТ_<таблица> - таблица с тем же именем в базе импорта и в рабочей базе.
+CREATE VIEW [ИМПОРТ_Товары] AS
+SELECT 'Товары' AS [TableName];
+
+-- Справочник пользователя (FormEditorTables): пункт меню - Tag, он же имя листа книги Templates\Excel\Товары.xlsx.
+INSERT INTO [SET_Tables] ([IsOn], [TableName], [ConnectionID], [Type], [Parent], [Tag])
+VALUES (1, 'Товары', 1, 'TableUser', 'Товары', 'Товары');
