@@ -96,7 +96,7 @@ Public Class Email
             End If
 
             SmtpClient1.Send(message)
-            SendEmail = ""
+            If SendEmail Is Nothing Then SendEmail = ""
 
         Catch ex As SmtpException
             SendEmail = ex.Message

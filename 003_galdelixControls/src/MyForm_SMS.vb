@@ -100,6 +100,7 @@ Public Class MyForm_SMS
                     Dim ReturnValue As String
                     ReturnValue = sms.send_sms(CStr(Телефоны.Text), Сообщение.Text, 0, "", 0, 0, "", "")
                     Статус.Text = ReturnValue
+                    PageNavigator1.Record_Save(True)
 
                 End If
             End With

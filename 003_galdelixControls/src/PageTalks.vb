@@ -7,7 +7,7 @@ Public Class PageTalks
                 ' The form must hold a control named SupportID whose text converts to Integer;
                 ' otherwise the error is shown below.
                 SupportID = FindControl(Me.FindForm.Controls, "SupportID").Text
-                .Setting("Каталог_SUPPORT.Message", _
+                .Setting(Menus.Support.Message, _
                          String.Format("SELECT * FROM [SUPPORT_Tickets_Message] WHERE [SupportID]={0}", SupportID), _
                          CurrentMenu.ConnectionID, True, False)
                 .PageNavigator1.SetDefaultButtons(PageNavigator.TypeView.TableOnly)
