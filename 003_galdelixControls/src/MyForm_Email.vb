@@ -125,6 +125,9 @@ Public Class MyForm_Email
         Try
             If PageDataGrid1 IsNot Nothing Then
                 With PageDataGrid1
+                    ' Автоширина колонок из дизайнера выключена, как в PageDataGrid.Setting: под Mono привязка
+                    ' списка к сетке с DisplayedCells падает на строке для новой записи.
+                    .DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
                     .LoadRecordSource(EmailALL, False)
                     .DataGridView1.Columns("IsOn").HeaderText = "Включить"
                     .DataGridView1.Columns("Email").HeaderText = "Адрес почты"

@@ -734,6 +734,8 @@ Public Class PageNavigator
             ' Validate and EndEdit run first so that pending edits in form controls reach the data
             ' row before the adapter sees it.
             Validate()
+            ' EndEdit под Mono не забирает значения из привязанных полей (в .NET - забирает): пишем их сами.
+            For Each b1 As Binding In BindingSource1.CurrencyManager.Bindings : b1.WriteValue() : Next
             BindingSource1.EndEdit()
             ' An error recorded while committing the edit discards every pending change in the
             ' whole dataset, not only the current row.
@@ -1147,7 +1149,7 @@ Public Class PageNavigator
         End Try
     End Function
     ''' <summary>
-    ''' FormTag must be an Object array whose first element is a PageDataGrid; otherwise "0" is
+    ''' FormTag must be an Object array whose first element is a PageDataGrid or a PageNavigator; otherwise "0" is
     ''' returned. Appending "" turns a DBNull cell into an empty string.
     ''' </summary>
     Public Function GetFilterID(ByVal FormTag As Object, Optional ByVal ID As String = "id") As String
@@ -1162,6 +1164,9 @@ Public Class PageNavigator
                 Dim dtg As DataGridView = CType(t(0), PageDataGrid).DataGridView1
                 Dim row As DataGridViewRow = dtg.CurrentRow
                 GetFilterID = row.Cells(ID).Value & ""
+            ElseIf TypeOf (t(0)) Is PageNavigator Then
+                ' Так форму открывает каталог (Record_Edit): берём код из текущей строки навигатора.
+                GetFilterID = CType(t(0), PageNavigator).BindingSource1.Current(ID) & ""
             End If
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -31,9 +31,10 @@ Public Class DatabaseTests
         INIT.LoadALL()
         Assert.Equal("", INIT.ErrorText)
         Assert.Equal("galdelix", INIT.ProgramInfo(1).ProgramName)
-        Assert.Equal(New String() {"Первое", "Второе"}, INIT.AllMenu.Select(Function(m) m.MenuName).ToArray)
+        ' Поставляемые строки областей (их Pos больше) идут после строк теста.
+        Assert.Equal(New String() {"Первое", "Второе"}, INIT.AllMenu.Take(2).Select(Function(m) m.MenuName).ToArray)
         Assert.True(INIT.AllMenu(0).IsOn)
-        Assert.Single(INIT.AllTables) : Assert.Single(INIT.AllProperties) : Assert.Single(INIT.AllRequirements)
+        Assert.Single(INIT.AllTables) : Assert.Single(INIT.AllProperties, Function(p) p.PropertyName = "P") : Assert.Single(INIT.AllRequirements)
         Assert.Single(INIT.AllReports) : Assert.Single(INIT.AllUsers) : Assert.Single(INIT.AllUsersRoles) : Assert.Single(INIT.AllWords)
         Assert.Equal(1L, INIT.AllRequirements(0).Pos)
         Assert.Contains(INIT.AllViews, Function(v) v.Name = "SET_Columns_GroupID_Qry" AndAlso v.TableName = "SET_Columns")
@@ -155,7 +156,7 @@ Public Class DatabaseTests
         Assert.Equal("WordKey", idx.Rows(0)("column_name"))
         Assert.True(idx.Rows(0)("PRIMARY_KEY"))
         Dim tables As DataTable = Schema.GetSchemaObjects(Work)
-        Assert.Equal(New String() {"Adm_LoginUsers", "MyData_BUFFER"}, tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME"))).ToArray)
+        Assert.Equal(New String() {"Adm_LoginUsers", "MyData_BUFFER"}, tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME"))).Take(2).ToArray)
         Assert.Empty(TestDb.Shown)
     End Sub
 

@@ -18,11 +18,11 @@ CREATE TABLE [SUPPORT_Rating] (
 
 CREATE TABLE [SUPPORT_Tickets] (
     [SupportID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [ProjectID] INTEGER NOT NULL DEFAULT 1,
+    [ProjectID] INTEGER DEFAULT 1,
     [Category] TEXT,
-    [UserID] INTEGER NOT NULL DEFAULT 0,
-    [StatusID] INTEGER NOT NULL DEFAULT 0,
-    [RatingID] INTEGER NOT NULL DEFAULT 0,
+    [UserID] INTEGER DEFAULT 0,
+    [StatusID] INTEGER DEFAULT 0,
+    [RatingID] INTEGER DEFAULT 0,
     [Notes] MEMO,
     [DateCreated] DATETIME,
     [DateModified] DATETIME,
@@ -31,15 +31,15 @@ CREATE TABLE [SUPPORT_Tickets] (
 
 CREATE TABLE [SUPPORT_Tickets_Message] (
     [MessageID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [SupportID] INTEGER NOT NULL DEFAULT 0,
-    [UserID] INTEGER NOT NULL DEFAULT 0,
+    [SupportID] INTEGER DEFAULT 0,
+    [UserID] INTEGER DEFAULT 0,
     [Message] MEMO,
     [DateCreated] DATETIME
 );
 
 CREATE TABLE [SUPPORT_Files] (
     [FileID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [SupportID] INTEGER NOT NULL DEFAULT 0,
+    [SupportID] INTEGER DEFAULT 0,
     [FileName] TEXT,
     [Notes] MEMO,
     [DateCreated] DATETIME
@@ -47,7 +47,7 @@ CREATE TABLE [SUPPORT_Files] (
 
 CREATE TABLE [КЛИЕНТЫ_Сообщения_Email] (
     [EmailID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [РассылкаID] INTEGER NOT NULL DEFAULT 0,
+    [РассылкаID] INTEGER DEFAULT 0,
     [Дата] DATETIME,
     [ОтКого] TEXT,
     [Кому] MEMO,
@@ -59,7 +59,7 @@ CREATE TABLE [КЛИЕНТЫ_Сообщения_Email] (
 
 CREATE TABLE [КЛИЕНТЫ_Сообщения_SMS] (
     [SmsID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [КлиентID] INTEGER NOT NULL DEFAULT 0,
+    [КлиентID] INTEGER DEFAULT 0,
     [Дата] DATETIME,
     [ФИО] TEXT,
     [Телефоны] TEXT,
