@@ -52,9 +52,9 @@ Public Class DatabaseTests
         Assert.StartsWith("@@@", stored)
         Assert.Equal("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=.\App_Data\galdelix_Work.mdb", INIT.DeValue(stored))
 
-        Exec(0, "INSERT INTO [SET_ConnectionStrings] ([ConnectionID],[Caption],[ConnectionString]) VALUES (2,'Вторая','(@@@)Data Source=x.mdb')")
+        Exec(0, "INSERT INTO [SET_ConnectionStrings] ([ConnectionID],[Caption],[ConnectionString]) VALUES (9,'Вторая','(@@@)Data Source=x.mdb')")
         Save.ConnectionStrings()
-        stored = INIT.GetDataset("SELECT [ConnectionString] FROM [SET_ConnectionStrings] WHERE [ConnectionID]=2").Tables(0).Rows(0)(0)
+        stored = INIT.GetDataset("SELECT [ConnectionString] FROM [SET_ConnectionStrings] WHERE [ConnectionID]=9").Tables(0).Rows(0)(0)
         Assert.StartsWith("@@@", stored)
         Assert.Equal("Data Source=x.mdb", INIT.DeValue(stored))
         Assert.Empty(TestDb.Shown)
@@ -76,6 +76,7 @@ Public Class DatabaseTests
         Assert.Equal("2", INIT.DMax("UserID", "Adm_LoginUsers", Work))
         Assert.Equal("1", INIT.DMin("UserID", "Adm_LoginUsers", Work))
         Assert.Equal(2, INIT.DCount("UserID", "Adm_LoginUsers", Work))
+        Exec(Work, "DELETE * FROM [MyData_BUFFER]")
         Assert.Equal("0", INIT.DMax("BufferID", "MyData_BUFFER", Work))
         Assert.Equal(1, INIT.GetDataset("SELECT TOP 1 * FROM [Adm_LoginUsers] ORDER BY [UserID] DESC", , Work).Tables(0).Rows.Count)
         Assert.Empty(TestDb.Shown)
@@ -83,9 +84,10 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub ExecuteNonQuery_RunsGoBatchesAndStopsAtFailingOne()
+        Dim n0 As Integer = INIT.DCount("BufferID", "MyData_BUFFER", Work)
         Exec(Work, "INSERT INTO [MyData_BUFFER] ([Buffer],[ControlName]) VALUES (""a"",'q')" & vbCrLf & "GO" & vbCrLf &
                    "INSERT INTO MyData_Buffer ( Buffer, ControlName ) SELECT 'b' AS Buffer, 'q' AS ControlName" & vbCrLf & "GO" & vbCrLf)
-        Assert.Equal(2, INIT.DCount("BufferID", "MyData_BUFFER", Work))
+        Assert.Equal(n0 + 2, INIT.DCount("BufferID", "MyData_BUFFER", Work))
 
         Dim err As String = INIT.ExecuteNonQuery(Work, "DELETE * FROM [MyData_BUFFER] WHERE [Buffer]='a'" & vbCrLf & "GO" & vbCrLf &
                                                        "INSERT INTO [НетТакой] ([x]) VALUES (1)" & vbCrLf & "GO" & vbCrLf &
@@ -93,13 +95,15 @@ Public Class DatabaseTests
         Assert.NotEqual("", err)
         Assert.Equal(err, INIT.ErrorText)
         Assert.Equal("b", INIT.Dlookup("Buffer", "MyData_BUFFER", "[ControlName]='q'"))
-        Assert.Equal(1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
+        Assert.Equal(n0 + 1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
         Assert.Empty(TestDb.Shown)
     End Sub
 
     <Fact>
     Public Sub MyAdapter_FillInsertUpdateDelete()
         Dim par As New AdapterParameters With {.SQL = "SELECT * FROM [MyData_BUFFER]", .ConnectionID = Work, .IsReadOnly = False}
+        Dim n0 As Integer = INIT.DCount("BufferID", "MyData_BUFFER", Work)
+        Dim id0 As Integer = CInt(INIT.DMax("BufferID", "MyData_BUFFER", Work))
         Dim a As New MyAdapter(par)
         Assert.Equal("", a.CurrentError)
         Assert.Equal("BufferID", a.CurrentPrimaryKey)
@@ -107,21 +111,21 @@ Public Class DatabaseTests
         a.Insert(New Hashtable From {{"Buffer", "первый"}, {"ControlName", "txt"}})
         a.Insert(New Hashtable From {{"Buffer", "второй"}, {"ControlName", "txt"}})
         Assert.Equal("", a.CurrentError)
-        Assert.Equal(2, a.CurrentPosition("BufferID"))
+        Assert.Equal(id0 + 2, a.CurrentPosition("BufferID"))
 
         Dim ds As New DataSet
-        Assert.Equal(2, a.Fill(ds))
-        ds.Tables(0).Rows(0)("Buffer") = "изменён"
+        Assert.Equal(n0 + 2, a.Fill(ds))
+        ds.Tables(0).Select("[BufferID]=" & (id0 + 1))(0)("Buffer") = "изменён"
         a.Update(ds)
         Assert.Equal("", a.CurrentError)
-        Assert.Equal("изменён", INIT.Dlookup("Buffer", "MyData_BUFFER", "[BufferID]=1"))
+        Assert.Equal("изменён", INIT.Dlookup("Buffer", "MyData_BUFFER", "[BufferID]=" & (id0 + 1)))
 
-        Assert.True(a.Delete(ds.Tables(0).Rows(1)))
+        Assert.True(a.Delete(ds.Tables(0).Select("[BufferID]=" & (id0 + 2))(0)))
         Assert.Equal("", a.CurrentError)
-        Assert.Equal(1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
+        Assert.Equal(n0 + 1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
 
         ' Вставка по SQL меню: новый счётчик берётся через SELECT @@IDENTITY на том же соединении.
-        Assert.Equal(3, a.Insert("INSERT INTO [MyData_BUFFER] ([Buffer]) VALUES ('[@P1]')"))
+        Assert.Equal(id0 + 3, a.Insert("INSERT INTO [MyData_BUFFER] ([Buffer]) VALUES ('[@P1]')"))
         Assert.Empty(TestDb.Shown)
     End Sub
 

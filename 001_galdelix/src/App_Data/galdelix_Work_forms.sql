@@ -64,11 +64,14 @@ CREATE TABLE [Документы] (
     [Примечание] MEMO
 );
 
+-- SUPPORT_Files: файлы архива (PageArcFiles, по GroupID) и файлы заявок техподдержки (по SupportID).
 CREATE TABLE [SUPPORT_Files] (
     [FileID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [SupportID] INTEGER DEFAULT 0,
     [FileName] TEXT,
-    [Notes] TEXT,
-    [GroupID] TEXT
+    [Notes] MEMO,
+    [GroupID] TEXT,
+    [DateCreated] DATETIME
 );
 
 -- Списки и автозаполнение полей контрагента (MyComboBox, MyTextbox).

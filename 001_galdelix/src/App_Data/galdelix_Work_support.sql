@@ -37,13 +37,7 @@ CREATE TABLE [SUPPORT_Tickets_Message] (
     [DateCreated] DATETIME
 );
 
-CREATE TABLE [SUPPORT_Files] (
-    [FileID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [SupportID] INTEGER DEFAULT 0,
-    [FileName] TEXT,
-    [Notes] MEMO,
-    [DateCreated] DATETIME
-);
+-- SUPPORT_Files: в galdelix_Work_forms.sql (общая с архивом).
 
 CREATE TABLE [КЛИЕНТЫ_Сообщения_Email] (
     [EmailID] INTEGER PRIMARY KEY AUTOINCREMENT,
