@@ -8,7 +8,7 @@ Imports System.Runtime.InteropServices
 Public Class ReportMoney
         Const SPACE As String = " "
         ''' <summary>
-        ''' Returns the absolute value as text, and fSumText converts it back through Format.
+        ''' Returns the absolute value as text; fSumText converts it back to a number before Format (Format of a String gives "0.00" under Mono).
         ''' </summary>
         Public Shared ReadOnly Property Abs(ByVal v As Decimal) As String
             Get
@@ -93,7 +93,7 @@ Public Class ReportMoney
         Dim curMoney1 As Decimal
         Dim myString As String
         Dim iGroup As Long
-        curMoney1 = Format(Abs(curMoney), "0.00")
+        curMoney1 = Format(CDec(Abs(curMoney)), "0.00")
         If curMoney1 > 2147483647.99 Then
             MsgBox("Очень большое число: " & Format(curMoney, "Decimal") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", 48, "Сумма прописью")
             fSumText = "Слишком большое число: " & curMoney
