@@ -431,6 +431,23 @@ Public Class PageNavigator
     End Sub
 
     ''' <summary>
+    ''' The grid is bound again when the binding source gets a new list (a load, a filter, a
+    ''' page): otherwise Mono's DataGridView leaves its columns unmapped to the new list's fields,
+    ''' and every cell shows empty. Mono also leaves a bound column's ValueType unset, so it gets
+    ''' its field's type here, as the .NET grid gives it.
+    ''' </summary>
+    Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
+        If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+            DataGridView1.DataSource = Nothing
+            DataGridView1.DataSource = BindingSource1
+            For Each col As DataGridViewColumn In DataGridView1.Columns
+                Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
+                If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Changes are saved automatically only when all of these hold: the navigator is in a
     ''' PageDataGrid whose active control is a MyEditorTable, the editor is not of Form type, no
     ''' adapter error is pending, and the current menu's EditorDataGrid property is true.
@@ -734,6 +751,8 @@ Public Class PageNavigator
             ' Validate and EndEdit run first so that pending edits in form controls reach the data
             ' row before the adapter sees it.
             Validate()
+            ' EndEdit под Mono не забирает значения из привязанных полей (в .NET - забирает): пишем их сами.
+            For Each b1 As Binding In BindingSource1.CurrencyManager.Bindings : b1.WriteValue() : Next
             BindingSource1.EndEdit()
             ' An error recorded while committing the edit discards every pending change in the
             ' whole dataset, not only the current row.
@@ -1036,8 +1055,9 @@ Public Class PageNavigator
                     End If
                 End Try
                 ' The new record is found through the copy adapter's CurrentPosition, filtered
-                ' into the catalog and then opened in the edit form.
+                ' into the catalog and, once the catalog has reloaded, opened in the edit form.
                 Record_RefreshByFilter(CopyAdapter.CurrentPosition)
+                WaitLoading()
                 Record_Edit()
             Case "butdelete"
                 If DataGridView1.CurrentRow Is Nothing Then
@@ -1097,6 +1117,7 @@ Public Class PageNavigator
                     End If
                 End Try
                 Record_RefreshByFilter(AddAdapter.CurrentPosition)
+                WaitLoading()
                 Record_Edit()
         End Select
 
@@ -1147,7 +1168,7 @@ Public Class PageNavigator
         End Try
     End Function
     ''' <summary>
-    ''' FormTag must be an Object array whose first element is a PageDataGrid; otherwise "0" is
+    ''' FormTag must be an Object array whose first element is a PageDataGrid or a PageNavigator; otherwise "0" is
     ''' returned. Appending "" turns a DBNull cell into an empty string.
     ''' </summary>
     Public Function GetFilterID(ByVal FormTag As Object, Optional ByVal ID As String = "id") As String
@@ -1162,6 +1183,9 @@ Public Class PageNavigator
                 Dim dtg As DataGridView = CType(t(0), PageDataGrid).DataGridView1
                 Dim row As DataGridViewRow = dtg.CurrentRow
                 GetFilterID = row.Cells(ID).Value & ""
+            ElseIf TypeOf (t(0)) Is PageNavigator Then
+                ' Так форму открывает каталог (Record_Edit): берём код из текущей строки навигатора.
+                GetFilterID = CType(t(0), PageNavigator).BindingSource1.Current(ID) & ""
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
