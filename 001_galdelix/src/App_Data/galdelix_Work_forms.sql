@@ -66,9 +66,11 @@ CREATE TABLE [Документы] (
 
 CREATE TABLE [SUPPORT_Files] (
     [FileID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [SupportID] INTEGER DEFAULT 0,
     [FileName] TEXT,
-    [Notes] TEXT,
-    [GroupID] TEXT
+    [Notes] MEMO,
+    [GroupID] TEXT,
+    [DateCreated] DATETIME
 );
 
 -- Списки и автозаполнение полей контрагента (MyComboBox, MyTextbox).

@@ -37,13 +37,7 @@ CREATE TABLE [SUPPORT_Tickets_Message] (
     [DateCreated] DATETIME
 );
 
-CREATE TABLE [SUPPORT_Files] (
-    [FileID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [SupportID] INTEGER DEFAULT 0,
-    [FileName] TEXT,
-    [Notes] MEMO,
-    [DateCreated] DATETIME
-);
+-- [SUPPORT_Files] is created in galdelix_Work_forms.sql (PageArcFiles and support share it).
 
 CREATE TABLE [КЛИЕНТЫ_Сообщения_Email] (
     [EmailID] INTEGER PRIMARY KEY AUTOINCREMENT,
