@@ -116,7 +116,9 @@ Partial Public Class MyPanelTable
     ''' </summary>
     Sub AddLabel(c As Control)
         Try
-            Dim pos As TableLayoutPanelCellPosition = GetPositionFromControl(c)
+            ' The cell c was added to: Mono's GetPositionFromControl throws until the panel's first
+            ' layout, and the designer formats the panel before that.
+            Dim pos As TableLayoutPanelCellPosition = GetCellPosition(c)
             If pos.Column >= 1 And pos.Row >= 0 Then
                 Dim ctr As Object = GetControlFromPosition(pos.Column - 1, pos.Row)
 
@@ -174,13 +176,14 @@ Partial Public Class MyPanelTable
             End If
 
 
-            Dim posl As TableLayoutPanelCellPosition = GetPositionFromControl(l)
-            Dim posc As TableLayoutPanelCellPosition = GetPositionFromControl(c)
+            ' Cells as in AddLabel (Mono's GetPositionFromControl throws before the first layout).
+            Dim posl As TableLayoutPanelCellPosition = GetCellPosition(l)
+            Dim posc As TableLayoutPanelCellPosition = GetCellPosition(c)
             If (posc.Column - 1) = posl.Column And posc.Row = posl.Row Then Exit Sub
 
 
             If l IsNot Nothing Then
-                Dim pos As TableLayoutPanelCellPosition = GetPositionFromControl(c)
+                Dim pos As TableLayoutPanelCellPosition = GetCellPosition(c)
                 If pos.Column >= 1 And pos.Row >= 0 Then
                     l.Dispose()
                     l = Nothing

@@ -438,8 +438,12 @@ Public Class PageNavigator
     ''' </summary>
     Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
         If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+            ' Sizing waits until the rows are there (Mono sizes each generated column as it is added, before its cells exist).
+            Dim SizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = BindingSource1
+            DataGridView1.AutoSizeColumnsMode = SizeMode
             For Each col As DataGridViewColumn In DataGridView1.Columns
                 Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
                 If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType

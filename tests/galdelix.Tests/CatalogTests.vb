@@ -77,17 +77,6 @@ Public Class CatalogTests
         Return t
     End Function
 
-    ''' <summary>
-    ''' У хоста тестов нет входной сборки (Assembly.GetEntryAssembly - Nothing): MyForm_Edit.GetUserControl
-    ''' сообщает об этом и идёт дальше без своего элемента, как программа без Section_-класса.
-    ''' Остальные сообщения остаются в TestDb.Shown.
-    ''' </summary>
-    Private Shared Sub ForgetNoEntryAssembly()
-        SyncLock TestDb.Shown
-            TestDb.Shown.RemoveAll(Function(s) s = "MyForm_Edit.formDefault_Load")
-        End SyncLock
-    End Sub
-
     Private Shared Function Work(ByVal sql As String) As DataTable
         Return INIT.GetDataset(sql, CommandType.Text, 1).Tables(0)
     End Function
@@ -101,7 +90,6 @@ Public Class CatalogTests
         Pump()
         Dim ed As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Single
         Assert.Equal(4, Work("SELECT COUNT(*) FROM [Фирмы]").Rows(0)(0))
-        ForgetNoEntryAssembly()
         Assert.Empty(TestDb.Shown)
         Assert.Equal(4, CType(INIT.FindControl(ed.Controls, "idФирма"), ComboBox).SelectedValue)
         Assert.Equal(1, g.Rows.Count)
@@ -118,7 +106,6 @@ Public Class CatalogTests
         ed = Application.OpenForms.OfType(Of MyForm_Edit).Single
         Assert.Equal("ООО Ромашка", INIT.FindControl(ed.Controls, "Фирма").Text)
         ed.Close()
-        ForgetNoEntryAssembly()
         Assert.Empty(TestDb.Shown)
         ' Удалить: сначала вопрос, после "ОК" строки нет ни в таблице, ни в сетке.
         Dim asked As New List(Of String)
@@ -129,6 +116,64 @@ Public Class CatalogTests
         Assert.Equal(New String() {"Удаление"}, asked.ToArray)
         Assert.Empty(Work("SELECT * FROM [Фирмы] WHERE [idФирма]=5").Rows)
         Assert.DoesNotContain(g.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("idФирма").Value) = 5)
+    End Sub
+
+    ''' <summary>Карточка меню 1, как её открывает PageNavigator.Record_Edit через MyEvents.OpenFormByTag.</summary>
+    Private Shared Function OpenResult(ByVal frm As FormCatalog, ByVal row As Integer) As Form
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        g.CurrentCell = g.Rows(row).Cells("РезультатКонтакта")
+        Dim nav As PageNavigator = frm.PageDataGrid1.PageNavigator1
+        Assert.Equal("formРезультаты", nav.MyEditor.FormNameEdit)
+        Assert.Equal(row, nav.BindingSource1.Position)
+        nav.Record_SavePosition()
+        Dim card As New galdelix.formРезультаты
+        card.Tag = New Object() {nav, "edit"}
+        card.Show()
+        nav.Parameters.CurrentPosition.Clear()
+        Pump()
+        Return card
+    End Function
+
+    Private Shared Function Field(ByVal card As Form, ByVal name As String) As Control
+        Return INIT.FindControl(card.Controls, name)
+    End Function
+
+    Private Shared Sub Click(ByVal card As Form, ByVal button As String)
+        CType(card.Controls.Find(button, True)(0), Button).PerformClick()
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub J8_ResultCardOpensBoundSavesOnOkAndDropsOnCancel()
+        Dim frm As FormCatalog = OpenCatalog(1)
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        Dim card As Form = OpenResult(frm, 1)
+        ' Поля привязаны к записи 2: ключ - в своём поле, списки - из представлений Combobox_ALL_*.
+        Assert.Equal("2", Field(card, "idРезультатКонтакта").Text)
+        Assert.Equal("Запросили прайс", Field(card, "РезультатКонтакта").Text)
+        Dim person As ComboBox = Field(card, "idКонтЛицо")
+        Assert.Equal(3, person.Items.Count)
+        Assert.Equal(2, person.SelectedValue)
+        Assert.Equal("Петрова Анна", person.Text)
+        Assert.Equal("АО Василёк", Field(card, "idФирма").Text)
+        ' ОК сохраняет в таблицу и обновляет каталог.
+        Field(card, "РезультатКонтакта").Text = "Прайс выслан"
+        person.SelectedValue = 3
+        Click(card, "ButOK")
+        frm.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        Dim saved As DataRow = Work("SELECT * FROM [Результаты] WHERE [idРезультатКонтакта]=2").Rows(0)
+        Assert.Equal("Прайс выслан", saved("РезультатКонтакта"))
+        Assert.Equal(3, saved("idКонтЛицо"))
+        Assert.Equal("Прайс выслан", g.Rows(1).Cells("РезультатКонтакта").Value)
+        Assert.Equal(2, g.CurrentRow.Cells("idРезультатКонтакта").Value)
+        Assert.False(card.Visible)
+        ' Отмена ничего не пишет.
+        card = OpenResult(frm, 0)
+        Field(card, "РезультатКонтакта").Text = "не сохранять"
+        Click(card, "ButCancel")
+        Assert.Equal("Договорились о поставке", Work("SELECT * FROM [Результаты] WHERE [idРезультатКонтакта]=1").Rows(0)("РезультатКонтакта"))
+        Assert.Empty(TestDb.Shown)
     End Sub
 
 End Class
