@@ -176,4 +176,46 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    <Fact>
+    Public Sub J9_PagingWithPageSizeAndTrialCut()
+        ' Пробный период не задан (Reg.d не выставляется): из 60 звонков при Page_Size 20 видны первые 50.
+        Assert.Equal(Date.MinValue, Reg.d)
+        Dim frm As FormCatalog = OpenCatalog(3)
+        Dim pager As PageNavigatorPager = frm.PageDataGrid1.PageNavigator1.Controls.Find("PageNavigatorPager1", True)(0)
+        Assert.Equal(20, pager.Page_Size)
+        Assert.Equal(50, frm.PageDataGrid1.DataGridView1.Rows.Count)
+        Assert.Equal(3, pager.Page_Total)
+        ' Страница 2 - строки 21-40 (так её выбирает щелчок по номеру страницы).
+        pager.Page_CurrentIndex = 2
+        pager.Setting_DataSource()
+        Pump()
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        Assert.Equal(20, g.Rows.Count)
+        Assert.Equal(21, g.Rows(0).Cells("idЗвонок").Value)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J10_ColumnStylesExportAndRowLeaveSave()
+        Dim frm As FormCatalog = OpenCatalog(1)
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        ' Стили колонок из SET_Columns: дата, число, список по представлению, "*" прячет прочие.
+        Assert.Equal("d", g.Columns("ДатаКонтакта").DefaultCellStyle.Format)
+        Assert.Equal("Дата контакта", g.Columns("ДатаКонтакта").HeaderText)
+        Assert.Equal(DataGridViewContentAlignment.MiddleRight, g.Columns("idРезультатКонтакта").DefaultCellStyle.Alignment)
+        Assert.IsType(Of DataGridViewComboBoxColumn)(g.Columns("idФирма"))
+        Assert.Equal(3, CType(CType(g.Columns("idФирма"), DataGridViewComboBoxColumn).DataSource, DataTable).Rows.Count)
+        Assert.False(g.Columns("ОписаниеСледКонтакта").Visible)
+        ' Выгрузка в Excel (через заместитель Excel): строка заголовков и строки каталога.
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath, "galdelix_export_test.xls")
+        Using ex As New FormExportExcel
+            Assert.Equal("", ex.ExportToExcel(file, frm.PageDataGrid1.PageNavigator1.Parameters.DataSet.Tables(0), "Результаты"))
+        End Using
+        Dim lines As String() = IO.File.ReadAllLines(file)
+        Assert.Equal(4, lines.Length)
+        Assert.Contains("РезультатКонтакта", lines(0))
+        Assert.Contains("Запросили прайс", lines(2))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class
