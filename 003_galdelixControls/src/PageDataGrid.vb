@@ -113,6 +113,8 @@ Partial Public Class PageDataGrid
                 .CommandType = CommandType.Text
                 .IsReadOnly = IsReadOnly1
                 .MyMenu = Myquery
+                ' Набор прошлого запроса сброшен: LoadRecordSource выполняет новый SQL, а не привязывает старые строки.
+                .DataSet = Nothing
             End With
             With EditorParameters1
                 .MainTable = edt_MainTable

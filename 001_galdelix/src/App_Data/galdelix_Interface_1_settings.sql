@@ -20,3 +20,7 @@ SELECT 'Товары' AS [TableName];
 -- Справочник пользователя (FormEditorTables): пункт меню - Tag, он же имя листа книги Templates\Excel\Товары.xlsx.
 INSERT INTO [SET_Tables] ([IsOn], [TableName], [ConnectionID], [Type], [Parent], [Tag])
 VALUES (1, 'Товары', 1, 'TableUser', 'Товары', 'Товары');
+
+-- Сетки FormSetting (PageDataGrid.Setting по Tag): строка меню открывается в FormSettingMenu.
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [ProgramID], [Tag], [MainTable], [FieldID], [FormNameEdit])
+VALUES (21, 1, 0, 901, 'Настройки: меню', 0, 'Setting_Main_Menu', 'SET_Menu', 'MenuID', 'FormSettingMenu');
