@@ -19,6 +19,10 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub LoadALL_FillsListsSortsMenusAndExpandsConnections()
+        ' Строки областей (<имя>_*.sql) убраны: тест считает только свои.
+        For Each t As String In {"SET_Menu", "SET_Tables", "SET_Properties", "SET_Requirements", "SET_Reports", "SET_Users", "SET_UsersRoles", "SET_Words"}
+            Exec(0, "DELETE FROM [" & t & "]")
+        Next
         Exec(0, "INSERT INTO [SET_Menu] ([Pos],[MenuName],[Tag]) VALUES (20,'Второе','m2')" & vbCrLf & "GO" & vbCrLf &
                 "INSERT INTO [SET_Menu] ([Pos],[MenuName],[Tag]) VALUES (10,'Первое','m1')" & vbCrLf & "GO" & vbCrLf &
                 "INSERT INTO [SET_Tables] ([TableName]) VALUES ('T')" & vbCrLf & "GO" & vbCrLf &
@@ -50,9 +54,9 @@ Public Class DatabaseTests
         Assert.StartsWith("@@@", stored)
         Assert.Equal("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=.\App_Data\galdelix_Work.mdb", INIT.DeValue(stored))
 
-        Exec(0, "INSERT INTO [SET_ConnectionStrings] ([ConnectionID],[Caption],[ConnectionString]) VALUES (2,'Вторая','(@@@)Data Source=x.mdb')")
+        Exec(0, "INSERT INTO [SET_ConnectionStrings] ([ConnectionID],[Caption],[ConnectionString]) VALUES (9,'Вторая','(@@@)Data Source=x.mdb')")
         Save.ConnectionStrings()
-        stored = INIT.GetDataset("SELECT [ConnectionString] FROM [SET_ConnectionStrings] WHERE [ConnectionID]=2").Tables(0).Rows(0)(0)
+        stored = INIT.GetDataset("SELECT [ConnectionString] FROM [SET_ConnectionStrings] WHERE [ConnectionID]=9").Tables(0).Rows(0)(0)
         Assert.StartsWith("@@@", stored)
         Assert.Equal("Data Source=x.mdb", INIT.DeValue(stored))
         Assert.Empty(TestDb.Shown)
@@ -155,7 +159,8 @@ Public Class DatabaseTests
         Assert.Equal("WordKey", idx.Rows(0)("column_name"))
         Assert.True(idx.Rows(0)("PRIMARY_KEY"))
         Dim tables As DataTable = Schema.GetSchemaObjects(Work)
-        Assert.Equal(New String() {"Adm_LoginUsers", "MyData_BUFFER"}, tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME"))).ToArray)
+        Dim names As String() = tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME"))).ToArray
+        Assert.Contains("Adm_LoginUsers", names) : Assert.Contains("MyData_BUFFER", names)
         Assert.Empty(TestDb.Shown)
     End Sub
 
