@@ -131,8 +131,9 @@ Public Class FormEditorTables
         Dim T As Tables = UserTables.Find(Function(p) p.TableName = MyTable)
         If T IsNot Nothing Then ConnectionID1 = T.ConnectionID
         SelectSQL = String.Format(MySQL, MyTable)
-        ' Книга справочника для импорта: Templates\Excel\<таблица>.xls(x).
+        ' Книга справочника для импорта: Templates\Excel\<таблица>.xls(x); группа импорта видна, если книга есть.
         Fill.Files(FileNameExcel, ".\Templates\Excel", New String() {MyTable & ".xls*"})
+        GroupBoxExcel.Visible = FileNameExcel.Items.Count > 0
         PageDataGrid_UserTable.LoadRecordSource(ConnectionID1, SelectSQL, CommandType.Text, False)
     End Sub
 
@@ -174,7 +175,8 @@ Public Class FormEditorTables
                 ' An Integer used as a condition, so any nonzero count takes this branch.
                 If CountNewRow Then
                     MsgBox("Импортировано " & CountNewRow & " записей. Данные будут обновлены автоматически.", MsgBoxStyle.Information, "Обновление")
-                    PageDataGrid_UserTable.PageNavigator1.Record_Refresh()
+                    ' Сетка справочника загружена без ключа (MyEditor.FieldID пуст), позицию запомнить нельзя: только перечитать.
+                    PageDataGrid_UserTable.PageNavigator1.Refresh_RecordSource()
                 Else
                     MsgBox("Нет новых данных для импорта!", MsgBoxStyle.Information, "Обновление")
                 End If

@@ -132,7 +132,14 @@ Public Class formConnectSqlServer
         Dim instance As String = String.Empty
         Dim enumerator As System.Data.Sql.SqlDataSourceEnumerator = _
         System.Data.Sql.SqlDataSourceEnumerator.Instance
-        Dim table As DataTable = enumerator.GetDataSources()
+        Dim table As DataTable
+        ' Поток без обработки ошибки завершает процесс: под Mono GetDataSources не реализован (NotImplementedException),
+        ' тогда список серверов пуст и имя сервера вводится вручную.
+        Try
+            table = enumerator.GetDataSources()
+        Catch ex As NotImplementedException
+            Exit Sub
+        End Try
         For Each _row As DataRow In table.Rows
             instance = String.Empty
             ' A default instance has an empty InstanceName and is shown by host name only. A named

@@ -139,4 +139,139 @@ Public Class SettingsTests
         Assert.Contains("Администратор", TestDb.Shown)
     End Sub
 
+    <Fact>
+    Public Sub J16_FormConnectSqlServer_ChecksListsCreatesAndSavesAndTheLoginFillsTheEmptyDatabase()
+        Dim dir As String = FreshSqlFolder()
+        Using f As New formConnectSqlServer
+            f.Show()
+            Pump()
+            Find(Of ComboBox)(f, "SqlServerName").Text = "localhost\SQLEXPRESS"
+            Find(Of CheckBox)(f, "cbxIntegratedSecurity").Checked = True
+            Pump()
+            Assert.Equal("Проверка прошла успешно. Выберите базу данных.", Find(Of Label)(f, "LabelStatus").Text)
+            Assert.True(f.ExecuteNonQuery("CREATE DATABASE [Склад]", "master"))
+            Assert.True(File.Exists(Path.Combine(dir, "Склад.mdf")))
+            Assert.Equal(New Object() {"Склад"}, f.ExecuteQueryRows("SELECT name FROM sys.databases d WHERE d.database_id > 4").Values.Cast(Of Object).ToArray)
+            Assert.Equal(0, CInt(f.ExecuteQueryRows("SELECT Count(*) as Tables_Count from INFORMATION_SCHEMA.TABLES", "List", "Склад")(0)))
+            ' Соединение с пустой базой сохраняется тем же SaveConnection, что и по OK.
+            Find(Of ComboBox)(f, "SqlDatabase").Text = "Склад"
+            f.GetDbConnection("Склад").Dispose()
+            Assert.StartsWith("Provider=SQLOLEDB;Data Source=localhost\SQLEXPRESS;Initial Catalog=Склад", Find(Of TextBox)(f, "sqlConnectionString").Text)
+            Assert.True(CBool(GetType(formConnectSqlServer).GetMethod("SaveConnection", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)))
+        End Using
+        INIT.LoadALL()
+        Dim cn As ConnectionStrings = INIT.AllConnectionStrings.Find(Function(c) c.Caption = "localhost\SQLEXPRESS.Склад")
+        Assert.Equal("SQLOLEDB", cn.Provider)
+        ' Проверка входа создаёт таблицы пустой базы скриптом Templates\SQL\CreateDatabase.sql.
+        INIT.CurrentConnectionID = cn.ConnectionID
+        Using login As New MyForm_Login
+            Assert.Equal("", login.VerifyTables())
+        End Using
+        Dim users As DataTable = Rows(cn.ConnectionID, "SELECT [UserName], [Password] FROM [Adm_LoginUsers] ORDER BY [UserID]")
+        Assert.Equal("Администратор", users.Rows(0)(0))
+        Assert.Equal(CoreSecurity.getMD5Hash("Администратор==admin"), users.Rows(0)(1))
+        Assert.Equal(2, CInt(Rows(cn.ConnectionID, "SELECT Count(*) FROM INFORMATION_SCHEMA.TABLES").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub J17_SyncButton_BringsImportRowsIntoTheLoginDatabase()
+        Using m As New MyForm_Main
+            m.Show()
+            Pump()
+            Dim sync As Button = Find(Of Button)(m, "But_Sync")
+            Assert.True(sync.Visible)
+            sync.PerformClick()
+            Settle()
+        End Using
+        Dim t As DataTable = Rows(Work, "SELECT [ТоварID], [Наименование], [Цена] FROM [Товары] ORDER BY [ТоварID]")
+        Assert.Equal(New Integer() {1, 2, 4}, t.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray)
+        Assert.Equal(30D, t.Rows(1)(2))
+        Assert.Equal("Тетрадь", t.Rows(2)(1))
+        Assert.Equal(New String() {"Синхронизация"}, TestDb.Shown.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub J17_SyncRules_DeleteMissingRowsAndFilterByKey()
+        Dim s As New MyForm_Sync(Import, Work)
+        Dim t1 As New DataTable, t2 As New DataTable
+        For Each t As DataTable In {t1, t2}
+            t.Columns.Add("ID", GetType(Integer)) : t.Columns.Add("Code", GetType(String))
+        Next
+        t1.Rows.Add(1, "a") : t1.Rows.Add(2, "O'Brien")
+        t2.Rows.Add(1, "a") : t2.Rows.Add(3, "c")
+        t2.AcceptChanges()
+        Assert.Equal(1, s.DeleteRows(t1, t2, "ID", Nothing))
+        Assert.Equal(DataRowState.Deleted, t2.Rows(1).RowState)
+        Assert.Equal(DataRowState.Unchanged, t2.Rows(0).RowState)
+        Assert.Equal("[ID] = 2 AND [Code] = 'O''Brien'", s.GetFilter(t1.Rows(1), "ID,Code"))
+        s.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J17_SyncOkPath_TablesSyncTemplateUpdatesAndDeletesOnSqlServer()
+        FreshSqlFolder()
+        Dim master As String = "Provider=SQLOLEDB;Data Source=localhost;Integrated Security=SSPI;Initial Catalog="
+        Assert.Equal("", INIT.ExecuteNonQuery(0, "INSERT INTO [SET_ConnectionStrings] ([ConnectionID],[Caption],[ConnectionString],[Provider],[ProviderInvariantName]) VALUES (5,'m','" & master & "master','SQLOLEDB','System.Data.OleDB')" & vbCrLf & "GO" & vbCrLf &
+                                            "INSERT INTO [SET_ConnectionStrings] ([ConnectionID],[Caption],[ConnectionString],[Provider],[ProviderInvariantName]) VALUES (6,'a','" & master & "A','SQLOLEDB','System.Data.OleDB')" & vbCrLf & "GO" & vbCrLf &
+                                            "INSERT INTO [SET_ConnectionStrings] ([ConnectionID],[Caption],[ConnectionString],[Provider],[ProviderInvariantName]) VALUES (7,'b','" & master & "B','SQLOLEDB','System.Data.OleDB')"))
+        INIT.LoadALL()
+        Assert.Equal("", INIT.ExecuteNonQuery(5, "CREATE DATABASE [A]" & vbCrLf & "GO" & vbCrLf & "CREATE DATABASE [B]"))
+        For Each id As Integer In {6, 7}
+            Assert.Equal("", INIT.ExecuteNonQuery(id, "CREATE TABLE [Товары] ([ТоварID] INTEGER IDENTITY(1,1) PRIMARY KEY, [Наименование] NVARCHAR(255))" & vbCrLf & "GO" & vbCrLf &
+                                                "INSERT INTO [Товары] ([ТоварID], [Наименование]) VALUES (1, N'Карандаш')" & vbCrLf & "GO" & vbCrLf &
+                                                "INSERT INTO [Товары] ([ТоварID], [Наименование]) VALUES (" & If(id = 6, "2, N'Ручка'", "3, N'Ластик'") & ")"))
+        Next
+        Assert.Equal("", INIT.ExecuteNonQuery(6, "UPDATE [Товары] SET [Наименование] = N'Карандаш 2' WHERE [ТоварID] = 1"))
+        Using s As New MyForm_Sync(6, 7)
+            s.Show()
+            Pump()
+            Find(Of Button)(s, "OK").PerformClick()
+            Settle()
+        End Using
+        Dim t As DataTable = Rows(7, "SELECT [ТоварID], [Наименование] FROM [Товары] ORDER BY [ТоварID]")
+        ' Строка 1 обновлена, 3 удалена; новая строка 2 уходит в SqlBulkCopy (Mono SqlClient), который
+        ' строку с Provider= не принимает: строка не вставлена, ошибка показана.
+        Assert.Equal(New Integer() {1}, t.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray)
+        Assert.Equal("Карандаш 2", t.Rows(0)(1))
+        Assert.Contains("galdelixControls", TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J18_FormEditorTables_ImportsTheTablesWorkbook()
+        Using f As New FormEditorTables("Товары")
+            f.Show()
+            Pump()
+            Dim book As ComboBox = Find(Of ComboBox)(f, "FileNameExcel")
+            Assert.Equal("Товары.xlsx", book.Text)
+            Find(Of Button)(f, "ButImport").PerformClick()
+            Settle()
+        End Using
+        Dim t As DataTable = Rows(Work, "SELECT [Код], [Наименование], [Цена] FROM [Товары] ORDER BY [Код]")
+        Assert.Equal(New String() {"A-01", "A-02", "A-03", "A-05"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray)
+        Assert.Equal(27D, t.Rows(1)(2))
+        Assert.Equal("Линейка", t.Rows(3)(1))
+        Assert.Equal(New String() {"Обновление"}, TestDb.Shown.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub J18_ImportRules_RowsMatchByTheSettingSheetsKey()
+        Dim book As String = Path.Combine(TestDb.OutDir, "Templates", "Excel", "Товары.xlsx")
+        Dim imp As New ImportExcelSheet
+        Dim sheets As Hashtable = imp.LoadExcelSheets(book)
+        Assert.True(sheets.ContainsKey("Товары$") AndAlso sheets.ContainsKey("Setting$"))
+        Dim sheet As String = "Товары$"
+        Assert.Equal("Код='{Код}'", imp.Get_FilterBySheet(sheet))
+        Assert.Equal("Товары", sheet)
+        ' По ключу Код: A-03 обновлена (хотя стоит первой), A-09 добавлена, пустая строка пропущена.
+        Dim x As New DataTable("Товары$")
+        x.Columns.Add("Код") : x.Columns.Add("Наименование")
+        x.Rows.Add("A-09", "Скрепка") : x.Rows.Add("A-03", "Ластик мягкий") : x.Rows.Add(DBNull.Value, DBNull.Value)
+        Assert.Equal(2, imp.SyncData(Nothing, "SELECT * FROM [Товары]", x))
+        Dim t As DataTable = Rows(Work, "SELECT [Код], [Наименование], [Цена] FROM [Товары] ORDER BY [Код]")
+        Assert.Equal(New String() {"A-01", "A-02", "A-03", "A-09"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray)
+        Assert.Equal("Ластик мягкий", t.Rows(2)(1))
+        Assert.Equal(5D, t.Rows(2)(2))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class
