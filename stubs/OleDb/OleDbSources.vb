@@ -52,7 +52,7 @@ Namespace Global.System.Data.OleDb
             sql = Regex.Replace(sql, "(?<![\w\]'])N'", "'")
             sql = Regex.Replace(sql, "\[?dbo\]?\.(?=\[|\w)", "", RegexOptions.IgnoreCase)
             sql = Regex.Replace(sql, "\bsys\.databases\b", AddressOf Databases, RegexOptions.IgnoreCase)
-            sql = Regex.Replace(sql, "\bINFORMATION_SCHEMA\.(TABLES|TABLE_CONSTRAINTS|KEY_COLUMN_USAGE)\b", Function(x) Schema(x.Groups(1).Value.ToUpperInvariant), RegexOptions.IgnoreCase)
+            sql = Regex.Replace(sql, "\bINFORMATION_SCHEMA\.(TABLES|TABLE_CONSTRAINTS|KEY_COLUMN_USAGE)\b", Function(x) Schema(x.Groups(1).Value.ToUpperInvariant, cn.Inner), RegexOptions.IgnoreCase)
             Return sql
         End Function
 
@@ -69,17 +69,43 @@ Namespace Global.System.Data.OleDb
             Return "(" & String.Join(" UNION ALL ", rows) & ")"
         End Function
 
-        Private Shared Function Schema(ByVal view As String) As String
-            Const Tbl As String = "FROM sqlite_master m WHERE m.type='table' AND m.name NOT LIKE 'sqlite\_%' ESCAPE '\'"
+        ' Представления INFORMATION_SCHEMA - списком значений по таблицам базы (без табличных функций SQLite:
+        ' Mono.Data.Sqlite не находит их колонок, когда адаптер читает схему запроса).
+        Private Shared Function Schema(ByVal view As String, ByVal cn As SqliteConnection) As String
+            Dim rows As New List(Of String)
+            Dim tables As New List(Of String)
+            Using cmd As New SqliteCommand("SELECT name FROM sqlite_master WHERE type='table' AND name NOT LIKE 'sqlite\_%' ESCAPE '\' ORDER BY name", cn)
+                Using rd = cmd.ExecuteReader()
+                    While rd.Read()
+                        tables.Add(rd.GetString(0))
+                    End While
+                End Using
+            End Using
+            For Each t As String In tables
+                Dim q As String = "'" & t.Replace("'", "''") & "'"
+                Select Case view
+                    Case "TABLES" : rows.Add("SELECT 'dbo', " & q & ", 'BASE TABLE'")
+                    Case "TABLE_CONSTRAINTS" : rows.Add("SELECT 'dbo', " & q & ", 'PK_' || " & q & ", 'PRIMARY KEY'")
+                    Case Else
+                        Using cmd As New SqliteCommand("PRAGMA table_info(" & q & ")", cn)
+                            Using rd = cmd.ExecuteReader()
+                                While rd.Read()
+                                    Dim pk As Long = Convert.ToInt64(rd("pk"))
+                                    If pk > 0 Then rows.Add("SELECT 'dbo', " & q & ", '" & CStr(rd("name")).Replace("'", "''") & "', 'PK_' || " & q & ", " & pk)
+                                End While
+                            End Using
+                        End Using
+                End Select
+            Next
+            Dim names As String
             Select Case view
-                Case "TABLES"
-                    Return "(SELECT 'dbo' AS TABLE_SCHEMA, m.name AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE " & Tbl & ")"
-                Case "TABLE_CONSTRAINTS"
-                    Return "(SELECT 'dbo' AS TABLE_SCHEMA, m.name AS TABLE_NAME, 'PK_' || m.name AS CONSTRAINT_NAME, 'PRIMARY KEY' AS CONSTRAINT_TYPE " & Tbl & ")"
-                Case Else
-                    Return "(SELECT 'dbo' AS TABLE_SCHEMA, m.name AS TABLE_NAME, p.name AS COLUMN_NAME, 'PK_' || m.name AS CONSTRAINT_NAME, p.pk AS ORDINAL_POSITION " &
-                           "FROM sqlite_master m, pragma_table_info(m.name) p WHERE m.type='table' AND p.pk > 0 AND m.name NOT LIKE 'sqlite\_%' ESCAPE '\')"
+                Case "TABLES" : names = "TABLE_SCHEMA, TABLE_NAME, TABLE_TYPE"
+                Case "TABLE_CONSTRAINTS" : names = "TABLE_SCHEMA, TABLE_NAME, CONSTRAINT_NAME, CONSTRAINT_TYPE"
+                Case Else : names = "TABLE_SCHEMA, TABLE_NAME, COLUMN_NAME, CONSTRAINT_NAME, ORDINAL_POSITION"
             End Select
+            ' Первая (пустая) выборка даёт имена колонок.
+            rows.Insert(0, "SELECT " & String.Join(", ", names.Split(","c).Select(Function(n) "NULL AS " & n.Trim)) & " WHERE 0")
+            Return "(" & String.Join(" UNION ALL ", rows) & ")"
         End Function
     End Class
 
