@@ -19,10 +19,6 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub LoadALL_FillsListsSortsMenusAndExpandsConnections()
-        ' Строки областей (<имя>_*.sql) убраны: тест считает только свои.
-        For Each t As String In {"SET_Menu", "SET_Tables", "SET_Properties", "SET_Requirements", "SET_Reports", "SET_Users", "SET_UsersRoles", "SET_Words"}
-            Exec(0, "DELETE FROM [" & t & "]")
-        Next
         Exec(0, "INSERT INTO [SET_Menu] ([Pos],[MenuName],[Tag]) VALUES (20,'Второе','m2')" & vbCrLf & "GO" & vbCrLf &
                 "INSERT INTO [SET_Menu] ([Pos],[MenuName],[Tag]) VALUES (10,'Первое','m1')" & vbCrLf & "GO" & vbCrLf &
                 "INSERT INTO [SET_Tables] ([TableName]) VALUES ('T')" & vbCrLf & "GO" & vbCrLf &
@@ -35,11 +31,13 @@ Public Class DatabaseTests
         INIT.LoadALL()
         Assert.Equal("", INIT.ErrorText)
         Assert.Equal("galdelix", INIT.ProgramInfo(1).ProgramName)
-        Assert.Equal(New String() {"Первое", "Второе"}, INIT.AllMenu.Select(Function(m) m.MenuName).ToArray)
-        Assert.True(INIT.AllMenu(0).IsOn)
-        Assert.Single(INIT.AllTables) : Assert.Single(INIT.AllProperties) : Assert.Single(INIT.AllRequirements)
-        Assert.Single(INIT.AllReports) : Assert.Single(INIT.AllUsers) : Assert.Single(INIT.AllUsersRoles) : Assert.Single(INIT.AllWords)
-        Assert.Equal(1L, INIT.AllRequirements(0).Pos)
+        ' Поставляемые строки областей (App_Data/*_<область>.sql) остаются рядом с добавленными здесь.
+        Assert.Equal(New String() {"Первое", "Второе"}, INIT.AllMenu.Where(Function(m) m.Tag = "m1" Or m.Tag = "m2").Select(Function(m) m.MenuName).ToArray)
+        Assert.True(INIT.MenuTagInfo("m1").IsOn)
+        Assert.Single(INIT.AllTables, Function(t) t.TableName = "T") : Assert.Single(INIT.AllProperties, Function(p) p.PropertyName = "P")
+        Assert.Single(INIT.AllReports, Function(r) r.ReportName = "Отчёт") : Assert.Single(INIT.AllUsers, Function(u) u.Login = "u")
+        Assert.Single(INIT.AllUsersRoles, Function(r) r.ObjectName = "o") : Assert.Single(INIT.AllWords, Function(w) w.WordKey = "k")
+        Assert.Equal(1L, INIT.AllRequirements.Single(Function(r) r.Requirement = "R").Pos)
         Assert.Contains(INIT.AllViews, Function(v) v.Name = "SET_Columns_GroupID_Qry" AndAlso v.TableName = "SET_Columns")
         ' Строка соединения расшифрована, ".\App_Data\" заменён папкой программы.
         Assert.Equal("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & INIT.Folder_Application & "\App_Data\galdelix_Work.mdb",
@@ -78,6 +76,7 @@ Public Class DatabaseTests
         Assert.Equal("2", INIT.DMax("UserID", "Adm_LoginUsers", Work))
         Assert.Equal("1", INIT.DMin("UserID", "Adm_LoginUsers", Work))
         Assert.Equal(2, INIT.DCount("UserID", "Adm_LoginUsers", Work))
+        Exec(Work, "DELETE * FROM [MyData_BUFFER]")
         Assert.Equal("0", INIT.DMax("BufferID", "MyData_BUFFER", Work))
         Assert.Equal(1, INIT.GetDataset("SELECT TOP 1 * FROM [Adm_LoginUsers] ORDER BY [UserID] DESC", , Work).Tables(0).Rows.Count)
         Assert.Empty(TestDb.Shown)
@@ -85,9 +84,10 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub ExecuteNonQuery_RunsGoBatchesAndStopsAtFailingOne()
+        Dim n0 As Integer = INIT.DCount("BufferID", "MyData_BUFFER", Work)
         Exec(Work, "INSERT INTO [MyData_BUFFER] ([Buffer],[ControlName]) VALUES (""a"",'q')" & vbCrLf & "GO" & vbCrLf &
                    "INSERT INTO MyData_Buffer ( Buffer, ControlName ) SELECT 'b' AS Buffer, 'q' AS ControlName" & vbCrLf & "GO" & vbCrLf)
-        Assert.Equal(2, INIT.DCount("BufferID", "MyData_BUFFER", Work))
+        Assert.Equal(n0 + 2, INIT.DCount("BufferID", "MyData_BUFFER", Work))
 
         Dim err As String = INIT.ExecuteNonQuery(Work, "DELETE * FROM [MyData_BUFFER] WHERE [Buffer]='a'" & vbCrLf & "GO" & vbCrLf &
                                                        "INSERT INTO [НетТакой] ([x]) VALUES (1)" & vbCrLf & "GO" & vbCrLf &
@@ -95,13 +95,15 @@ Public Class DatabaseTests
         Assert.NotEqual("", err)
         Assert.Equal(err, INIT.ErrorText)
         Assert.Equal("b", INIT.Dlookup("Buffer", "MyData_BUFFER", "[ControlName]='q'"))
-        Assert.Equal(1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
+        Assert.Equal(n0 + 1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
         Assert.Empty(TestDb.Shown)
     End Sub
 
     <Fact>
     Public Sub MyAdapter_FillInsertUpdateDelete()
         Dim par As New AdapterParameters With {.SQL = "SELECT * FROM [MyData_BUFFER]", .ConnectionID = Work, .IsReadOnly = False}
+        Dim n0 As Integer = INIT.DCount("BufferID", "MyData_BUFFER", Work)
+        Dim id0 As Integer = CInt(INIT.DMax("BufferID", "MyData_BUFFER", Work))
         Dim a As New MyAdapter(par)
         Assert.Equal("", a.CurrentError)
         Assert.Equal("BufferID", a.CurrentPrimaryKey)
@@ -109,21 +111,21 @@ Public Class DatabaseTests
         a.Insert(New Hashtable From {{"Buffer", "первый"}, {"ControlName", "txt"}})
         a.Insert(New Hashtable From {{"Buffer", "второй"}, {"ControlName", "txt"}})
         Assert.Equal("", a.CurrentError)
-        Assert.Equal(2, a.CurrentPosition("BufferID"))
+        Assert.Equal(id0 + 2, a.CurrentPosition("BufferID"))
 
         Dim ds As New DataSet
-        Assert.Equal(2, a.Fill(ds))
-        ds.Tables(0).Rows(0)("Buffer") = "изменён"
+        Assert.Equal(n0 + 2, a.Fill(ds))
+        ds.Tables(0).Select("[BufferID]=" & (id0 + 1))(0)("Buffer") = "изменён"
         a.Update(ds)
         Assert.Equal("", a.CurrentError)
-        Assert.Equal("изменён", INIT.Dlookup("Buffer", "MyData_BUFFER", "[BufferID]=1"))
+        Assert.Equal("изменён", INIT.Dlookup("Buffer", "MyData_BUFFER", "[BufferID]=" & (id0 + 1)))
 
-        Assert.True(a.Delete(ds.Tables(0).Rows(1)))
+        Assert.True(a.Delete(ds.Tables(0).Select("[BufferID]=" & (id0 + 2))(0)))
         Assert.Equal("", a.CurrentError)
-        Assert.Equal(1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
+        Assert.Equal(n0 + 1, INIT.DCount("BufferID", "MyData_BUFFER", Work))
 
         ' Вставка по SQL меню: новый счётчик берётся через SELECT @@IDENTITY на том же соединении.
-        Assert.Equal(3, a.Insert("INSERT INTO [MyData_BUFFER] ([Buffer]) VALUES ('[@P1]')"))
+        Assert.Equal(id0 + 3, a.Insert("INSERT INTO [MyData_BUFFER] ([Buffer]) VALUES ('[@P1]')"))
         Assert.Empty(TestDb.Shown)
     End Sub
 
@@ -159,8 +161,7 @@ Public Class DatabaseTests
         Assert.Equal("WordKey", idx.Rows(0)("column_name"))
         Assert.True(idx.Rows(0)("PRIMARY_KEY"))
         Dim tables As DataTable = Schema.GetSchemaObjects(Work)
-        Dim names As String() = tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME"))).ToArray
-        Assert.Contains("Adm_LoginUsers", names) : Assert.Contains("MyData_BUFFER", names)
+        Assert.Subset(New HashSet(Of String)(tables.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TABLE_NAME")))), New HashSet(Of String) From {"Adm_LoginUsers", "MyData_BUFFER"})
         Assert.Empty(TestDb.Shown)
     End Sub
 

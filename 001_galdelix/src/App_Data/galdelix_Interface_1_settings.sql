@@ -9,9 +9,7 @@ VALUES (20, 1, 0, 900, 'Глобальные настройки', 0, 'Setting.pn
 INSERT INTO [SET_ConnectionStrings] ([ConnectionID], [ProgramID], [IsOn], [Caption], [ConnectionString], [ConnectionStringAccess], [Provider], [ProviderInvariantName], [DateCreated])
 VALUES (2, 1, 1, '[ИМПОРТ]', '(@@@)Provider=Microsoft.Jet.OLEDB.4.0;Data Source=.\App_Data\galdelix_Import.mdb', '-', 'Microsoft.Jet.OLEDB.4.0', 'System.Data.OleDb', '2024-01-01 00:00:00');
 
--- Кнопка синхронизации в главном окне.
-INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue])
-VALUES (0, 'MyForm_Main', 'But_Sync', 'But_Sync', 'True');
+-- Кнопку синхронизации в главном окне включает But_Sync области start.
 
 -- Таблицы для синхронизации: ИМПОРТ_<таблица> - таблица с тем же именем в базе импорта и в рабочей базе.
 CREATE VIEW [ИМПОРТ_Товары] AS
