@@ -10,13 +10,20 @@ Public Module Program
         Dim Splash As New MyForm_SplashScreen
         Splash.Show()
         Application.DoEvents()
-        ' Первое обращение к INIT загружает базу интерфейса из App_Data
-        INIT.FillArgs(args)
-        Splash.PrintStatusInfo(If(INIT.ErrorText = "", "OK", INIT.ErrorText))
+        LoadInterface(Splash, args)
         Application.DoEvents()
         MyEvents.OpenFormByTag("Login", Nothing)
         Splash.Close()
         Application.Run()
+    End Sub
+
+    ''' <summary>
+    ''' Первое обращение к INIT загружает базу интерфейса из App_Data; заставка показывает
+    ''' статус загрузки: OK или текст ошибки INIT.ErrorText.
+    ''' </summary>
+    Public Sub LoadInterface(ByVal Splash As MyForm_SplashScreen, ByVal args() As String)
+        INIT.FillArgs(args)
+        Splash.PrintStatusInfo(If(INIT.ErrorText = "", "OK", INIT.ErrorText))
     End Sub
 
 End Module

@@ -19,6 +19,18 @@ Partial Public Class MyPanelTable
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' Mono's TableLayoutPanel knows the cells only after its first layout and throws before it;
+    ''' then the cell given when the control was added is taken.
+    ''' </summary>
+    Shadows Function GetPositionFromControl(ByVal c As Control) As TableLayoutPanelCellPosition
+        Try
+            Return MyBase.GetPositionFromControl(c)
+        Catch ex As NullReferenceException
+            Return GetCellPosition(c)
+        End Try
+    End Function
+
     <Category("My properties")>
     <Browsable(True)>
     <Description("Поля для данной панели. Загружаются из базы данных по GroupID")>

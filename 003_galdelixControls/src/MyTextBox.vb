@@ -82,11 +82,10 @@ Public Class MyTextbox
             Dim MyPanelData As PageNavigator = INIT.FindControl(FindForm.Controls, "PageNavigator1")
             BindingSource1 = MyPanelData.BindingSource1
         End If
-        ' In an instance method a Static local is kept per control, so the binding is added only
-        ' on the first call for this textbox. Later calls do nothing, even with another
-        ' BindingSource.
+        ' In an instance method a Static local is kept per control, so the binding is added once;
+        ' it is added again only after the navigator has cleared the bindings for a new load.
         Static IsLoad As Boolean = False
-        If Not IsLoad Then
+        If Not IsLoad OrElse Me.DataBindings.Count = 0 Then
             Dim MyBinding As New Binding("Text", BindingSource1, My_Name, True)
             If My_Format <> "" Then
                 Try
@@ -422,6 +421,7 @@ ByVal e As System.EventArgs)
             e.Cancel = False
             Me.ForeColor = DefaultColor
         End If
+        MyBase.OnValidating(e) ' событие Validating: привязка данных пишет текст в источник
     End Sub
     Private Sub MyTextbox_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         If My_CaptionLabel IsNot Nothing Then

@@ -734,6 +734,11 @@ Public Class PageNavigator
             ' Validate and EndEdit run first so that pending edits in form controls reach the data
             ' row before the adapter sees it.
             Validate()
+            ' Mono's EndEdit does not write the controls' values into the row as .NET's does; while
+            ' they are written, the list events wait, or each write reloads the others from the row
+            BindingSource1.RaiseListChangedEvents = False
+            For Each Bnd As Binding In BindingSource1.CurrencyManager.Bindings : Bnd.WriteValue() : Next
+            BindingSource1.RaiseListChangedEvents = True
             BindingSource1.EndEdit()
             ' An error recorded while committing the edit discards every pending change in the
             ' whole dataset, not only the current row.

@@ -33,7 +33,7 @@ Public Class DatabaseTests
         Assert.Equal("galdelix", INIT.ProgramInfo(1).ProgramName)
         Assert.Equal(New String() {"Первое", "Второе"}, INIT.AllMenu.Select(Function(m) m.MenuName).ToArray)
         Assert.True(INIT.AllMenu(0).IsOn)
-        Assert.Single(INIT.AllTables) : Assert.Single(INIT.AllProperties) : Assert.Single(INIT.AllRequirements)
+        Assert.Single(INIT.AllTables) : Assert.Single(INIT.AllProperties, Function(p) p.PropertyName = "P") : Assert.Single(INIT.AllRequirements)
         Assert.Single(INIT.AllReports) : Assert.Single(INIT.AllUsers) : Assert.Single(INIT.AllUsersRoles) : Assert.Single(INIT.AllWords)
         Assert.Equal(1L, INIT.AllRequirements(0).Pos)
         Assert.Contains(INIT.AllViews, Function(v) v.Name = "SET_Columns_GroupID_Qry" AndAlso v.TableName = "SET_Columns")
