@@ -55,7 +55,7 @@ Public Class Reg
     ' Сведения об оборудовании собираются в отдельном потоке и возвращаются через Invoke
     Private Sub Reg_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim Info As New RegHardwareInfo(Me, AddressOf ShowHardware)
-        Dim Th As New Threading.Thread(AddressOf Info.getHardWareSignature) With {.IsBackground = True}
+        Dim Th As New Threading.Thread(Sub() Run(AddressOf Info.getHardWareSignature)) With {.IsBackground = True}
         Th.Start()
     End Sub
 
@@ -75,8 +75,17 @@ Public Class Reg
         ButRegister.Enabled = False
         Answer.Text = "Запрос ключа на сервере " & WebSite & "..."
         Dim Server As New RegContactServer(Info, Me)
-        Dim Th As New Threading.Thread(AddressOf Server.GetRegistrationKeyByPost) With {.IsBackground = True}
+        Dim Th As New Threading.Thread(Sub() Run(AddressOf Server.GetRegistrationKeyByPost)) With {.IsBackground = True}
         Th.Start()
+    End Sub
+
+    ' Окно могут закрыть раньше ответа: тогда Invoke в закрытое окно не выполняется
+    Private Sub Run(ByVal Work As Action)
+        Try
+            Work()
+        Catch ex As InvalidOperationException
+        Catch ex As ObjectDisposedException
+        End Try
     End Sub
 
     ' Ответ сервера: ключ не сохраняется, окно показывает сообщение и статус

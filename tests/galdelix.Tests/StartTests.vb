@@ -15,7 +15,7 @@ Public Class StartTests
         Return CType(frm.Controls.Find(name, True)(0), T)
     End Function
 
-    Private Shared Sub Pump(ByVal done As Func(Of Boolean))
+    Friend Shared Sub Pump(ByVal done As Func(Of Boolean))
         Dim stopAt As Date = Now.AddSeconds(20)
         Do Until done() OrElse Now > stopAt
             Application.DoEvents()
