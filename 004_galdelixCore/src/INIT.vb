@@ -662,9 +662,8 @@ Public Class INIT
 
     ''' <summary>
     ''' Searches only the interface database, through InterfaceOleDbConnection, which
-    ''' LoadInterface creates closed. It must already be open; otherwise GetOleDbSchemaTable
-    ''' throws and the result is False. strTypeObject is the OLE DB table type, such as TABLE or
-    ''' VIEW.
+    ''' LoadInterface creates closed; it is opened for the lookup and closed again.
+    ''' strTypeObject is the OLE DB table type, such as TABLE or VIEW.
     ''' </summary>
     Public Shared Function IsExists(
         ByVal NameObject As String,
@@ -672,8 +671,11 @@ Public Class INIT
     ) As Boolean
         Try
             Dim dbConnection As OleDbConnection = INIT.InterfaceOleDbConnection
+            Dim WasClosed As Boolean = dbConnection.State = ConnectionState.Closed
+            If WasClosed Then dbConnection.Open()
             Dim rsSchema As DataTable = dbConnection.GetOleDbSchemaTable(OleDbSchemaGuid.Tables,
                                                                          New Object() {Nothing, Nothing, NameObject, strTypeObject})
+            If WasClosed Then dbConnection.Close()
             For i As Integer = 0 To rsSchema.Rows.Count - 1
                 ' Column 2 of the Tables schema is TABLE_NAME. The comparison ignores case.
                 If StrComp(rsSchema.Rows(i).ItemArray(2).ToString(), NameObject, CompareMethod.Text) = 0 Then _

@@ -1,0 +1,91 @@
+Imports System.IO
+Imports galdelix.Core
+
+''' <summary>
+''' Публичные вызовы Core, которых нет в файлах программы (J25), на поставляемых базах.
+''' </summary>
+Public Class CoreCallsTests
+
+    Private Const Work As Integer = 1
+
+    Public Sub New()
+        TestDb.Fresh()
+    End Sub
+
+    <Fact>
+    Public Sub RunCommand_WithoutDoCmdGivesFalse()
+        Assert.False(Run.Command("Нет", New Object() {}))
+    End Sub
+
+    <Fact>
+    Public Sub RunMsAccess_WithoutAccessReturnsTheError()
+        Dim result As String = Run.MsAccess()
+        Assert.NotEqual("", result)
+        StartTests.Pump(Function() TestDb.Shown.Count > 0)
+        Assert.Equal({"Admin"}, TestDb.Shown.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub RunFileSQL_RunsTheFileOnTheObjectAndItsKey()
+        Dim file1 As String = Path.Combine(TestDb.OutDir, "RunFileSQL.sql")
+        File.WriteAllText(file1, "UPDATE [_NAME_OBJECT_] SET [Notes]='_NAME_INDEX_' WHERE [UserName]='Пользователь'")
+        Assert.Equal("", Run.RunFileSQL(Work, file1, "Adm_LoginUsers"))
+        Assert.Equal("UserID", INIT.Dlookup("SELECT [Notes] FROM [Adm_LoginUsers] WHERE [UserName]='Пользователь'", Work).Rows(0)(0))
+        Assert.StartsWith("Файл не существует:", Run.RunFileSQL(Work, file1 & ".нет", "Adm_LoginUsers"))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub LogDebug_WritesTheLogOnlyInDebugMode()
+        Dim file1 As String = Path.Combine(My.Application.Info.DirectoryPath, "Архив", "Log.txt")
+        Try
+            Log.IsDebug = False
+            Log.Debug("не пишется", 0)
+            Assert.False(File.Exists(file1) AndAlso File.ReadAllText(file1).Contains("не пишется"))
+            Log.IsDebug = True
+            Log.Debug("первая", 0)
+            Log.Debug("вторая")
+            Dim lines As String() = File.ReadAllLines(file1)
+            Assert.Equal(2, lines.Length)
+            Assert.EndsWith(".первая", lines(0)) : Assert.EndsWith(".вторая", lines(1))
+        Finally
+            Log.IsDebug = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub INITIsExists_FindsTablesAndViewsOfTheInterfaceDatabase()
+        Assert.True(INIT.IsExists("SET_Menu"))
+        Assert.True(INIT.IsExists("set_menu"))
+        Assert.True(INIT.IsExists("SET_Columns_GroupID_Qry", "VIEW"))
+        Assert.False(INIT.IsExists("SET_Columns_GroupID_Qry"))
+        Assert.False(INIT.IsExists("Нет_такой"))
+    End Sub
+
+    <Fact>
+    Public Sub INITExecuteNonQueryParams_RunsASavedQuery()
+        Dim ParameterType As Type = GetType(INIT).Assembly.GetType("System.Data.OleDb.OleDbParameter")
+        Dim NoParameters As Object = Array.CreateInstance(ParameterType, 0)
+        Assert.Equal("", INIT.ExecuteNonQueryParams(0, "SET_Columns_GroupID_Qry", NoParameters))
+        Assert.Empty(TestDb.Shown)
+        Assert.NotEqual("", INIT.ExecuteNonQueryParams(0, "Нет_такого_запроса", NoParameters))
+    End Sub
+
+    <Fact>
+    Public Sub Schema_ColumnsIndexesObjectsAndTypes()
+        Dim cols As List(Of Schema.MyColumn) = Schema.GetColumns("Adm_LoginUsers", INIT.GetDbConnection(Work))
+        Assert.Contains(cols, Function(c) c.COLUMN_NAME = "UserID" AndAlso c.PRIMARY_KEY)
+        Assert.Contains(cols, Function(c) c.COLUMN_NAME = "IsOn" AndAlso c.DATA_TYPE Is GetType(Boolean))
+        Assert.Same(GetType(Date), Schema.Type(7))
+        Assert.Same(GetType(String), Schema.Type(999))
+
+        Assert.Contains(Schema.GetObjectsBySchema("Tables").Rows.Cast(Of DataRow), Function(r) CStr(r("TABLE_NAME")) = "SET_Menu")
+        Assert.Contains(Schema.GetIndexes(Work, "Adm_LoginUsers").Rows.Cast(Of DataRow), Function(r) CStr(r("COLUMN_NAME")) = "UserID")
+        Assert.Contains(Schema.GetSchemaObjects(Work).Rows.Cast(Of DataRow), Function(r) CStr(r("TABLE_NAME")) = "Adm_LoginUsers")
+        Dim t As DataTable = Schema.GetShema("SELECT * FROM [Adm_LoginUsers]", CommandType.Text, Work)
+        Assert.Equal(2, t.Rows.Count)
+        Assert.Equal("UserID", t.PrimaryKey.Single.ColumnName)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+End Class
