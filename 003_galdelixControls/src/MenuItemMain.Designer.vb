@@ -142,7 +142,7 @@ Partial Class MenuItemMain
         '
         'GroupBox1
         '
-        Me.GroupBox1.AutoSize = True
+        Me.GroupBox1.AutoSize = False
         Me.GroupBox1.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.GroupBox1.BackgroundImage = My.Resources.Resources.background
         Me.GroupBox1.Controls.Add(Me.PanelTemplate)

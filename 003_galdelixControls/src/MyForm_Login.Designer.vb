@@ -286,6 +286,7 @@ Partial Class MyForm_Login
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 17.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoSize = True
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.BackgroundImage = My.Resources.Resources.background2
         Me.ClientSize = New System.Drawing.Size(663, 249)

@@ -417,7 +417,7 @@ Partial Class MyForm_Main
         Me.MenuStrip1.Size = New System.Drawing.Size(1041, 30)
         Me.MenuStrip1.TabIndex = 7
         Me.MenuStrip1.Text = "MenuStrip1"
-        Me.MenuStrip1.Visible = False
+        Me.MenuStrip1.Visible = True
         '
         'АдминистрированиеToolStripMenuItem
         '

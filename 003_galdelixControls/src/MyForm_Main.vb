@@ -328,7 +328,8 @@ Public Class MyForm_Main
         ' ProgId fills the {0} placeholder of the purchase page address.
         Dim ProgId As Integer = CType(GetPropertyByName("ProgId", 0, "MyForm_Main", 0), Integer)
         Dim Template As String = "http://www.zalrovel.example/Rus/Market/Db/Default.aspx?go=product&pid={0}&t2=prices"
-        System.Diagnostics.Process.Start(String.Format(Template, ProgId))
+        ' Mono's Process.Start no longer hands a URL to the desktop: xdg-open opens it
+        System.Diagnostics.Process.Start("xdg-open", String.Format(Template, ProgId))
     End Sub
 
     Private Sub But_CreateDB_Click(sender As Object, e As EventArgs) Handles But_CreateDB.Click
@@ -336,7 +337,7 @@ Public Class MyForm_Main
     End Sub
 
     Private Sub ButLogo_Click(sender As Object, e As EventArgs) Handles ButLogo.Click
-        System.Diagnostics.Process.Start("http://www.zalrovel.example")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.zalrovel.example")
     End Sub
 
     Private Sub MyForm_Main_Shown(sender As Object, e As EventArgs) Handles Me.Shown
