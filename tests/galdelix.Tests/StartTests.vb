@@ -68,6 +68,9 @@ Public Class StartTests
             Pump(Function() Ctl(Of PictureBox)(frm, "Photo").Image IsNot Nothing)
             Assert.NotNull(Ctl(Of PictureBox)(frm, "Photo").Image)
             Ctl(Of MyTextbox)(frm, "UserName").Text = "Тестовый"
+            Ctl(Of MyTextbox)(frm, "PhotoFile").Text = ".\images\Logo_400.png"
+            Pump(Function() Ctl(Of PictureBox)(frm, "Photo").Image.Width = 400)
+            Assert.Equal(400, Ctl(Of PictureBox)(frm, "Photo").Image.Width)
             Ctl(Of MyTextbox)(frm, "Password1").Text = "пароль"
             Dim p2 As MyTextbox = Ctl(Of MyTextbox)(frm, "Password2")
             p2.Text = "пароль"
