@@ -438,12 +438,12 @@ Public Class PageNavigator
     ''' </summary>
     Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
         If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
-            ' Sizing waits until the rows are there (Mono sizes each generated column as it is added, before its cells exist).
-            Dim SizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
+            ' Автоширина колонок на время привязки выключена: Mono меряет ячейки ещё не созданной колонки (ArgumentOutOfRange).
+            Dim sizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
             DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = BindingSource1
-            DataGridView1.AutoSizeColumnsMode = SizeMode
+            DataGridView1.AutoSizeColumnsMode = sizeMode
             For Each col As DataGridViewColumn In DataGridView1.Columns
                 Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
                 If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType
@@ -755,8 +755,11 @@ Public Class PageNavigator
             ' Validate and EndEdit run first so that pending edits in form controls reach the data
             ' row before the adapter sees it.
             Validate()
-            ' EndEdit под Mono не забирает значения из привязанных полей (в .NET - забирает): пишем их сами.
-            For Each b1 As Binding In BindingSource1.CurrencyManager.Bindings : b1.WriteValue() : Next
+            ' Mono's EndEdit does not write the controls' values into the row as .NET's does; while
+            ' they are written, the list events wait, or each write reloads the others from the row
+            BindingSource1.RaiseListChangedEvents = False
+            For Each Bnd As Binding In BindingSource1.CurrencyManager.Bindings : Bnd.WriteValue() : Next
+            BindingSource1.RaiseListChangedEvents = True
             BindingSource1.EndEdit()
             ' An error recorded while committing the edit discards every pending change in the
             ' whole dataset, not only the current row.

@@ -92,7 +92,8 @@ Public Class FormsTests
             Dim page As PageTables = frm.Controls.Find("PageTables", True).OfType(Of PageTables).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
             Dim list As ComboBox = page.Controls.Find("ComboBoxList", True).OfType(Of ComboBox).Single
-            Assert.Equal({"Банки", "Документы"}, list.Items.Cast(Of String).ToArray)
+            ' Рядом могут стоять справочники других областей (settings: Товары).
+            Assert.Equal({"Банки", "Документы"}, list.Items.Cast(Of String).Where(Function(n) n = "Банки" Or n = "Документы").ToArray)
             Assert.Equal(3, Data(page).Count)
             list.SelectedIndex = 1
             Assert.Equal(2, Data(page).Count)
