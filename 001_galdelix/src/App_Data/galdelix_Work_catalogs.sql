@@ -13,7 +13,7 @@ CREATE TABLE [Фирмы] (
 CREATE TABLE [КонтЛица] (
     [idКонтЛицо] INTEGER PRIMARY KEY AUTOINCREMENT,
     [ФИО] TEXT,
-    [idФирма] INTEGER NOT NULL DEFAULT 0
+    [idФирма] INTEGER
 );
 
 CREATE TABLE [ВидыКонтакта] (
@@ -43,13 +43,13 @@ CREATE TABLE [Результаты] (
     [ДатаКонтакта] DATETIME,
     [ДатаСледКонтакта] DATETIME,
     [ОписаниеСледКонтакта] MEMO,
-    [idФирма] INTEGER NOT NULL DEFAULT 0,
-    [idКонтЛицо] INTEGER NOT NULL DEFAULT 0,
-    [idВидКонтакта] INTEGER NOT NULL DEFAULT 0,
-    [idСпособКонтакта] INTEGER NOT NULL DEFAULT 0,
-    [idСпособСледКонтакта] INTEGER NOT NULL DEFAULT 0,
-    [idМенеджер] INTEGER NOT NULL DEFAULT 0,
-    [idРезультатСтатус] INTEGER NOT NULL DEFAULT 0,
+    [idФирма] INTEGER,
+    [idКонтЛицо] INTEGER,
+    [idВидКонтакта] INTEGER,
+    [idСпособКонтакта] INTEGER,
+    [idСпособСледКонтакта] INTEGER,
+    [idМенеджер] INTEGER,
+    [idРезультатСтатус] INTEGER,
     [Категория] TEXT
 );
 
@@ -58,7 +58,7 @@ CREATE TABLE [Звонки] (
     [idЗвонок] INTEGER PRIMARY KEY AUTOINCREMENT,
     [Телефон] TEXT,
     [ДатаЗвонка] DATETIME,
-    [Минут] INTEGER NOT NULL DEFAULT 0
+    [Минут] INTEGER
 );
 
 INSERT INTO [Фирмы] ([Фирма], [Город], [Телефон], [Категория], [ДатаСоздания]) VALUES ('ООО Ромашка', 'Москва', '+7 495 100-00-01', 'Клиенты\Опт', '2024-01-10 00:00:00');
