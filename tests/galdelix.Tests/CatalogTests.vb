@@ -42,6 +42,10 @@ Public Class CatalogTests
         Dim frm As FormCatalog = OpenCatalog(1)
         Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
         Assert.Equal(1, INIT.CurrentMenu.MenuID)
+        ' Верхняя панель: кнопки SET_Properties frmCatalog/TopButton (меню правится - есть и New, Delete).
+        For Each b As String In {"New", "Copy", "Delete", "Edit", "Refresh", "Excel", "Admin"}
+            Assert.NotEmpty(frm.MenuItemTop.Controls.Find(b, True))
+        Next
         Assert.Equal(3, g.Rows.Count)
         Assert.Equal("Договорились о поставке", g.Rows(0).Cells("РезультатКонтакта").Value)
         Assert.Empty(TestDb.Shown)
@@ -59,6 +63,14 @@ Public Class CatalogTests
         frm.SetFilter("")
         Pump()
         Assert.Equal(3, g.Rows.Count)
+        ' Дерево слева: колонки IsTreeView, "Категория" с путями через "\"; отметка узла даёт его фильтр.
+        Dim tree As TreeView = frm.MenuItemCatalog1.Controls.Find("TreeViewSetting", True)(0)
+        Dim root As TreeNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Категория")
+        Dim russia As TreeNode = root.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Россия")
+        Assert.Equal(2, russia.Nodes.Count)
+        frm.SetFilter(russia.Tag(0))
+        Pump()
+        Assert.Equal(2, g.Rows.Count)
         Assert.Empty(TestDb.Shown)
     End Sub
 
@@ -109,10 +121,15 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
         ' Удалить: сначала вопрос, после "ОК" строки нет ни в таблице, ни в сетке.
         Dim asked As New List(Of String)
-        Using t As System.Windows.Forms.Timer = Confirm(asked)
-            MyEvents.TopButtonClick(frm, "delete")
-            Pump()
-        End Using
+        TestDb.Answering = True
+        Try
+            Using t As System.Windows.Forms.Timer = Confirm(asked)
+                MyEvents.TopButtonClick(frm, "delete")
+                Pump()
+            End Using
+        Finally
+            TestDb.Answering = False
+        End Try
         Assert.Equal(New String() {"Удаление"}, asked.ToArray)
         Assert.Empty(Work("SELECT * FROM [Фирмы] WHERE [idФирма]=5").Rows)
         Assert.DoesNotContain(g.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("idФирма").Value) = 5)

@@ -53,7 +53,11 @@ Public Module TestDb
         _closer = New Timer(AddressOf CloseBoxes, Nothing, 300, 300)
     End Sub
 
+    ''' <summary>Пока True, окна сообщений закрывает не TestDb, а сам тест (отвечает на вопрос).</summary>
+    Public Answering As Boolean
+
     Private Sub CloseBoxes(ByVal state As Object)
+        If Answering Then Return
         Try
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
                 If f.GetType.Name.Contains("MessageBox") Then
