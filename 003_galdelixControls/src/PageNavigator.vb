@@ -140,6 +140,14 @@ Public Class PageNavigator
                 If DataGridView1 Is Nothing Then PageNavigatorPager1.Pager_Exists = False
 
                 PageNavigatorPager1.Setting(par.DataSet.Tables(0), BindingSource1, MyDataGridViewFilter)
+                ' Mono's DataGridView makes no columns for a new list in the bound BindingSource: the grid is bound
+                ' again, without column auto-size while Mono makes the columns (it fails there).
+                If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+                    Dim SizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
+                    DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
+                    DataGridView1.DataSource = Nothing : DataGridView1.DataSource = BindingSource1
+                    DataGridView1.AutoSizeColumnsMode = SizeMode
+                End If
 
                 LoadDataBindings()
 

@@ -5,21 +5,33 @@ Imports galdelix.Controls
 ''' Формы записи (J11-J13) на поставляемых данных: меню 10-16 (galdelix_Interface_1_forms.sql, galdelix_Work_forms.sql).
 ''' </summary>
 Public Class FormsTests
+    Implements IDisposable
 
-    ' Навигатор каталога меню на записи RowIndex, как его передает PageNavigator.Record_Edit.
-    Private Function Catalog(ByVal MenuID As Integer, ByVal RowIndex As Integer) As PageNavigator
-        Dim Menu As Menus = INIT.MenuInfo(MenuID)
-        INIT.CurrentMenu = Menu
-        Dim pn As New PageNavigator
-        pn.LoadRecordSource(Menu.ConnectionID, Menu.SQL_Catalog, CommandType.Text, INIT.GetMenuReadOnly(MenuID), False)
-        pn.WaitLoading()
-        pn.BindingSource1.Position = RowIndex
-        Return pn
-    End Function
+    ' Загрузка сетки (AsyncDataset) возвращается в поток окон, как в программе.
+    Public Sub New()
+        TestDb.Fresh()
+        If Not TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        End If
+    End Sub
 
-    ' Форма редактирования, открытая по имени, как PageNavigator.Record_Edit открывает FormNameEdit.
+    Private Shared Sub Pump(Optional ByVal ms As Integer = 300)
+        Dim t As Date = Now.AddMilliseconds(ms)
+        Do While Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Close()
+        Next
+    End Sub
+
+    ' Форма редактирования записи каталога: PageNavigator.Record_Edit открывает FormNameEdit меню по имени.
     Private Function OpenEdit(ByVal pn As PageNavigator) As MyForm_Edit
-        MyEvents.OpenFormByTag(INIT.CurrentMenu.FormNameEdit, pn, "edit")
+        pn.Record_Edit()
         Dim frm As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
         Nav(frm).WaitLoading()
         Application.DoEvents()
@@ -40,7 +52,6 @@ Public Class FormsTests
 
     <Fact>
     Public Sub J13_GetUserControl_ChoosesPageByMenuTag()
-        TestDb.Fresh()
         Dim frm As New MyForm_Edit
         Assert.IsType(Of PageBank)(frm.GetUserControl("PageBank"))
         Assert.IsType(Of PageAnalyse)(frm.GetUserControl("pageanalyse"))
@@ -52,8 +63,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub J13_MyFormEdit_HostsPageBank_WithAccountsOfRecord()
-        TestDb.Fresh()
-        Dim frm As MyForm_Edit = OpenEdit(Catalog(11, 0))
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(11, 0).PageNavigator1)
         Try
             Dim page As PageBank = frm.Controls.Find("PageBank", True).OfType(Of PageBank).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
@@ -67,9 +77,8 @@ Public Class FormsTests
 
     <Fact>
     Public Sub J13_MyFormEdit_HostsPageAnalyse_PageDocuments_PageTables()
-        TestDb.Fresh()
         ' Анализ: проводки записи 1 меню 12
-        Dim frm As MyForm_Edit = OpenEdit(Catalog(12, 0))
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(12, 0).PageNavigator1)
         Try
             Dim page As PageAnalyse = frm.Controls.Find("PageAnalyse", True).OfType(Of PageAnalyse).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
@@ -78,7 +87,7 @@ Public Class FormsTests
             frm.Close()
         End Try
         ' Документы: сетка по настройке Каталог_Вкладка_Документы
-        frm = OpenEdit(Catalog(13, 1))
+        frm = OpenEdit(CatalogGrid(13, 1).PageNavigator1)
         Try
             Dim page As PageDocuments = frm.Controls.Find("PageDocuments", True).OfType(Of PageDocuments).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
@@ -87,7 +96,7 @@ Public Class FormsTests
             frm.Close()
         End Try
         ' Таблицы: список SET_Tables рабочей базы, первая таблица в сетке
-        frm = OpenEdit(Catalog(14, 0))
+        frm = OpenEdit(CatalogGrid(14, 0).PageNavigator1)
         Try
             Dim page As PageTables = frm.Controls.Find("PageTables", True).OfType(Of PageTables).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
@@ -99,6 +108,49 @@ Public Class FormsTests
         Finally
             frm.Close()
         End Try
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    ' Каталог меню в окне, как его строит MyEvents.MenuOpen_Click: сетка по настройке меню, запись RowIndex.
+    Private Function CatalogGrid(ByVal MenuID As Integer, ByVal RowIndex As Integer) As PageDataGrid
+        Dim Menu As Menus = INIT.MenuInfo(MenuID)
+        INIT.CurrentMenu = Menu
+        Dim host As New Form With {.Width = 800, .Height = 500}
+        Dim g As New PageDataGrid With {.Dock = DockStyle.Fill}
+        host.Controls.Add(g)
+        host.Show()
+        g.Setting(Menu.Tag, Menu.SQL_Catalog, Menu.ConnectionID, True, INIT.GetMenuReadOnly(MenuID))
+        g.PageNavigator1.WaitLoading()
+        Pump()
+        Pick(g, RowIndex)
+        Return g
+    End Function
+
+    ' Пользователь выбирает строку сетки каталога.
+    Private Sub Pick(ByVal g As PageDataGrid, ByVal RowIndex As Integer)
+        g.DataGridView1.CurrentCell = g.DataGridView1.Rows(RowIndex).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub J11_EditForm_ComboFromView_DateAndEmptyDate()
+        ' Контрагент 1: банк 2 (Сбербанк) из списка Combobox_ALL_idБанк, дата договора 15.03.2024
+        Dim g As PageDataGrid = CatalogGrid(10, 0)
+        Dim frm As MyForm_Edit = OpenEdit(g.PageNavigator1)
+        Dim bank As ComboBox = frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single
+        Assert.Equal({"Альфа-Банк", "ВТБ", "Сбербанк"}, bank.Items.Cast(Of Object).Select(Function(x) bank.GetItemText(x)).ToArray)
+        Assert.Equal(2, CInt(bank.SelectedValue))
+        Assert.Equal("Сбербанк", bank.Text)
+        Dim d As MyDateTimePicker = frm.Controls.Find("ДатаДоговора", True).OfType(Of MyDateTimePicker).Single
+        Assert.Equal(#3/15/2024#, d.Value)
+        frm.Close()
+        ' Контрагент 2: дата договора пустая
+        Pick(g, 1)
+        frm = OpenEdit(g.PageNavigator1)
+        d = frm.Controls.Find("ДатаДоговора", True).OfType(Of MyDateTimePicker).Single
+        Assert.Equal(DBNull.Value, d.Value)
+        Assert.Equal(" ", d.Text)
+        Assert.Equal(1, CInt(frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single.SelectedValue))
         Assert.Empty(TestDb.Shown)
     End Sub
 

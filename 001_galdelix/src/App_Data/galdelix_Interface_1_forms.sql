@@ -17,9 +17,6 @@ INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [Me
 VALUES (16, 0, 1, 91, 'Документы', 'Документы (вкладка Документы)', 1, '', 'Каталог_Вкладка_Документы', 0, 'Документы', 'idДокумент', '-', 'SELECT * FROM [Документы]', 'SELECT * FROM [Документы]');
 
 -- Колонки сеток (PageDataGrid.Setting по GroupID = Tag меню).
-INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 1, 'Название', 'Название', 200, 0);
-INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 2, 'Email', 'Email', 150, 0);
-INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 3, 'ДатаДоговора', 'Дата договора', 100, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 1, 'Документ', 'Документ', 250, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 2, 'Дата', 'Дата', 100, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 3, 'Примечание', 'Примечание', 250, 0);
