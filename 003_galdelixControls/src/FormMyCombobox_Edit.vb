@@ -42,6 +42,8 @@ Public Class FormMyCombobox_Edit
 
             'отображаем вторую кнопку
             Me.PageNavigator1.SetDefaultButtons(False, True, True, True, False, False, False, True, True)
+            ' OK saves and fills the calling list again.
+            Me.PageNavigator1.SetButtonEvent("butOK", AddressOf But_OKClick)
             Me.PageNavigator1.MyEditor.FieldID = Me.PageNavigator1.Parameters.MyAdapter.GetRowKey()
             Me.PageNavigator1.MyEditor.MainTable = Me.PageNavigator1.Parameters.MyAdapter.CurrentMainTable
 
@@ -54,7 +56,8 @@ Public Class FormMyCombobox_Edit
 
             'Предварительная загрузке поиска
             Dim S As String
-            S = Me.Cbox.My_Filter
+            ' A plain ComboBox (MyForm.GetContextMenu) has no filter control.
+            If Me.Cbox IsNot Nothing Then S = Me.Cbox.My_Filter
             If S <> "" Then
                 Dim Frm As Form = Me.Cbox.FindForm
                 Me.FilterControl = INIT.FindControl(Frm.Controls, S)

@@ -101,9 +101,10 @@ Public Class FormsTests
             Dim page As PageTables = frm.Controls.Find("PageTables", True).OfType(Of PageTables).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
             Dim list As ComboBox = page.Controls.Find("ComboBoxList", True).OfType(Of ComboBox).Single
-            Assert.Equal({"Банки", "Документы"}, list.Items.Cast(Of String).ToArray)
+            Assert.Subset(New HashSet(Of String)(list.Items.Cast(Of String)), New HashSet(Of String) From {"Банки", "Документы"})
+            list.SelectedItem = "Банки"
             Assert.Equal(3, Data(page).Count)
-            list.SelectedIndex = 1
+            list.SelectedItem = "Документы"
             Assert.Equal(2, Data(page).Count)
         Finally
             frm.Close()
@@ -151,6 +152,24 @@ Public Class FormsTests
         Assert.Equal(DBNull.Value, d.Value)
         Assert.Equal(" ", d.Text)
         Assert.Equal(1, CInt(frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single.SelectedValue))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J11_ComboEditor_SavesAndFillsListAgain()
+        ' "Изменить" в меню списка idБанк (MyForm.GetContextMenu) открывает FormMyCombobox_Edit по имени
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(10, 0).PageNavigator1)
+        Dim bank As ComboBox = frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single
+        bank.ContextMenuStrip.Items("ИзменитьToolStripMenuItem").PerformClick()
+        Dim ed As FormMyCombobox_Edit = Application.OpenForms.OfType(Of FormMyCombobox_Edit).Single
+        Dim rows = Data(ed)
+        Assert.Equal({"Альфа-Банк", "ВТБ", "Сбербанк"}, rows.Select(Function(r) r("Название банка") & "").ToArray)
+        rows(1)("Название банка") = "Банк ВТБ"
+        ed.Controls.Find("butOK", True).OfType(Of Button).Single.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(Application.OpenForms.OfType(Of FormMyCombobox_Edit))
+        Assert.Equal("Банк ВТБ", INIT.Dlookup("Название банка", "Банки", "[idБанк]=3"))
+        Assert.Contains("Банк ВТБ", bank.Items.Cast(Of Object).Select(Function(x) bank.GetItemText(x)))
         Assert.Empty(TestDb.Shown)
     End Sub
 

@@ -30,14 +30,17 @@ INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName
 
 -- Представления, которые ищут формы (INIT.AllViews - представления этой базы); запрос выполняется в рабочей базе.
 CREATE VIEW [Combobox_ALL_idБанк] AS
-SELECT [idБанк], [Название банка] FROM [Банки] ORDER BY [Название банка];
+SELECT [idБанк], [Название банка]
+FROM [Банки]
+ORDER BY [Название банка];
 
 CREATE VIEW [AutoComplete_Название] AS
-SELECT DISTINCT [Название] FROM [Контрагенты];
+SELECT DISTINCT [Название]
+FROM [Контрагенты];
 
--- Справочники рабочей базы для PageTables (меню 14).
-INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Банки', '', 1, 'SELECT * FROM [Банки]', 'Справочник', '', 'Банки', '');
-INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Документы', '', 1, 'SELECT * FROM [Документы]', 'Справочник', '', 'Документы', '');
+-- Справочники рабочей базы: PageTables (меню 14) и FormEditorTables (Type TableUser, Tag - надпись пункта).
+INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Банки', '', 1, 'SELECT * FROM [Банки]', 'TableUser', 'Справочники', 'Банки', 'Банки');
+INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Документы', '', 1, 'SELECT * FROM [Документы]', 'TableUser', 'Справочники', 'Документы', 'Документы');
 
 -- Колонки вкладок Анализ (Каталог_Анализ) и Свойства (ВСЕ_Свойства).
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 1, 'Nдок', '№', 50, 0);

@@ -73,10 +73,13 @@ CREATE TABLE [SUPPORT_Files] (
 
 -- Списки и автозаполнение полей контрагента (MyComboBox, MyTextbox).
 CREATE VIEW [Combobox_ALL_idБанк] AS
-SELECT [idБанк], [Название банка] FROM [Банки] ORDER BY [Название банка];
+SELECT [idБанк], [Название банка]
+FROM [Банки]
+ORDER BY [Название банка];
 
 CREATE VIEW [AutoComplete_Название] AS
-SELECT DISTINCT [Название] FROM [Контрагенты];
+SELECT DISTINCT [Название]
+FROM [Контрагенты];
 
 INSERT INTO [Банки] ([idБанк], [Название банка], [БИК]) VALUES (1, 'Альфа-Банк', '044525593');
 INSERT INTO [Банки] ([idБанк], [Название банка], [БИК]) VALUES (2, 'Сбербанк', '044525225');
