@@ -342,7 +342,7 @@ ByVal e As System.EventArgs)
         DefaultColor = ForeColor
         With Regs
             .Clear()
-            .Add(FormatType.Money, "^([0-9-\.\,]{0,16}|([0-9]{0,16})$")
+            .Add(FormatType.Money, "^([0-9-\.\,]{0,16}|([0-9]{0,16}))$")
             .Add(FormatType.Int, "^[0-9\-]{0,16}$")
             .Add(FormatType.Unsigned, "^[0-9]{0,16}$")
             .Add(FormatType.Email, "^([a-z0-9_\.-]+)@([a-z0-9_\.-]+)\.([a-z\.]{2,6})$")

@@ -173,4 +173,76 @@ Public Class FormsTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    ' Поле на форме: правила MyTextbox действуют, когда у поля есть родитель.
+    Private Function Box(ByVal Name As String, ByVal Format As MyTextbox.FormatType) As MyTextbox
+        Dim f As New Form
+        Dim tb As New MyTextbox With {.Name = Name, .My_FormatType = Format}
+        f.Controls.Add(tb)
+        Return tb
+    End Function
+
+    Private Function Valid(ByVal tb As MyTextbox, ByVal Text As String) As Boolean
+        tb.Text = Text
+        Return tb.Valid
+    End Function
+
+    <Fact>
+    Public Sub J11_MyTextbox_FormatRules()
+        Dim Int As MyTextbox = Box("Кол", MyTextbox.FormatType.Int)
+        Assert.True(Valid(Int, "-20")) : Assert.True(Valid(Int, "1 250")) : Assert.False(Valid(Int, "12a"))
+        Dim Uns As MyTextbox = Box("Кол2", MyTextbox.FormatType.Unsigned)
+        Assert.True(Valid(Uns, "125")) : Assert.False(Valid(Uns, "-1"))
+        Dim Money As MyTextbox = Box("Сумма", MyTextbox.FormatType.Money)
+        Assert.True(Valid(Money, "125,23")) : Assert.True(Valid(Money, "1 500.50")) : Assert.False(Valid(Money, "abc"))
+        Assert.Equal("#,0.00", Money.My_Format)
+        Dim Mail As MyTextbox = Box("Email", MyTextbox.FormatType.Email)
+        Assert.True(Valid(Mail, "user@test.ru")) : Assert.False(Valid(Mail, "user@")) : Assert.Equal(Drawing.Color.DarkBlue, Mail.ForeColor)
+        Dim Plain As MyTextbox = Box("Название", MyTextbox.FormatType.NoSet)
+        Assert.True(Valid(Plain, "что угодно"))
+    End Sub
+
+    <Fact>
+    Public Sub J11_MyTextbox_AutoCompleteFromView()
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim tb As MyTextbox = Box("Название", MyTextbox.FormatType.NoSet)
+        Assert.True(tb.SetAutoComplete())
+        Assert.Equal(AutoCompleteSource.CustomSource, tb.AutoCompleteSource)
+        Assert.Equal({"ИП Иванов", "ООО Ромашка"}, tb.AutoCompleteCustomSource.Cast(Of String).OrderBy(Function(x) x).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub J11_MyTextbox_LookupPicker_FillsFields()
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim tb As MyTextbox = Box("Название банка", MyTextbox.FormatType.NoSet)
+        Dim f As Form = tb.FindForm
+        Dim id As New TextBox With {.Name = "idБанк"}
+        f.Controls.Add(id)
+        f.Show()
+        tb.My_Fields = {"idБанк", "Название банка"}
+        tb.My_SQL = "SELECT 0 AS Выбрать, 0 AS Кол_во, [idБанк], [Название банка] FROM [Банки]"
+        ' Пользователь отмечает Сбербанк в окне выбора и нажимает OK
+        Dim listed As String = ""
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim sel As FormMyCombobox_Select = Application.OpenForms.OfType(Of FormMyCombobox_Select).FirstOrDefault
+                               If sel Is Nothing Then Exit Sub
+                               t.Stop()
+                               Dim goods As Control = sel.Controls.Find("PageDataGrid1_Goods", True).Single
+                               Try
+                                   Dim rows = Data(goods)
+                                   listed = String.Join(",", rows.Select(Function(r) r("Название банка") & ""))
+                                   rows.First(Function(r) r("Название банка") = "Сбербанк")("Кол_во") = 1
+                               Finally
+                                   sel.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Single(Function(n) Not goods.Contains(n)).ButOK.PerformClick()
+                               End Try
+                           End Sub
+        t.Start()
+        tb.ContextMenuStrip.Items("EditMenuItem").PerformClick()
+        t.Stop()
+        Assert.Equal("Альфа-Банк,Сбербанк,ВТБ", listed)
+        Assert.Equal("Сбербанк", tb.Text)
+        Assert.Equal("2", id.Text)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class
