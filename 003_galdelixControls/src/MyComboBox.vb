@@ -166,10 +166,6 @@ Public Class MyComboBox : Inherits ComboBox
             BindingSource1 = PageNavigator1.BindingSource1
         End If
 
-        ' The bound column must carry the same name as My_Name, which falls back to the control's
-        ' Name.
-        Me.DataBindings.Add("SelectedValue", BindingSource1, Me.My_Name)
-
         If My_SQL = "" Then
             ' The asterisk is replaced by the binding name, so "Combobox_ALL_*" for a control
             ' named City looks up view "Combobox_ALL_City".
@@ -185,6 +181,10 @@ Public Class MyComboBox : Inherits ComboBox
             My_DataTable = Me.DataSource
             Me.ContextMenuStrip = GetContextMenu()
         End If
+
+        ' The bound column must carry the same name as My_Name, which falls back to the control's
+        ' Name. It is bound after the list is filled, so filling it does not move the value.
+        Me.DataBindings.Add("SelectedValue", BindingSource1, Me.My_Name)
 
         Loaded = True
     End Sub

@@ -245,4 +245,46 @@ Public Class FormsTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    ' Форма записи контрагента RowIndex: навигатор PageNavigator1 и список MyComboBox idБанк типа TypeCombobox.
+    Private Function ComboForm(ByVal TypeCombobox As MyComboBox.EnumTypeCombobox, ByVal RowIndex As Integer) As MyComboBox
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim f As New Form With {.Width = 600, .Height = 400}
+        Dim pn As New PageNavigator With {.Name = "PageNavigator1", .Dock = DockStyle.Bottom}
+        Dim cb As New MyComboBox With {.Name = "idБанк", .My_TypeCombobox = TypeCombobox}
+        f.Controls.Add(cb) : f.Controls.Add(pn)
+        f.Show()
+        pn.LoadRecordSource(1, "SELECT * FROM [Контрагенты]", CommandType.Text, False, False)
+        pn.WaitLoading()
+        Pump()
+        pn.BindingSource1.Position = RowIndex
+        Application.DoEvents()
+        Return cb
+    End Function
+
+    <Fact>
+    Public Sub J11_MyComboBox_ListFromView_AndReferenceEditor()
+        Dim cb As MyComboBox = ComboForm(MyComboBox.EnumTypeCombobox.Редактор_справочник, 0)
+        Assert.Equal("Combobox_ALL_idБанк", cb.My_View.Name)
+        Assert.Equal({"Альфа-Банк", "ВТБ", "Сбербанк"}, cb.Items.Cast(Of Object).Select(Function(x) cb.GetItemText(x)).ToArray)
+        Assert.Equal(2, CInt(cb.SelectedValue))
+        ' "Справочник" открывает FormEditorTables на таблице представления списка
+        Dim shown As String = ""
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim ed As FormEditorTables = Application.OpenForms.OfType(Of FormEditorTables).FirstOrDefault
+                               If ed Is Nothing Then Exit Sub
+                               t.Stop()
+                               Try
+                                   shown = String.Join(",", Data(ed).Select(Function(r) r("Название банка") & ""))
+                               Finally
+                                   ed.Close()
+                               End Try
+                           End Sub
+        t.Start()
+        cb.ContextMenuStrip.Items("EditMenuItem").PerformClick()
+        t.Stop()
+        Assert.Equal("Альфа-Банк,Сбербанк,ВТБ", shown)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class
