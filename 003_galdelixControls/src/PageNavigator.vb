@@ -140,14 +140,6 @@ Public Class PageNavigator
                 If DataGridView1 Is Nothing Then PageNavigatorPager1.Pager_Exists = False
 
                 PageNavigatorPager1.Setting(par.DataSet.Tables(0), BindingSource1, MyDataGridViewFilter)
-                ' Mono's DataGridView makes no columns for a new list in the bound BindingSource: the grid is bound
-                ' again, without column auto-size while Mono makes the columns (it fails there).
-                If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
-                    Dim SizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
-                    DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
-                    DataGridView1.DataSource = Nothing : DataGridView1.DataSource = BindingSource1
-                    DataGridView1.AutoSizeColumnsMode = SizeMode
-                End If
 
                 LoadDataBindings()
 
@@ -442,12 +434,16 @@ Public Class PageNavigator
     ''' The grid is bound again when the binding source gets a new list (a load, a filter, a
     ''' page): otherwise Mono's DataGridView leaves its columns unmapped to the new list's fields,
     ''' and every cell shows empty. Mono also leaves a bound column's ValueType unset, so it gets
-    ''' its field's type here, as the .NET grid gives it.
+    ''' its field's type here, as the .NET grid gives it. Column auto-size is off while Mono makes
+    ''' the columns (it fails there on rows that already exist).
     ''' </summary>
     Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
         If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+            Dim SizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = BindingSource1
+            DataGridView1.AutoSizeColumnsMode = SizeMode
             For Each col As DataGridViewColumn In DataGridView1.Columns
                 Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
                 If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType
