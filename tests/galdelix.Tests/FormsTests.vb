@@ -287,4 +287,50 @@ Public Class FormsTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    ' Форма записи контрагента 1 на FormDefault (как формы программы): ключ idКонтрагент, вкладки groupTabs,
+    ' вкладка "Счета" с сеткой. Открыта навигатором каталога с позицией записи.
+    Private Function EditFormDefault() As FormDefault
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim Parent As New PageNavigator
+        Parent.Parameters.CurrentPosition.Add("idКонтрагент", 1)
+        Dim f As New FormDefault With {.Name = "formКонтрагенты", .Width = 900, .Height = 600, .Tag = New Object() {Parent, "edit"}}
+        Dim tabs As New TabControl With {.Name = "groupTabs", .Dock = DockStyle.Fill}
+        tabs.TabPages.Add("Главная", "Главная")
+        tabs.TabPages.Add("Счета", "Счета")
+        tabs.TabPages("Счета").Controls.Add(New PageDataGrid With {.Name = "PageDataGrid1", .Dock = DockStyle.Fill})
+        ' Навигатор записи - первый PageNavigator1 формы (INIT.FindControl ищет в порядке элементов)
+        f.Controls.Add(New PageNavigator With {.Name = "PageNavigator1", .Dock = DockStyle.Bottom})
+        f.Controls.Add(New TextBox With {.Name = "idКонтрагент", .Dock = DockStyle.Top})
+        f.Controls.Add(tabs)
+        f.Show()
+        Pump()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J12_EditFormTabs_PropertiesArchiveAndChildGrid()
+        Dim f As FormDefault = EditFormDefault()
+        Dim tabs As TabControl = f.Controls.Find("groupTabs", True).OfType(Of TabControl).Single
+        Assert.Equal("1", f.Controls.Find("idКонтрагент", False).Single.Text)
+        Assert.Equal({"Главная", "Счета", "Свойства", "Архив"}, tabs.TabPages.Cast(Of TabPage).Select(Function(t) t.Name).ToArray)
+        ' Свойства записи 1 меню 10
+        tabs.SelectedTab = tabs.TabPages("Свойства")
+        Pump()
+        Dim props As PageProperties = tabs.TabPages("Свойства").Controls.OfType(Of PageProperties).Single
+        Assert.Equal({"ИНН=7701234567", "КПП=770101001"}, Data(props).Select(Function(r) r("Свойство") & "=" & r("Значение")).ToArray)
+        ' Архив: разделы - пункты меню, файлы раздела текущего меню
+        tabs.SelectedTab = tabs.TabPages("Архив")
+        Pump()
+        Dim arc As PageArchive = tabs.TabPages("Архив").Controls.OfType(Of PageArchive).Single
+        Dim files As PageArcFiles = arc.Controls.Find("PageArcFiles1", True).OfType(Of PageArcFiles).Single
+        Assert.Equal({"Договор с ООО Ромашка", "Реквизиты"}, Data(files).Select(Function(r) r("Notes") & "").ToArray)
+        ' Дочерняя сетка вкладки из Каталог_Счета_SELECT по ключу записи
+        tabs.SelectedTab = tabs.TabPages("Счета")
+        Pump()
+        Assert.Equal("Счета", tabs.TabPages("Счета").Text)
+        Dim g As PageDataGrid = tabs.TabPages("Счета").Controls.OfType(Of PageDataGrid).Single
+        Assert.Equal({"40702810900000000001", "40702810500000000002"}, Data(g).Select(Function(r) r("Счет") & "").ToArray)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class

@@ -51,3 +51,7 @@ INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 6, 'Описание', 'Описание', 250, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 1, 'Свойство', 'Свойство', 200, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 2, 'Значение', 'Значение', 300, 0);
+
+-- Вкладка "Счета" формы записи контрагента (FormDefault: вкладка Счета -> меню Каталог_Счета, сетка из Каталог_Счета_SELECT).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (17, 0, 1, 92, 'Счета', 'Счета контрагента (вкладка)', 1, '', 'Каталог_Счета', 0, 'Каталог_Вкладка_Банки', 'idСчет', '-', 'SELECT * FROM [Каталог_Вкладка_Банки]', '');

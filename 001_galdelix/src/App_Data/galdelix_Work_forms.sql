@@ -110,3 +110,8 @@ INSERT INTO [Документы] ([Документ], [Дата], [Примеч�
 
 INSERT INTO [SUPPORT_Files] ([FileName], [Notes], [GroupID]) VALUES ('\\Архив\Контрагенты\Договор.docx', 'Договор с ООО Ромашка', 'Контрагенты');
 INSERT INTO [SUPPORT_Files] ([FileName], [Notes], [GroupID]) VALUES ('\\Архив\Контрагенты\Реквизиты.txt', 'Реквизиты', 'Контрагенты');
+
+-- Сетка вкладки "Счета" формы контрагента (FormDefault: <тег вкладки>_SELECT по ключу формы).
+CREATE VIEW [Каталог_Счета_SELECT] AS
+SELECT [idСчет], [idФирма] AS [idКонтрагент], [Название банка], [Счет], [Комментарий]
+FROM [Каталог_Вкладка_Банки];
