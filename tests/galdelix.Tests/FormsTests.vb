@@ -333,4 +333,19 @@ Public Class FormsTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    <Fact>
+    Public Sub J13_MyFormEdit_HostsMyPanelTable_WithDatabaseFields()
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(18, 0).PageNavigator1)
+        FormEvents.formDefault_Load(frm, EventArgs.Empty)
+        Pump()
+        Dim panel As MyPanelTable = frm.Controls.Find("Название", True).Single.Parent
+        Assert.Equal({"Название", "idБанк", "Email", "Сумма"}, panel.My_DatabaseFields.Items.Cast(Of MyDatabaseFields.FieldDatabase).Select(Function(x) x.ColumnName).ToArray)
+        Assert.Equal("ООО Ромашка", frm.Controls.Find("Название", True).Single.Text)
+        Dim bank As MyComboBox = frm.Controls.Find("idБанк", True).OfType(Of MyComboBox).Single
+        Assert.Equal(2, CInt(bank.SelectedValue))
+        Assert.Equal("Сбербанк", bank.Text)
+        Assert.Contains(panel.Controls.OfType(Of Label), Function(l) l.Text = "Банк:")
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class

@@ -55,3 +55,14 @@ INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width
 -- Вкладка "Счета" формы записи контрагента (FormDefault: вкладка Счета -> меню Каталог_Счета, сетка из Каталог_Счета_SELECT).
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
 VALUES (17, 0, 1, 92, 'Счета', 'Счета контрагента (вкладка)', 1, '', 'Каталог_Счета', 0, 'Каталог_Вкладка_Банки', 'idСчет', '-', 'SELECT * FROM [Каталог_Вкладка_Банки]', '');
+
+-- 18: карточка контрагента на панели полей (MyForm_Edit размещает MyPanelTable; поля - группа SET_Columns из свойства GroupID).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (18, 1, 1, 15, 'Карточки контрагентов', 'Карточка контрагента на панели полей (MyPanelTable)', 1, 'menu_card.png', 'MyPanelTable', 0, 'Контрагенты', 'idКонтрагент', 'MyForm_Edit', 'SELECT * FROM [Контрагенты]', '');
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (18, 'frmCatalog', '', 'ReadOnly', 'False', 0);
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (18, 'MyForm_Edit', 'MyPanelTable', 'GroupID', 'Карточка_Контрагенты', 0);
+-- Поля карточки: ColumnStyle 1 текст, 4 деньги, 6 список (Combobox_ALL_<поле>), 11 дата.
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 1, 'Название', 'Название:', 1, 300);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 2, 'idБанк', 'Банк:', 6, 300);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 3, 'Email', 'Email:', 1, 300);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 4, 'Сумма', 'Сумма:', 4, 150);
