@@ -61,7 +61,7 @@ Public Class MyForm_LoginUsers
     'Отображаем фотографию пользователя
     Private Sub Photo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PhotoFile.TextChanged, Notes.TextChanged
         'Загрузка изображения
-        Dim ImageFile As String = Replace(PhotoFile.Text, ".\", My.Application.Info.DirectoryPath & "\")
+        Dim ImageFile As String = Replace(Replace(PhotoFile.Text, ".\", My.Application.Info.DirectoryPath & "\"), "\", "/") ' GDI+ под Mono не берёт путь с "\"
         Dim AsyncImage1 As New AsyncImage(AddressOf Download_ReturnResult, ImageFile, "")
     End Sub
     Public Function Download_ReturnResult(ByVal par As AsyncImage.AsyncParameters) As String

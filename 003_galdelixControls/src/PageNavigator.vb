@@ -434,16 +434,16 @@ Public Class PageNavigator
     ''' The grid is bound again when the binding source gets a new list (a load, a filter, a
     ''' page): otherwise Mono's DataGridView leaves its columns unmapped to the new list's fields,
     ''' and every cell shows empty. Mono also leaves a bound column's ValueType unset, so it gets
-    ''' its field's type here, as the .NET grid gives it. Column auto-size is off while Mono makes
-    ''' the columns (it fails there on rows that already exist).
+    ''' its field's type here, as the .NET grid gives it.
     ''' </summary>
     Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
         If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
-            Dim SizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
+            ' Автоширина колонок на время привязки выключена: Mono меряет ячейки ещё не созданной колонки (ArgumentOutOfRange).
+            Dim sizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
             DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = BindingSource1
-            DataGridView1.AutoSizeColumnsMode = SizeMode
+            DataGridView1.AutoSizeColumnsMode = sizeMode
             For Each col As DataGridViewColumn In DataGridView1.Columns
                 Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
                 If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType
@@ -755,8 +755,11 @@ Public Class PageNavigator
             ' Validate and EndEdit run first so that pending edits in form controls reach the data
             ' row before the adapter sees it.
             Validate()
-            ' EndEdit под Mono не забирает значения из привязанных полей (в .NET - забирает): пишем их сами.
-            For Each b1 As Binding In BindingSource1.CurrencyManager.Bindings : b1.WriteValue() : Next
+            ' Mono's EndEdit does not write the controls' values into the row as .NET's does; while
+            ' they are written, the list events wait, or each write reloads the others from the row
+            BindingSource1.RaiseListChangedEvents = False
+            For Each Bnd As Binding In BindingSource1.CurrencyManager.Bindings : Bnd.WriteValue() : Next
+            BindingSource1.RaiseListChangedEvents = True
             BindingSource1.EndEdit()
             ' An error recorded while committing the edit discards every pending change in the
             ' whole dataset, not only the current row.
