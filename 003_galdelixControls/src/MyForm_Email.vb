@@ -126,8 +126,10 @@ Public Class MyForm_Email
             If PageDataGrid1 IsNot Nothing Then
                 With PageDataGrid1
                     ' Автоширина колонок из дизайнера выключена, как в PageDataGrid.Setting: под Mono привязка
-                    ' списка к сетке с DisplayedCells падает на строке для новой записи.
+                    ' списка к сетке с DisplayedCells падает на строке для новой записи. Сетка отвязывается
+                    ' до новой загрузки: под Mono смена списка под привязанной сеткой падает ("list position").
                     .DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
+                    .DataGridView1.DataSource = Nothing
                     .LoadRecordSource(EmailALL, False)
                     .DataGridView1.Columns("IsOn").HeaderText = "Включить"
                     .DataGridView1.Columns("Email").HeaderText = "Адрес почты"
