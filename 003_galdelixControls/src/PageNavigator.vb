@@ -431,6 +431,23 @@ Public Class PageNavigator
     End Sub
 
     ''' <summary>
+    ''' The grid is bound again when the binding source gets a new list (a load, a filter, a
+    ''' page): otherwise Mono's DataGridView leaves its columns unmapped to the new list's fields,
+    ''' and every cell shows empty. Mono also leaves a bound column's ValueType unset, so it gets
+    ''' its field's type here, as the .NET grid gives it.
+    ''' </summary>
+    Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
+        If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+            DataGridView1.DataSource = Nothing
+            DataGridView1.DataSource = BindingSource1
+            For Each col As DataGridViewColumn In DataGridView1.Columns
+                Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
+                If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Changes are saved automatically only when all of these hold: the navigator is in a
     ''' PageDataGrid whose active control is a MyEditorTable, the editor is not of Form type, no
     ''' adapter error is pending, and the current menu's EditorDataGrid property is true.
@@ -1038,8 +1055,9 @@ Public Class PageNavigator
                     End If
                 End Try
                 ' The new record is found through the copy adapter's CurrentPosition, filtered
-                ' into the catalog and then opened in the edit form.
+                ' into the catalog and, once the catalog has reloaded, opened in the edit form.
                 Record_RefreshByFilter(CopyAdapter.CurrentPosition)
+                WaitLoading()
                 Record_Edit()
             Case "butdelete"
                 If DataGridView1.CurrentRow Is Nothing Then
@@ -1099,6 +1117,7 @@ Public Class PageNavigator
                     End If
                 End Try
                 Record_RefreshByFilter(AddAdapter.CurrentPosition)
+                WaitLoading()
                 Record_Edit()
         End Select
 
