@@ -116,7 +116,9 @@ Partial Public Class MyPanelTable
     ''' </summary>
     Sub AddLabel(c As Control)
         Try
-            Dim pos As TableLayoutPanelCellPosition = GetPositionFromControl(c)
+            ' Ячейка, заданная при добавлении; GetPositionFromControl под Mono до раскладки панели падает.
+            Dim pos As TableLayoutPanelCellPosition = GetCellPosition(c)
+            If pos.Column < 0 AndAlso IsHandleCreated Then pos = GetPositionFromControl(c)
             If pos.Column >= 1 And pos.Row >= 0 Then
                 Dim ctr As Object = GetControlFromPosition(pos.Column - 1, pos.Row)
 

@@ -438,8 +438,13 @@ Public Class PageNavigator
     ''' </summary>
     Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
         If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+            ' Автоширина на время привязки выключена: под Mono колонки, добавляемые при привязке,
+            ' меряются по строке для новой записи, у которой ещё нет ячеек, и привязка падает.
+            Dim SizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = BindingSource1
+            DataGridView1.AutoSizeColumnsMode = SizeMode
             For Each col As DataGridViewColumn In DataGridView1.Columns
                 Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
                 If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType

@@ -75,6 +75,7 @@ Public Class SupportMessagesTests
             Assert.True(IsDBNull(closed.Value) OrElse closed.Value Is Nothing)
             Assert.True(pn.Record_Save(True), String.Join("; ", TestDb.Shown))
             Assert.True(IsDBNull(Value("SELECT [DateClosed] FROM [SUPPORT_Tickets] WHERE [SupportID]=1")))
+            Assert.Empty(TestDb.Shown)
         End Using
     End Sub
 

@@ -14,9 +14,6 @@ VALUES (43, 1, 1, 43, 'Сообщения SMS', 'Отправленные SMS', 
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_SUPPORT_Message', 1, 'DateCreated', 'Дата', 140, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_SUPPORT_Message', 2, 'Message', 'Сообщение', 400, 0);
 
--- Кнопка Support главного окна
-INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (0, 'MyForm_Main', 'But_Support', 'But_Support', 'True');
-
 -- Почта: SMTP-приёмник stubs/Servers (StubServers.exe smtp 2525 DIR); пароль шифруется при сохранении (Save.Properties).
 INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (0, 'PageEmailSMS', 'Email_Is_SMTP', 'Email_Is_SMTP', 'True');
 INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (0, 'PageEmailSMS', 'Email_ExchangeServer', 'Email_ExchangeServer', '');

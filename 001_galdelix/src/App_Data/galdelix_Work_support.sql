@@ -1,4 +1,5 @@
 -- Техподдержка (MyForm_Support, PageTalks), сообщения Email (MyForm_Email) и SMS (MyForm_SMS).
+-- SUPPORT_Files (файлы архива, PageArcFiles) - в galdelix_Work_forms.sql.
 
 CREATE TABLE [SUPPORT_Projects] (
     [ProjectID] INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -34,14 +35,6 @@ CREATE TABLE [SUPPORT_Tickets_Message] (
     [SupportID] INTEGER DEFAULT 0,
     [UserID] INTEGER DEFAULT 0,
     [Message] MEMO,
-    [DateCreated] DATETIME
-);
-
-CREATE TABLE [SUPPORT_Files] (
-    [FileID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [SupportID] INTEGER DEFAULT 0,
-    [FileName] TEXT,
-    [Notes] MEMO,
     [DateCreated] DATETIME
 );
 
@@ -86,8 +79,6 @@ VALUES (2, 'Техподдержка проекта\Интерфейс', 2, 2, 2
 INSERT INTO [SUPPORT_Tickets_Message] ([SupportID], [UserID], [Message], [DateCreated]) VALUES (1, 2, 'Отчёт выдаёт пустой лист', '2024-01-10 09:05:00');
 INSERT INTO [SUPPORT_Tickets_Message] ([SupportID], [UserID], [Message], [DateCreated]) VALUES (1, 1, 'Проверьте шаблон в папке Templates', '2024-01-10 11:20:00');
 INSERT INTO [SUPPORT_Tickets_Message] ([SupportID], [UserID], [Message], [DateCreated]) VALUES (2, 1, 'Колонка добавлена', '2024-01-12 12:00:00');
-
-INSERT INTO [SUPPORT_Files] ([SupportID], [FileName], [Notes], [DateCreated]) VALUES (1, 'report.xls', 'Пример отчёта', '2024-01-10 09:06:00');
 
 INSERT INTO [КЛИЕНТЫ_Сообщения_Email] ([РассылкаID], [Дата], [ОтКого], [Кому], [Заголовок], [Сообщение], [Файл], [Статус])
 VALUES (0, '2024-01-20 10:00:00', 'sender@mail.example', 'Тестовый Получатель<client@mail.example>', 'Счёт', 'Счёт во вложении', NULL, 'OK. Письмо отправлено');
