@@ -1,5 +1,4 @@
 -- Техподдержка (MyForm_Support, PageTalks), сообщения Email (MyForm_Email) и SMS (MyForm_SMS).
--- SUPPORT_Files (файлы архива, PageArcFiles) - в galdelix_Work_forms.sql.
 
 CREATE TABLE [SUPPORT_Projects] (
     [ProjectID] INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -37,6 +36,8 @@ CREATE TABLE [SUPPORT_Tickets_Message] (
     [Message] MEMO,
     [DateCreated] DATETIME
 );
+
+-- SUPPORT_Files: в galdelix_Work_forms.sql (общая с архивом).
 
 CREATE TABLE [КЛИЕНТЫ_Сообщения_Email] (
     [EmailID] INTEGER PRIMARY KEY AUTOINCREMENT,
