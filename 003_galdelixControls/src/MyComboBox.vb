@@ -184,6 +184,8 @@ Public Class MyComboBox : Inherits ComboBox
             Fill.Combobox(Me, My_SQL, My_ConnectionID, My_IsAutoComplateMode, My_IsAddBlankRow)
             My_DataTable = Me.DataSource
             Me.ContextMenuStrip = GetContextMenu()
+            ' Под Mono привязка не перечитывает значение, когда список приходит после неё: читаем снова.
+            Me.DataBindings("SelectedValue").ReadValue()
         End If
 
         Loaded = True

@@ -59,6 +59,8 @@ Public Class SupportMessagesTests
             Dim closed As MyDateTimePicker = Find(Of MyDateTimePicker)(f, "DateClosed")
             Dim pn As PageNavigator = Find(Of PageNavigator)(f, "PageNavigator1")
             Assert.Equal(1, CInt(Find(Of Control)(f, "SupportID").Text))
+            Assert.Equal(1, Find(Of MyComboBox)(f, "RatingID").SelectedValue)
+            Assert.Equal(2, Find(Of MyComboBox)(f, "UserID").SelectedValue)
             ' Переписка обращения 1 - из SUPPORT_Tickets_Message по тегу Menus.Support.Message
             Dim talks As PageDataGrid = Find(Of PageDataGrid)(f, "PageDataGrid_Talks")
             Assert.Equal(2, talks.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
