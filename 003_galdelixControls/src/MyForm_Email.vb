@@ -66,9 +66,9 @@ Public Class MyForm_Email
 
 
             If Parent_Navigator IsNot Nothing Then
-                ' Copying the position shows the same record only if both navigators hold rows in
-                ' the same order.
-                PageNavigator1.BindingSource1.Position = Parent_Navigator.BindingSource1.Position
+                ' Запись ищется по коду: каталог после добавления отфильтрован по новой записи, и её
+                ' позиция в каталоге не та, что в полном списке формы.
+                PageNavigator1.BindingSource1.Position = PageNavigator1.BindingSource1.Find("EmailID", Parent_CurrentRow("EmailID"))
             End If
 
             Debug_Print("MyForm_Email.InitForm", "Разбираем адреса")

@@ -29,13 +29,14 @@ Public Class SupportMessagesTests
         INIT.AllProperties.Find(Function(p) p.PropertyName = name).PropertyValue = v
     End Sub
 
-    ' Навигатор каталога меню (как FormCatalog), стоящий на строке с кодом id
+    ' Навигатор каталога меню, стоящий на строке с кодом id: как FormCatalog после добавления, он
+    ' отфильтрован по этой строке
     Private Shared Function CatalogNavigator(ByVal tag As String, ByVal id As Integer) As PageNavigator
         INIT.CurrentMenu = INIT.MenuTagInfo(tag)
         Dim nav As New PageNavigator
         nav.LoadRecordSource(Work, "SELECT * FROM [" & INIT.CurrentMenu.MainTable & "]")
         nav.WaitLoading()
-        nav.BindingSource1.Position = nav.BindingSource1.Find(INIT.CurrentMenu.FieldID, id)
+        nav.BindingSource1.Filter = "[" & INIT.CurrentMenu.FieldID & "]=" & id
         Return nav
     End Function
 

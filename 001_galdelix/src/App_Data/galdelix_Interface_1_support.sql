@@ -1,14 +1,19 @@
 -- Техподдержка (кнопка Support -> меню "Техподдержка проекта" -> MyForm_Support), сообщения Email и SMS,
 -- настройки почты и SMS (PageEmailSMS). Меню 40-49. Таблицы - в рабочей базе (соединение 1).
 
-INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit])
-VALUES (40, 1, 1, 40, 'Техподдержка проекта', 'Обращения в техподдержку', 1, 'support.png', 'Каталог_SUPPORT', 'SUPPORT_Tickets', 'SupportID', 'MyForm_Support');
-INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit])
-VALUES (41, 0, 1, 41, 'Переписка по обращению', 'Сообщения обращения (PageTalks)', 1, '', 'Каталог_SUPPORT_Message', 'SUPPORT_Tickets_Message', 'MessageID', '');
-INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit])
-VALUES (42, 1, 1, 42, 'Сообщения Email', 'Отправленные письма', 1, 'email.png', 'КЛИЕНТЫ_Сообщения_Email', 'КЛИЕНТЫ_Сообщения_Email', 'EmailID', 'MyForm_Email');
-INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit])
-VALUES (43, 1, 1, 43, 'Сообщения SMS', 'Отправленные SMS', 1, 'sms.png', 'КЛИЕНТЫ_Сообщения_SMS', 'КЛИЕНТЫ_Сообщения_SMS', 'SmsID', 'MyForm_SMS');
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
+VALUES (40, 1, 1, 40, 'Техподдержка проекта', 'Обращения в техподдержку', 1, 'support.png', 'Каталог_SUPPORT', 'SUPPORT_Tickets', 'SupportID', 'MyForm_Support', 1);
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
+VALUES (41, 0, 1, 41, 'Переписка по обращению', 'Сообщения обращения (PageTalks)', 1, '', 'Каталог_SUPPORT_Message', 'SUPPORT_Tickets_Message', 'MessageID', '', 0);
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
+VALUES (42, 1, 1, 42, 'Сообщения Email', 'Отправленные письма', 1, 'email.png', 'КЛИЕНТЫ_Сообщения_Email', 'КЛИЕНТЫ_Сообщения_Email', 'EmailID', 'MyForm_Email', 1);
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
+VALUES (43, 1, 1, 43, 'Сообщения SMS', 'Отправленные SMS', 1, 'sms.png', 'КЛИЕНТЫ_Сообщения_SMS', 'КЛИЕНТЫ_Сообщения_SMS', 'SmsID', 'MyForm_SMS', 1);
+
+-- Обращения и сообщения правятся и добавляются (EditorID 1 - полная верхняя панель; без ReadOnly меню только для чтения).
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (40, 'frmCatalog', 'Menu', 'ReadOnly', 'False');
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (42, 'frmCatalog', 'Menu', 'ReadOnly', 'False');
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (43, 'frmCatalog', 'Menu', 'ReadOnly', 'False');
 
 -- Колонки переписки (PageTalks: PageDataGrid.Setting по тегу Каталог_SUPPORT_Message)
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_SUPPORT_Message', 1, 'DateCreated', 'Дата', 140, 0);
