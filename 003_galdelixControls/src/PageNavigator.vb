@@ -757,7 +757,10 @@ Public Class PageNavigator
             ' row before the adapter sees it.
             Validate()
             ' EndEdit под Mono не забирает значения из привязанных полей (в .NET - забирает): пишем их сами.
-            For Each b1 As Binding In BindingSource1.CurrencyManager.Bindings : b1.WriteValue() : Next
+            ' Значение, которое не разбирается (пустое поле числа), остаётся прежним, как в .NET.
+            For Each b1 As Binding In BindingSource1.CurrencyManager.Bindings
+                Try : b1.WriteValue() : Catch : End Try
+            Next
             BindingSource1.EndEdit()
             ' An error recorded while committing the edit discards every pending change in the
             ' whole dataset, not only the current row.

@@ -160,6 +160,8 @@ Public Class SupportMessagesTests
             f.Show()
             Application.DoEvents()
             Assert.Equal("79005554433", Find(Of TextBox)(f, "Телефоны").Text)
+            ' Код клиента пуст: его поле не разбирается в число, запись всё равно сохраняется
+            Find(Of TextBox)(f, "КлиентID").Text = ""
             Find(Of Button)(f, "butOK").PerformClick()
             Assert.True(server.Join(10000))
             Assert.StartsWith("/sys/send.php?", body)
@@ -167,6 +169,7 @@ Public Class SupportMessagesTests
             Assert.Contains("phones=79005554433", body)
             Assert.Contains("mes=" & Uri.EscapeDataString("Заказ готов"), body)
             Assert.Equal("OK - 1 SMS, ID - 7", Value("SELECT [Статус] FROM [КЛИЕНТЫ_Сообщения_SMS] WHERE [SmsID]=" & id))
+            Assert.Empty(TestDb.Shown)
         Finally
             listener.Close()
         End Try
