@@ -169,6 +169,8 @@ Public Class SupportMessagesTests
             Assert.Contains("phones=79005554433", body)
             Assert.Contains("mes=" & Uri.EscapeDataString("Заказ готов"), body)
             Assert.Equal("OK - 1 SMS, ID - 7", Value("SELECT [Статус] FROM [КЛИЕНТЫ_Сообщения_SMS] WHERE [SmsID]=" & id))
+            Application.DoEvents()
+            Assert.False(f.Visible)
             Assert.Empty(TestDb.Shown)
         Finally
             listener.Close()
@@ -199,6 +201,46 @@ Public Class SupportMessagesTests
             Assert.Equal("sms-secret", Find(Of TextBox)(page, "sms_password").Text)
             Assert.Equal("127.0.0.1", Find(Of TextBox)(page, "Email_ServerHost").Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingsPage_TestButtonsSendMailAndSms()
+        Dim mailPort As Integer = FreePort(), smsPort As Integer = FreePort()
+        SetProperty("Email_ServerPort", mailPort.ToString)
+        SetProperty("sms_server", "http://127.0.0.1:" & smsPort)
+        Dim transcript As String = "", body As String = ""
+        Dim mail As New Thread(Sub() transcript = SmtpOnce(mailPort)) With {.IsBackground = True}
+        mail.Start()
+        Dim listener As New HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & smsPort & "/")
+        listener.Start()
+        Dim sms As New Thread(Sub()
+                                  Dim c As HttpListenerContext = listener.GetContext()
+                                  body = New StreamReader(c.Request.InputStream).ReadToEnd()
+                                  Dim answer() As Byte = Text.Encoding.UTF8.GetBytes("3,1")
+                                  c.Response.OutputStream.Write(answer, 0, answer.Length)
+                                  c.Response.Close()
+                              End Sub) With {.IsBackground = True}
+        sms.Start()
+        Try
+            Using host As New Form
+                Dim page As New PageEmailSMS
+                host.Controls.Add(page)
+                host.Show()
+                Application.DoEvents()
+                Find(Of Button)(page, "ButTestEmail").PerformClick()
+                Assert.True(mail.Join(10000))
+                Assert.Contains("RCPT TO:<sender@mail.example>", transcript)
+                Find(Of MaskedTextBox)(page, "sms_phone").Text = "89001234567"
+                Find(Of Button)(page, "ButTestSMS").PerformClick()
+                Assert.True(sms.Join(10000))
+                Assert.Contains("login=galdelix", body)
+                Assert.Contains("psw=sms-stub", body)
+                Assert.Contains("phones=89001234567", body)
+            End Using
+        Finally
+            listener.Close()
+        End Try
     End Sub
 
     ' Почтовый сервер на один сеанс: отвечает по SMTP и возвращает всё, что получил
