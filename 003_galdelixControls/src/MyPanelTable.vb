@@ -128,9 +128,7 @@ Partial Public Class MyPanelTable
     ''' </summary>
     Sub AddLabel(c As Control)
         Try
-            ' Ячейка, заданная при добавлении; GetPositionFromControl под Mono до раскладки панели падает.
-            Dim pos As TableLayoutPanelCellPosition = GetCellPosition(c)
-            If pos.Column < 0 AndAlso IsHandleCreated Then pos = GetPositionFromControl(c)
+            Dim pos As TableLayoutPanelCellPosition = GetPositionFromControl(c)
             If pos.Column >= 1 And pos.Row >= 0 Then
                 Dim ctr As Object = GetControlFromPosition(pos.Column - 1, pos.Row)
 
