@@ -350,6 +350,7 @@ Public Class PageNavigator
                                 myt.LoadDataBindings(BindingSource1)
                             Else
                                 Dim b As Binding = New Binding("Text", BindingSource1, ColumnName, True)
+                                AddHandler b.Parse, AddressOf ParseEmpty
                                 controlBind.DataBindings.Add(b)
                             End If
                         ElseIf TypeOf (controlBind) Is DateTimePicker Then
@@ -407,6 +408,14 @@ Public Class PageNavigator
         Next ctrl
         Return ctrl1
     End Function
+
+    ''' <summary>
+    ''' Пустое поле нестроковой колонки - пустое значение (DBNull), как в .NET при форматировании;
+    ''' Mono разбирает "" как число, с ошибкой, и форма после этого не закрывается.
+    ''' </summary>
+    Private Sub ParseEmpty(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
+        If TypeOf e.Value Is String AndAlso e.Value = "" AndAlso e.DesiredType IsNot GetType(String) Then e.Value = DBNull.Value
+    End Sub
 
     Private Sub FormatBool(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
         If e.Value.Equals(DBNull.Value) Then
