@@ -29,13 +29,14 @@ Public Class SupportMessagesTests
         INIT.AllProperties.Find(Function(p) p.PropertyName = name).PropertyValue = v
     End Sub
 
-    ' Навигатор каталога меню (как FormCatalog), стоящий на строке с кодом id
+    ' Навигатор каталога меню, стоящий на строке с кодом id: как FormCatalog после добавления, он
+    ' отфильтрован по этой строке
     Private Shared Function CatalogNavigator(ByVal tag As String, ByVal id As Integer) As PageNavigator
         INIT.CurrentMenu = INIT.MenuTagInfo(tag)
         Dim nav As New PageNavigator
         nav.LoadRecordSource(Work, "SELECT * FROM [" & INIT.CurrentMenu.MainTable & "]")
         nav.WaitLoading()
-        nav.BindingSource1.Position = nav.BindingSource1.Find(INIT.CurrentMenu.FieldID, id)
+        nav.BindingSource1.Filter = "[" & INIT.CurrentMenu.FieldID & "]=" & id
         Return nav
     End Function
 
@@ -59,6 +60,8 @@ Public Class SupportMessagesTests
             Dim closed As MyDateTimePicker = Find(Of MyDateTimePicker)(f, "DateClosed")
             Dim pn As PageNavigator = Find(Of PageNavigator)(f, "PageNavigator1")
             Assert.Equal(1, CInt(Find(Of Control)(f, "SupportID").Text))
+            Assert.Equal(1, Find(Of MyComboBox)(f, "RatingID").SelectedValue)
+            Assert.Equal(2, Find(Of MyComboBox)(f, "UserID").SelectedValue)
             ' Переписка обращения 1 - из SUPPORT_Tickets_Message по тегу Menus.Support.Message
             Dim talks As PageDataGrid = Find(Of PageDataGrid)(f, "PageDataGrid_Talks")
             Assert.Equal(2, talks.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
@@ -75,6 +78,7 @@ Public Class SupportMessagesTests
             Assert.True(IsDBNull(closed.Value) OrElse closed.Value Is Nothing)
             Assert.True(pn.Record_Save(True), String.Join("; ", TestDb.Shown))
             Assert.True(IsDBNull(Value("SELECT [DateClosed] FROM [SUPPORT_Tickets] WHERE [SupportID]=1")))
+            Assert.Empty(TestDb.Shown)
         End Using
     End Sub
 
@@ -156,6 +160,8 @@ Public Class SupportMessagesTests
             f.Show()
             Application.DoEvents()
             Assert.Equal("79005554433", Find(Of TextBox)(f, "Телефоны").Text)
+            ' Код клиента пуст: его поле не разбирается в число, запись всё равно сохраняется
+            Find(Of TextBox)(f, "КлиентID").Text = ""
             Find(Of Button)(f, "butOK").PerformClick()
             Assert.True(server.Join(10000))
             Assert.StartsWith("/sys/send.php?", body)
@@ -163,6 +169,9 @@ Public Class SupportMessagesTests
             Assert.Contains("phones=79005554433", body)
             Assert.Contains("mes=" & Uri.EscapeDataString("Заказ готов"), body)
             Assert.Equal("OK - 1 SMS, ID - 7", Value("SELECT [Статус] FROM [КЛИЕНТЫ_Сообщения_SMS] WHERE [SmsID]=" & id))
+            Application.DoEvents()
+            Assert.False(f.Visible)
+            Assert.Empty(TestDb.Shown)
         Finally
             listener.Close()
         End Try
@@ -192,6 +201,46 @@ Public Class SupportMessagesTests
             Assert.Equal("sms-secret", Find(Of TextBox)(page, "sms_password").Text)
             Assert.Equal("127.0.0.1", Find(Of TextBox)(page, "Email_ServerHost").Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingsPage_TestButtonsSendMailAndSms()
+        Dim mailPort As Integer = FreePort(), smsPort As Integer = FreePort()
+        SetProperty("Email_ServerPort", mailPort.ToString)
+        SetProperty("sms_server", "http://127.0.0.1:" & smsPort)
+        Dim transcript As String = "", body As String = ""
+        Dim mail As New Thread(Sub() transcript = SmtpOnce(mailPort)) With {.IsBackground = True}
+        mail.Start()
+        Dim listener As New HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:" & smsPort & "/")
+        listener.Start()
+        Dim sms As New Thread(Sub()
+                                  Dim c As HttpListenerContext = listener.GetContext()
+                                  body = New StreamReader(c.Request.InputStream).ReadToEnd()
+                                  Dim answer() As Byte = Text.Encoding.UTF8.GetBytes("3,1")
+                                  c.Response.OutputStream.Write(answer, 0, answer.Length)
+                                  c.Response.Close()
+                              End Sub) With {.IsBackground = True}
+        sms.Start()
+        Try
+            Using host As New Form
+                Dim page As New PageEmailSMS
+                host.Controls.Add(page)
+                host.Show()
+                Application.DoEvents()
+                Find(Of Button)(page, "ButTestEmail").PerformClick()
+                Assert.True(mail.Join(10000))
+                Assert.Contains("RCPT TO:<sender@mail.example>", transcript)
+                Find(Of MaskedTextBox)(page, "sms_phone").Text = "89001234567"
+                Find(Of Button)(page, "ButTestSMS").PerformClick()
+                Assert.True(sms.Join(10000))
+                Assert.Contains("login=galdelix", body)
+                Assert.Contains("psw=sms-stub", body)
+                Assert.Contains("phones=89001234567", body)
+            End Using
+        Finally
+            listener.Close()
+        End Try
     End Sub
 
     ' Почтовый сервер на один сеанс: отвечает по SMTP и возвращает всё, что получил

@@ -81,8 +81,6 @@ INSERT INTO [SUPPORT_Tickets_Message] ([SupportID], [UserID], [Message], [DateCr
 INSERT INTO [SUPPORT_Tickets_Message] ([SupportID], [UserID], [Message], [DateCreated]) VALUES (1, 1, 'Проверьте шаблон в папке Templates', '2024-01-10 11:20:00');
 INSERT INTO [SUPPORT_Tickets_Message] ([SupportID], [UserID], [Message], [DateCreated]) VALUES (2, 1, 'Колонка добавлена', '2024-01-12 12:00:00');
 
-INSERT INTO [SUPPORT_Files] ([SupportID], [FileName], [Notes], [DateCreated]) VALUES (1, 'report.xls', 'Пример отчёта', '2024-01-10 09:06:00');
-
 INSERT INTO [КЛИЕНТЫ_Сообщения_Email] ([РассылкаID], [Дата], [ОтКого], [Кому], [Заголовок], [Сообщение], [Файл], [Статус])
 VALUES (0, '2024-01-20 10:00:00', 'sender@mail.example', 'Тестовый Получатель<client@mail.example>', 'Счёт', 'Счёт во вложении', NULL, 'OK. Письмо отправлено');
 
