@@ -7,6 +7,8 @@ Public Module Program
     <STAThread>
     Public Sub Main(ByVal args() As String)
         Application.EnableVisualStyles()
+        ' CreateObject находит классы по ProgId в загруженных сборках: заместители Office.
+        System.Reflection.Assembly.Load("galdelixOffice")
         Dim Splash As New MyForm_SplashScreen
         Splash.Show()
         Application.DoEvents()

@@ -518,6 +518,7 @@ Partial Class formРезультаты
         Me.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
         Me.MinimumSize = New System.Drawing.Size(891, 542)
+        Me.My_Tabs = New String() {"Свойства", "Архив", "Отчеты"}
         Me.Name = "formРезультаты"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Результаты контакта"

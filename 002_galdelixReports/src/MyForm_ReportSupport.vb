@@ -222,8 +222,9 @@ Public Class MyForm_ReportSupport
                 fs.Write(bytes, 0, bytes.Length)
             End Using
             If IsOpen Then
-                ' Opens the file in the program registered for its extension.
-                Process.Start(FilePath)
+                ' Opens the file in the program registered for its extension (xdg-open: Mono's
+                ' Process.Start doesn't hand a document to the desktop).
+                Process.Start("xdg-open", """" & FilePath & """")
             End If
             Return FilePath
         Catch ex As Exception
@@ -268,11 +269,11 @@ Public Class MyForm_ReportSupport
         End If
         ' A mailto link cannot attach files, so the body gives the path instead. %0A is an encoded
         ' line feed.
-        System.Diagnostics.Process.Start("mailto:help5@zalrovel.ru?" &
+        System.Diagnostics.Process.Start("xdg-open", """mailto:help5@zalrovel.ru?" &
                                          "Subject=Заказ на доработку программы" &
                                          "&body=Прошу изменить интерфейс программы согласно приложенному техзаданию." &
                                          "%0A P.S. Вложите в письмо следующий файл: " & FilePath & "%0A" &
-                                         " и укажите бюджет срок разработки ")
+                                         " и укажите бюджет срок разработки """)
     End Sub
 #End Region
 

@@ -22,7 +22,7 @@ Public Class FormDefault
     Private FieldID_Value As Integer
     Private MyMenu As Core.Menus
     ''' <summary>
-    ''' Default tab names. The first page is never loaded, and only "Свойства" and "Архив" get
+    ''' Default tab names. The first page is never loaded; "Свойства", "Архив" and "Отчеты" get
     ''' special handling on selection.
     ''' </summary>
     Private _Tabs As String() = {"Свойства", "Архив"}
@@ -171,7 +171,7 @@ delete_tabs:
                 FieldID_Value = foundControl.Text
             End If
 
-            ' Both special tabs return before the grid setup below.
+            ' The special tabs return before the grid setup below.
             Select Case tab.Name
                 Case "Свойства"
                     Dim ht As New Hashtable
@@ -181,6 +181,12 @@ delete_tabs:
                     Return
                 Case "Архив"
                     MyForm.LoadTabPages(TabControlMain, New String() {"Архив"}, Nothing)
+                    Return
+                Case "Отчеты"
+                    ' PageReports показывает отчеты SET_Reports этой формы (FormName).
+                    Dim ht As New Hashtable
+                    ht.Add("FormName", Me.Name)
+                    MyForm.LoadTabPages(TabControlMain, New String() {tab.Name}, ht)
                     Return
             End Select
 

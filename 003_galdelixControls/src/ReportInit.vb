@@ -55,6 +55,7 @@ Public Class ReportInit
             Application = Report.Application
             NameList = Report.ReportName
             NameDot = Report.ReportTemplate
+            Caption = Report.Caption
             ConnectionID = ConnectionID1
 
             'Заполняем массив значениями SQL запросов на выборку полей

@@ -257,8 +257,7 @@ Public Class ReportMsAccess
         If oAccess Is Nothing Then OpenDatabase()
         Dim err As String
         Try
-            ' This overload chooses the view from ModeOpen rather than acView.
-            If rpt.ModeOpen = "acViewDesign" Then
+            If rpt.acView = "acViewDesign" Then
                 oAccess.DoCmd.OpenTable(rpt.NameDot, acViewDesign)
             Else
                 oAccess.DoCmd.OpenTable(rpt.NameDot, acViewNormal)
