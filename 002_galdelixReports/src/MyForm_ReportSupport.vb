@@ -141,7 +141,7 @@ Public Class MyForm_ReportSupport
                 ' The first logo file found is used. If neither exists, the parameter is not set
                 ' and the report falls back to its own default.
                 For Each FileName As String In {"Logo_300.png", "Logo_400.png"}
-                    ImagePath = My.Application.Info.DirectoryPath.ToString & "\Images\" & FileName
+                    ImagePath = My.Application.Info.DirectoryPath.ToString & "\images\" & FileName
                     If System.IO.File.Exists(ImagePath) Then
                         Dim imageParam As New ReportParameter("Param_ImageLogo", "file://" & ImagePath)
                         ' Parameters are checked against the report definition, so this must
@@ -214,7 +214,8 @@ Public Class MyForm_ReportSupport
                 bytes = ReportViewer1.LocalReport.Render(
                     TypeDoc, deviceInfo, typestr, encodingstr, extensionstr, streamids, Warnings)
             End If
-            Dim path As String = Environment.GetFolderPath(System.Environment.SpecialFolder.CommonDocuments)
+            ' The user's documents: Mono has no common documents folder (an empty path, the current one).
+            Dim path As String = Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments)
             FilePath = System.IO.Path.Combine(path, ReportName)
             ' FileMode.Create overwrites an earlier export of the same report, since the name
             ' depends only on the selected report.

@@ -1,6 +1,8 @@
 ' Stand-in for Microsoft Access (the host program reached as CreateObject("Access.Application")).
 ' Only the members the report code calls. It opens nothing: every call to open or close an
-' object is noted as a line in "<database>.access.log" next to the database it was asked to open.
+' object is noted as a line in "<database name>.access.log" (galdelix_Interface_1.mdb gives
+' galdelix_Interface_1.access.log: the program takes any *_Interface_*.md* as its interface database)
+' next to the database it was asked to open.
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Text
@@ -36,7 +38,7 @@ Namespace Access
 
         Friend Sub Note(action As String, name As String, args As String)
             If Database = "" Then Throw New COMException("Данное действие не может быть выполнено, пока нет открытой базы данных.", &H800A07FE)
-            File.AppendAllText(Database & ".access.log", Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & action & vbTab & name & vbTab & args & vbLf, New UTF8Encoding(False))
+            File.AppendAllText(IO.Path.ChangeExtension(Database, ".access.log"), Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & action & vbTab & name & vbTab & args & vbLf, New UTF8Encoding(False))
         End Sub
     End Class
 

@@ -43,15 +43,21 @@ Public Class ReportsTests
 
     <Fact>
     Public Sub J19_ReportsTabRunsWordExcelAccessOnTheRecord()
-        Dim AccessLog As String = INIT.GetDatabase(0, -1) & ".access.log"
+        Dim AccessLog As String = Path.ChangeExtension(INIT.GetDatabase(0, -1), ".access.log")
         For Each f In {Arc("Результат.doc"), Arc("Результат.xls"), AccessLog}
             File.Delete(f)
         Next
+        ' Каталог меню 1 и его форма правки formРезультаты на первой записи, как MyEvents.OpenFormByTag.
+        MyEvents.MenuOpen_Click(1)
+        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
+        cat.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        cat.PageDataGrid1.PageNavigator1.Record_SavePosition()
         Dim frm As New galdelix.formРезультаты
+        frm.Tag = New Object() {cat.PageDataGrid1.PageNavigator1, "edit"}
         frm.Show()
         Pump()
-        ' Запись 2: АО Василёк, сумма 3400.
-        INIT.FindControl(frm.Controls, "idРезультатКонтакта").Text = "2"
+        Assert.Equal("1", INIT.FindControl(frm.Controls, "idРезультатКонтакта").Text)
         Dim tabs As TabControl = INIT.FindControl(frm.Controls, "groupTabs")
         tabs.SelectedTab = tabs.TabPages("Отчеты")
         Pump()
@@ -66,15 +72,15 @@ Public Class ReportsTests
         Assert.Empty(TestDb.Shown)
         ' Word: закладки из записи, сумма прописью через ReportMoney.
         Dim doc As String = File.ReadAllText(Arc("Результат.doc"))
-        Assert.Contains("Фирма: АО Василёк", doc)
-        Assert.Contains("Результат: Запросили прайс", doc)
-        Assert.Contains("(" & ReportMoney.fRusMoney(3400D, False) & ")", doc)
+        Assert.Contains("Фирма: ООО Ромашка", doc)
+        Assert.Contains("Результат: Договорились о поставке", doc)
+        Assert.Contains("(" & ReportMoney.fRusMoney(125000.5D, False) & ")", doc)
         Assert.DoesNotContain("[[", doc)
         ' Excel: A1 - заголовок отчета, с A3 - строки запроса.
         Dim xls As String() = File.ReadAllLines(Arc("Результат.xls"))
         Assert.Equal("Результат контакта", xls(0))
-        Assert.StartsWith("Запросили прайс;", xls(2))
-        Assert.Contains(";АО Василёк;3400", xls(2))
+        Assert.StartsWith("Договорились о поставке;", xls(2))
+        Assert.Contains(";ООО Ромашка;125000", xls(2))
         ' Access: открыт отчет шаблона в режиме просмотра.
         Assert.Contains(vbTab & "OpenReport" & vbTab & "Отчет_Результаты" & vbTab & "View=2", File.ReadAllText(AccessLog))
     End Sub
@@ -93,11 +99,12 @@ Public Class ReportsTests
         Dim shown As String = viewer.Controls(0).Text
         Assert.Contains("Param_ImageLogo", shown)
         Assert.Contains("Техническое задание на доработку", shown)
-        Dim dir As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments)
+        Dim dir As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         For Each b In {"Button1", "ButWord", "ButExcel"}
             CType(frm.Controls.Find(b, True)(0), Button).PerformClick()
         Next
-        Dim name As String = Application.ProductName & "_техническое задание"
+        Dim name As String = IO.Path.GetFileNameWithoutExtension(frm.ReportName(".pdf"))
+        Assert.EndsWith("_техническое задание", name)
         Assert.Contains("Техническое задание на доработку", File.ReadAllText(Path.Combine(dir, name & ".pdf")))
         Assert.Contains("Техническое задание на доработку", File.ReadAllText(Path.Combine(dir, name & ".doc")))
         Assert.Contains("Notes", File.ReadAllLines(Path.Combine(dir, name & ".xls")))
@@ -126,7 +133,7 @@ Public Class ReportsTests
         w.ModeOpen = "view_report" : w.OpenReport()
         Assert.Contains("Фирма: 1", File.ReadAllText(Arc("Результат.doc")))
         ' Таблица в Access открывается в режиме, заданном acView.
-        Dim AccessLog As String = INIT.GetDatabase(0, -1) & ".access.log"
+        Dim AccessLog As String = Path.ChangeExtension(INIT.GetDatabase(0, -1), ".access.log")
         File.Delete(AccessLog)
         Dim t As New ReportInit(Report("Ms Access", "Таблица", ""), 1) With {.ModeOpen = "view_table", .acView = "acViewDesign"}
         Dim acc As New ReportMsAccess
