@@ -350,6 +350,7 @@ Public Class PageNavigator
                                 myt.LoadDataBindings(BindingSource1)
                             Else
                                 Dim b As Binding = New Binding("Text", BindingSource1, ColumnName, True)
+                                AddHandler b.Parse, AddressOf ParseEmpty
                                 controlBind.DataBindings.Add(b)
                             End If
                         ElseIf TypeOf (controlBind) Is DateTimePicker Then
@@ -408,6 +409,14 @@ Public Class PageNavigator
         Return ctrl1
     End Function
 
+    ''' <summary>
+    ''' Пустое поле нестроковой колонки - пустое значение (DBNull), как в .NET при форматировании;
+    ''' Mono разбирает "" как число, с ошибкой, и форма после этого не закрывается.
+    ''' </summary>
+    Private Sub ParseEmpty(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
+        If TypeOf e.Value Is String AndAlso e.Value = "" AndAlso e.DesiredType IsNot GetType(String) Then e.Value = DBNull.Value
+    End Sub
+
     Private Sub FormatBool(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
         If e.Value.Equals(DBNull.Value) Then
             e.Value = False
@@ -438,8 +447,12 @@ Public Class PageNavigator
     ''' </summary>
     Private Sub BindingSource1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BindingSource1.DataSourceChanged
         If DataGridView1 IsNot Nothing AndAlso DataGridView1.DataSource Is BindingSource1 Then
+            ' Автоширина колонок на время привязки выключена: Mono меряет ячейки ещё не созданной колонки (ArgumentOutOfRange).
+            Dim sizeMode As DataGridViewAutoSizeColumnsMode = DataGridView1.AutoSizeColumnsMode
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = BindingSource1
+            DataGridView1.AutoSizeColumnsMode = sizeMode
             For Each col As DataGridViewColumn In DataGridView1.Columns
                 Dim field As System.ComponentModel.PropertyDescriptor = BindingSource1.GetItemProperties(Nothing).Find(col.DataPropertyName, True)
                 If field IsNot Nothing AndAlso col.ValueType Is Nothing Then col.ValueType = field.PropertyType
@@ -752,9 +765,12 @@ Public Class PageNavigator
             ' row before the adapter sees it.
             Validate()
             ' Mono's EndEdit does not write the controls' values into the row as .NET's does; while
-            ' they are written, the list events wait, or each write reloads the others from the row
+            ' they are written, the list events wait, or each write reloads the others from the row.
+            ' A value that doesn't parse (an empty number field) stays as it was, as in .NET.
             BindingSource1.RaiseListChangedEvents = False
-            For Each Bnd As Binding In BindingSource1.CurrencyManager.Bindings : Bnd.WriteValue() : Next
+            For Each Bnd As Binding In BindingSource1.CurrencyManager.Bindings
+                Try : Bnd.WriteValue() : Catch : End Try
+            Next
             BindingSource1.RaiseListChangedEvents = True
             BindingSource1.EndEdit()
             ' An error recorded while committing the edit discards every pending change in the

@@ -9,9 +9,7 @@ VALUES (20, 1, 0, 900, 'Глобальные настройки', 0, 'Setting.pn
 INSERT INTO [SET_ConnectionStrings] ([ConnectionID], [ProgramID], [IsOn], [Caption], [ConnectionString], [ConnectionStringAccess], [Provider], [ProviderInvariantName], [DateCreated])
 VALUES (2, 1, 1, '[ИМПОРТ]', '(@@@)Provider=Microsoft.Jet.OLEDB.4.0;Data Source=.\App_Data\galdelix_Import.mdb', '-', 'Microsoft.Jet.OLEDB.4.0', 'System.Data.OleDb', '2024-01-01 00:00:00');
 
--- Кнопка синхронизации в главном окне.
-INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue])
-VALUES (0, 'MyForm_Main', 'But_Sync', 'But_Sync', 'True');
+-- Кнопку синхронизации в главном окне включает But_Sync области start.
 
 -- Таблицы для синхронизации: ИМПОРТ_<таблица> - таблица с тем же именем в базе импорта и в рабочей базе.
 CREATE VIEW [ИМПОРТ_Товары] AS
@@ -20,3 +18,7 @@ SELECT 'Товары' AS [TableName];
 -- Справочник пользователя (FormEditorTables): пункт меню - Tag, он же имя листа книги Templates\Excel\Товары.xlsx.
 INSERT INTO [SET_Tables] ([IsOn], [TableName], [ConnectionID], [Type], [Parent], [Tag])
 VALUES (1, 'Товары', 1, 'TableUser', 'Товары', 'Товары');
+
+-- Сетки FormSetting (PageDataGrid.Setting по Tag): строка меню открывается в FormSettingMenu.
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [ProgramID], [Tag], [MainTable], [FieldID], [FormNameEdit])
+VALUES (21, 1, 0, 901, 'Настройки: меню', 0, 'Setting_Main_Menu', 'SET_Menu', 'MenuID', 'FormSettingMenu');
