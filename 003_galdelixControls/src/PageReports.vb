@@ -93,7 +93,8 @@ Public Class PageReports
     End Sub
 
     Private Sub ButFolderArc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButFolderArc.Click
-        Process.Start("explorer.exe", My.Application.Info.DirectoryPath & "\Архив")
+        ' Папка открывается программой рабочего стола (xdg-open; explorer.exe есть только в Windows).
+        Process.Start("xdg-open", """" & IO.Path.Combine(My.Application.Info.DirectoryPath, "Архив") & """")
     End Sub
 
     Private Sub GoSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GoSite.Click
