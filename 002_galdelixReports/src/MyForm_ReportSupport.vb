@@ -141,7 +141,7 @@ Public Class MyForm_ReportSupport
                 ' The first logo file found is used. If neither exists, the parameter is not set
                 ' and the report falls back to its own default.
                 For Each FileName As String In {"Logo_300.png", "Logo_400.png"}
-                    ImagePath = My.Application.Info.DirectoryPath.ToString & "\Images\" & FileName
+                    ImagePath = My.Application.Info.DirectoryPath.ToString & "\images\" & FileName
                     If System.IO.File.Exists(ImagePath) Then
                         Dim imageParam As New ReportParameter("Param_ImageLogo", "file://" & ImagePath)
                         ' Parameters are checked against the report definition, so this must
@@ -214,7 +214,8 @@ Public Class MyForm_ReportSupport
                 bytes = ReportViewer1.LocalReport.Render(
                     TypeDoc, deviceInfo, typestr, encodingstr, extensionstr, streamids, Warnings)
             End If
-            Dim path As String = Environment.GetFolderPath(System.Environment.SpecialFolder.CommonDocuments)
+            ' The user's documents: Mono has no common documents folder (an empty path, the current one).
+            Dim path As String = Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments)
             FilePath = System.IO.Path.Combine(path, ReportName)
             ' FileMode.Create overwrites an earlier export of the same report, since the name
             ' depends only on the selected report.
@@ -222,8 +223,9 @@ Public Class MyForm_ReportSupport
                 fs.Write(bytes, 0, bytes.Length)
             End Using
             If IsOpen Then
-                ' Opens the file in the program registered for its extension.
-                Process.Start(FilePath)
+                ' Opens the file in the program registered for its extension (xdg-open: Mono's
+                ' Process.Start doesn't hand a document to the desktop).
+                Process.Start("xdg-open", """" & FilePath & """")
             End If
             Return FilePath
         Catch ex As Exception
@@ -268,11 +270,11 @@ Public Class MyForm_ReportSupport
         End If
         ' A mailto link cannot attach files, so the body gives the path instead. %0A is an encoded
         ' line feed.
-        System.Diagnostics.Process.Start("mailto:help5@zalrovel.ru?" &
+        System.Diagnostics.Process.Start("xdg-open", """mailto:help5@zalrovel.ru?" &
                                          "Subject=Заказ на доработку программы" &
                                          "&body=Прошу изменить интерфейс программы согласно приложенному техзаданию." &
                                          "%0A P.S. Вложите в письмо следующий файл: " & FilePath & "%0A" &
-                                         " и укажите бюджет срок разработки ")
+                                         " и укажите бюджет срок разработки """)
     End Sub
 #End Region
 
