@@ -66,9 +66,9 @@ Public Class MyForm_Email
 
 
             If Parent_Navigator IsNot Nothing Then
-                ' Copying the position shows the same record only if both navigators hold rows in
-                ' the same order.
-                PageNavigator1.BindingSource1.Position = Parent_Navigator.BindingSource1.Position
+                ' Запись ищется по коду: каталог после добавления отфильтрован по новой записи, и её
+                ' позиция в каталоге не та, что в полном списке формы.
+                PageNavigator1.BindingSource1.Position = PageNavigator1.BindingSource1.Find("EmailID", Parent_CurrentRow("EmailID"))
             End If
 
             Debug_Print("MyForm_Email.InitForm", "Разбираем адреса")
@@ -126,8 +126,10 @@ Public Class MyForm_Email
             If PageDataGrid1 IsNot Nothing Then
                 With PageDataGrid1
                     ' Автоширина колонок из дизайнера выключена, как в PageDataGrid.Setting: под Mono привязка
-                    ' списка к сетке с DisplayedCells падает на строке для новой записи.
+                    ' списка к сетке с DisplayedCells падает на строке для новой записи. Сетка отвязывается
+                    ' до новой загрузки: под Mono смена списка под привязанной сеткой падает ("list position").
                     .DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
+                    .DataGridView1.DataSource = Nothing
                     .LoadRecordSource(EmailALL, False)
                     .DataGridView1.Columns("IsOn").HeaderText = "Включить"
                     .DataGridView1.Columns("Email").HeaderText = "Адрес почты"

@@ -5,21 +5,33 @@ Imports galdelix.Controls
 ''' Формы записи (J11-J13) на поставляемых данных: меню 10-16 (galdelix_Interface_1_forms.sql, galdelix_Work_forms.sql).
 ''' </summary>
 Public Class FormsTests
+    Implements IDisposable
 
-    ' Навигатор каталога меню на записи RowIndex, как его передает PageNavigator.Record_Edit.
-    Private Function Catalog(ByVal MenuID As Integer, ByVal RowIndex As Integer) As PageNavigator
-        Dim Menu As Menus = INIT.MenuInfo(MenuID)
-        INIT.CurrentMenu = Menu
-        Dim pn As New PageNavigator
-        pn.LoadRecordSource(Menu.ConnectionID, Menu.SQL_Catalog, CommandType.Text, INIT.GetMenuReadOnly(MenuID), False)
-        pn.WaitLoading()
-        pn.BindingSource1.Position = RowIndex
-        Return pn
-    End Function
+    ' Загрузка сетки (AsyncDataset) возвращается в поток окон, как в программе.
+    Public Sub New()
+        TestDb.Fresh()
+        If Not TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        End If
+    End Sub
 
-    ' Форма редактирования, открытая по имени, как PageNavigator.Record_Edit открывает FormNameEdit.
+    Private Shared Sub Pump(Optional ByVal ms As Integer = 300)
+        Dim t As Date = Now.AddMilliseconds(ms)
+        Do While Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Close()
+        Next
+    End Sub
+
+    ' Форма редактирования записи каталога: PageNavigator.Record_Edit открывает FormNameEdit меню по имени.
     Private Function OpenEdit(ByVal pn As PageNavigator) As MyForm_Edit
-        MyEvents.OpenFormByTag(INIT.CurrentMenu.FormNameEdit, pn, "edit")
+        pn.Record_Edit()
         Dim frm As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
         Nav(frm).WaitLoading()
         Application.DoEvents()
@@ -40,7 +52,6 @@ Public Class FormsTests
 
     <Fact>
     Public Sub J13_GetUserControl_ChoosesPageByMenuTag()
-        TestDb.Fresh()
         Dim frm As New MyForm_Edit
         Assert.IsType(Of PageBank)(frm.GetUserControl("PageBank"))
         Assert.IsType(Of PageAnalyse)(frm.GetUserControl("pageanalyse"))
@@ -52,8 +63,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub J13_MyFormEdit_HostsPageBank_WithAccountsOfRecord()
-        TestDb.Fresh()
-        Dim frm As MyForm_Edit = OpenEdit(Catalog(11, 0))
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(11, 0).PageNavigator1)
         Try
             Dim page As PageBank = frm.Controls.Find("PageBank", True).OfType(Of PageBank).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
@@ -67,9 +77,8 @@ Public Class FormsTests
 
     <Fact>
     Public Sub J13_MyFormEdit_HostsPageAnalyse_PageDocuments_PageTables()
-        TestDb.Fresh()
         ' Анализ: проводки записи 1 меню 12
-        Dim frm As MyForm_Edit = OpenEdit(Catalog(12, 0))
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(12, 0).PageNavigator1)
         Try
             Dim page As PageAnalyse = frm.Controls.Find("PageAnalyse", True).OfType(Of PageAnalyse).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
@@ -78,7 +87,7 @@ Public Class FormsTests
             frm.Close()
         End Try
         ' Документы: сетка по настройке Каталог_Вкладка_Документы
-        frm = OpenEdit(Catalog(13, 1))
+        frm = OpenEdit(CatalogGrid(13, 1).PageNavigator1)
         Try
             Dim page As PageDocuments = frm.Controls.Find("PageDocuments", True).OfType(Of PageDocuments).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
@@ -87,19 +96,255 @@ Public Class FormsTests
             frm.Close()
         End Try
         ' Таблицы: список SET_Tables рабочей базы, первая таблица в сетке
-        frm = OpenEdit(Catalog(14, 0))
+        frm = OpenEdit(CatalogGrid(14, 0).PageNavigator1)
         Try
             Dim page As PageTables = frm.Controls.Find("PageTables", True).OfType(Of PageTables).Single
             FormEvents.formDefault_Load(frm, EventArgs.Empty)
             Dim list As ComboBox = page.Controls.Find("ComboBoxList", True).OfType(Of ComboBox).Single
-            ' Рядом могут стоять справочники других областей (settings: Товары).
-            Assert.Equal({"Банки", "Документы"}, list.Items.Cast(Of String).Where(Function(n) n = "Банки" Or n = "Документы").ToArray)
+            Assert.Subset(New HashSet(Of String)(list.Items.Cast(Of String)), New HashSet(Of String) From {"Банки", "Документы"})
+            list.SelectedItem = "Банки"
             Assert.Equal(3, Data(page).Count)
-            list.SelectedIndex = 1
+            list.SelectedItem = "Документы"
             Assert.Equal(2, Data(page).Count)
         Finally
             frm.Close()
         End Try
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    ' Каталог меню в окне, как его строит MyEvents.MenuOpen_Click: сетка по настройке меню, запись RowIndex.
+    Private Function CatalogGrid(ByVal MenuID As Integer, ByVal RowIndex As Integer) As PageDataGrid
+        Dim Menu As Menus = INIT.MenuInfo(MenuID)
+        INIT.CurrentMenu = Menu
+        Dim host As New Form With {.Width = 800, .Height = 500}
+        Dim g As New PageDataGrid With {.Dock = DockStyle.Fill}
+        host.Controls.Add(g)
+        host.Show()
+        g.Setting(Menu.Tag, Menu.SQL_Catalog, Menu.ConnectionID, True, INIT.GetMenuReadOnly(MenuID))
+        g.PageNavigator1.WaitLoading()
+        Pump()
+        Pick(g, RowIndex)
+        Return g
+    End Function
+
+    ' Пользователь выбирает строку сетки каталога.
+    Private Sub Pick(ByVal g As PageDataGrid, ByVal RowIndex As Integer)
+        g.DataGridView1.CurrentCell = g.DataGridView1.Rows(RowIndex).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub J11_EditForm_ComboFromView_DateAndEmptyDate()
+        ' Контрагент 1: банк 2 (Сбербанк) из списка Combobox_ALL_idБанк, дата договора 15.03.2024
+        Dim g As PageDataGrid = CatalogGrid(10, 0)
+        Dim frm As MyForm_Edit = OpenEdit(g.PageNavigator1)
+        Dim bank As ComboBox = frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single
+        Assert.Equal({"Альфа-Банк", "ВТБ", "Сбербанк"}, bank.Items.Cast(Of Object).Select(Function(x) bank.GetItemText(x)).ToArray)
+        Assert.Equal(2, CInt(bank.SelectedValue))
+        Assert.Equal("Сбербанк", bank.Text)
+        Dim d As MyDateTimePicker = frm.Controls.Find("ДатаДоговора", True).OfType(Of MyDateTimePicker).Single
+        Assert.Equal(#3/15/2024#, d.Value)
+        frm.Close()
+        ' Контрагент 2: дата договора пустая
+        Pick(g, 1)
+        frm = OpenEdit(g.PageNavigator1)
+        d = frm.Controls.Find("ДатаДоговора", True).OfType(Of MyDateTimePicker).Single
+        Assert.Equal(DBNull.Value, d.Value)
+        Assert.Equal(" ", d.Text)
+        Assert.Equal(1, CInt(frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single.SelectedValue))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J11_ComboEditor_SavesAndFillsListAgain()
+        ' "Изменить" в меню списка idБанк (MyForm.GetContextMenu) открывает FormMyCombobox_Edit по имени
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(10, 0).PageNavigator1)
+        Dim bank As ComboBox = frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single
+        bank.ContextMenuStrip.Items("ИзменитьToolStripMenuItem").PerformClick()
+        Dim ed As FormMyCombobox_Edit = Application.OpenForms.OfType(Of FormMyCombobox_Edit).Single
+        Dim rows = Data(ed)
+        Assert.Equal({"Альфа-Банк", "ВТБ", "Сбербанк"}, rows.Select(Function(r) r("Название банка") & "").ToArray)
+        rows(1)("Название банка") = "Банк ВТБ"
+        ed.Controls.Find("butOK", True).OfType(Of Button).Single.PerformClick()
+        Application.DoEvents()
+        Assert.Empty(Application.OpenForms.OfType(Of FormMyCombobox_Edit))
+        Assert.Equal("Банк ВТБ", INIT.Dlookup("Название банка", "Банки", "[idБанк]=3"))
+        Assert.Contains("Банк ВТБ", bank.Items.Cast(Of Object).Select(Function(x) bank.GetItemText(x)))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    ' Поле на форме: правила MyTextbox действуют, когда у поля есть родитель.
+    Private Function Box(ByVal Name As String, ByVal Format As MyTextbox.FormatType) As MyTextbox
+        Dim f As New Form
+        Dim tb As New MyTextbox With {.Name = Name, .My_FormatType = Format}
+        f.Controls.Add(tb)
+        Return tb
+    End Function
+
+    Private Function Valid(ByVal tb As MyTextbox, ByVal Text As String) As Boolean
+        tb.Text = Text
+        Return tb.Valid
+    End Function
+
+    <Fact>
+    Public Sub J11_MyTextbox_FormatRules()
+        Dim Int As MyTextbox = Box("Кол", MyTextbox.FormatType.Int)
+        Assert.True(Valid(Int, "-20")) : Assert.True(Valid(Int, "1 250")) : Assert.False(Valid(Int, "12a"))
+        Dim Uns As MyTextbox = Box("Кол2", MyTextbox.FormatType.Unsigned)
+        Assert.True(Valid(Uns, "125")) : Assert.False(Valid(Uns, "-1"))
+        Dim Money As MyTextbox = Box("Сумма", MyTextbox.FormatType.Money)
+        Assert.True(Valid(Money, "125,23")) : Assert.True(Valid(Money, "1 500.50")) : Assert.False(Valid(Money, "abc"))
+        Assert.Equal("#,0.00", Money.My_Format)
+        Dim Mail As MyTextbox = Box("Email", MyTextbox.FormatType.Email)
+        Assert.True(Valid(Mail, "user@test.ru")) : Assert.False(Valid(Mail, "user@")) : Assert.Equal(Drawing.Color.DarkBlue, Mail.ForeColor)
+        Dim Plain As MyTextbox = Box("Название", MyTextbox.FormatType.NoSet)
+        Assert.True(Valid(Plain, "что угодно"))
+    End Sub
+
+    <Fact>
+    Public Sub J11_MyTextbox_AutoCompleteFromView()
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim tb As MyTextbox = Box("Название", MyTextbox.FormatType.NoSet)
+        Assert.True(tb.SetAutoComplete())
+        Assert.Equal(AutoCompleteSource.CustomSource, tb.AutoCompleteSource)
+        Assert.Equal({"ИП Иванов", "ООО Ромашка"}, tb.AutoCompleteCustomSource.Cast(Of String).OrderBy(Function(x) x).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub J11_MyTextbox_LookupPicker_FillsFields()
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim tb As MyTextbox = Box("Название банка", MyTextbox.FormatType.NoSet)
+        Dim f As Form = tb.FindForm
+        Dim id As New TextBox With {.Name = "idБанк"}
+        f.Controls.Add(id)
+        f.Show()
+        tb.My_Fields = {"idБанк", "Название банка"}
+        tb.My_SQL = "SELECT 0 AS Выбрать, 0 AS Кол_во, [idБанк], [Название банка] FROM [Банки]"
+        ' Пользователь отмечает Сбербанк в окне выбора и нажимает OK
+        Dim listed As String = ""
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim sel As FormMyCombobox_Select = Application.OpenForms.OfType(Of FormMyCombobox_Select).FirstOrDefault
+                               If sel Is Nothing Then Exit Sub
+                               t.Stop()
+                               Dim goods As Control = sel.Controls.Find("PageDataGrid1_Goods", True).Single
+                               Try
+                                   Dim rows = Data(goods)
+                                   listed = String.Join(",", rows.Select(Function(r) r("Название банка") & ""))
+                                   rows.First(Function(r) r("Название банка") = "Сбербанк")("Кол_во") = 1
+                               Finally
+                                   sel.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Single(Function(n) Not goods.Contains(n)).ButOK.PerformClick()
+                               End Try
+                           End Sub
+        t.Start()
+        tb.ContextMenuStrip.Items("EditMenuItem").PerformClick()
+        t.Stop()
+        Assert.Equal("Альфа-Банк,Сбербанк,ВТБ", listed)
+        Assert.Equal("Сбербанк", tb.Text)
+        Assert.Equal("2", id.Text)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    ' Форма записи контрагента RowIndex: навигатор PageNavigator1 и список MyComboBox idБанк типа TypeCombobox.
+    Private Function ComboForm(ByVal TypeCombobox As MyComboBox.EnumTypeCombobox, ByVal RowIndex As Integer) As MyComboBox
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim f As New Form With {.Width = 600, .Height = 400}
+        Dim pn As New PageNavigator With {.Name = "PageNavigator1", .Dock = DockStyle.Bottom}
+        Dim cb As New MyComboBox With {.Name = "idБанк", .My_TypeCombobox = TypeCombobox}
+        f.Controls.Add(cb) : f.Controls.Add(pn)
+        f.Show()
+        pn.LoadRecordSource(1, "SELECT * FROM [Контрагенты]", CommandType.Text, False, False)
+        pn.WaitLoading()
+        Pump()
+        pn.BindingSource1.Position = RowIndex
+        Application.DoEvents()
+        Return cb
+    End Function
+
+    <Fact>
+    Public Sub J11_MyComboBox_ListFromView_AndReferenceEditor()
+        Dim cb As MyComboBox = ComboForm(MyComboBox.EnumTypeCombobox.Редактор_справочник, 0)
+        Assert.Equal("Combobox_ALL_idБанк", cb.My_View.Name)
+        Assert.Equal({"Альфа-Банк", "ВТБ", "Сбербанк"}, cb.Items.Cast(Of Object).Select(Function(x) cb.GetItemText(x)).ToArray)
+        Assert.Equal(2, CInt(cb.SelectedValue))
+        ' "Справочник" открывает FormEditorTables на таблице представления списка
+        Dim shown As String = ""
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim ed As FormEditorTables = Application.OpenForms.OfType(Of FormEditorTables).FirstOrDefault
+                               If ed Is Nothing Then Exit Sub
+                               t.Stop()
+                               Try
+                                   shown = String.Join(",", Data(ed).Select(Function(r) r("Название банка") & ""))
+                               Finally
+                                   ed.Close()
+                               End Try
+                           End Sub
+        t.Start()
+        cb.ContextMenuStrip.Items("EditMenuItem").PerformClick()
+        t.Stop()
+        Assert.Equal("Альфа-Банк,Сбербанк,ВТБ", shown)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    ' Форма записи контрагента 1 на FormDefault (как формы программы): ключ idКонтрагент, вкладки groupTabs,
+    ' вкладка "Счета" с сеткой. Открыта навигатором каталога с позицией записи.
+    Private Function EditFormDefault() As FormDefault
+        INIT.CurrentMenu = INIT.MenuInfo(10)
+        Dim Parent As New PageNavigator
+        Parent.Parameters.CurrentPosition.Add("idКонтрагент", 1)
+        Dim f As New FormDefault With {.Name = "formКонтрагенты", .Width = 900, .Height = 600, .Tag = New Object() {Parent, "edit"}}
+        Dim tabs As New TabControl With {.Name = "groupTabs", .Dock = DockStyle.Fill}
+        tabs.TabPages.Add("Главная", "Главная")
+        tabs.TabPages.Add("Счета", "Счета")
+        tabs.TabPages("Счета").Controls.Add(New PageDataGrid With {.Name = "PageDataGrid1", .Dock = DockStyle.Fill})
+        ' Навигатор записи - первый PageNavigator1 формы (INIT.FindControl ищет в порядке элементов)
+        f.Controls.Add(New PageNavigator With {.Name = "PageNavigator1", .Dock = DockStyle.Bottom})
+        f.Controls.Add(New TextBox With {.Name = "idКонтрагент", .Dock = DockStyle.Top})
+        f.Controls.Add(tabs)
+        f.Show()
+        Pump()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J12_EditFormTabs_PropertiesArchiveAndChildGrid()
+        Dim f As FormDefault = EditFormDefault()
+        Dim tabs As TabControl = f.Controls.Find("groupTabs", True).OfType(Of TabControl).Single
+        Assert.Equal("1", f.Controls.Find("idКонтрагент", False).Single.Text)
+        Assert.Equal({"Главная", "Счета", "Свойства", "Архив"}, tabs.TabPages.Cast(Of TabPage).Select(Function(t) t.Name).ToArray)
+        ' Свойства записи 1 меню 10
+        tabs.SelectedTab = tabs.TabPages("Свойства")
+        Pump()
+        Dim props As PageProperties = tabs.TabPages("Свойства").Controls.OfType(Of PageProperties).Single
+        Assert.Equal({"ИНН=7701234567", "КПП=770101001"}, Data(props).Select(Function(r) r("Свойство") & "=" & r("Значение")).ToArray)
+        ' Архив: разделы - пункты меню, файлы раздела текущего меню
+        tabs.SelectedTab = tabs.TabPages("Архив")
+        Pump()
+        Dim arc As PageArchive = tabs.TabPages("Архив").Controls.OfType(Of PageArchive).Single
+        Dim files As PageArcFiles = arc.Controls.Find("PageArcFiles1", True).OfType(Of PageArcFiles).Single
+        Assert.Equal({"Договор с ООО Ромашка", "Реквизиты"}, Data(files).Select(Function(r) r("Notes") & "").ToArray)
+        ' Дочерняя сетка вкладки из Каталог_Счета_SELECT по ключу записи
+        tabs.SelectedTab = tabs.TabPages("Счета")
+        Pump()
+        Assert.Equal("Счета", tabs.TabPages("Счета").Text)
+        Dim g As PageDataGrid = tabs.TabPages("Счета").Controls.OfType(Of PageDataGrid).Single
+        Assert.Equal({"40702810900000000001", "40702810500000000002"}, Data(g).Select(Function(r) r("Счет") & "").ToArray)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J13_MyFormEdit_HostsMyPanelTable_WithDatabaseFields()
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(18, 0).PageNavigator1)
+        FormEvents.formDefault_Load(frm, EventArgs.Empty)
+        Pump()
+        Dim panel As MyPanelTable = frm.Controls.Find("Название", True).Single.Parent
+        Assert.Equal({"Название", "idБанк", "Email", "Сумма"}, panel.My_DatabaseFields.Items.Cast(Of MyDatabaseFields.FieldDatabase).Select(Function(x) x.ColumnName).ToArray)
+        Assert.Equal("ООО Ромашка", frm.Controls.Find("Название", True).Single.Text)
+        Dim bank As MyComboBox = frm.Controls.Find("idБанк", True).OfType(Of MyComboBox).Single
+        Assert.Equal(2, CInt(bank.SelectedValue))
+        Assert.Equal("Сбербанк", bank.Text)
+        Assert.Contains(panel.Controls.OfType(Of Label), Function(l) l.Text = "Банк:")
         Assert.Empty(TestDb.Shown)
     End Sub
 

@@ -17,9 +17,6 @@ INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [Me
 VALUES (16, 0, 1, 91, 'Документы', 'Документы (вкладка Документы)', 1, '', 'Каталог_Вкладка_Документы', 0, 'Документы', 'idДокумент', '-', 'SELECT * FROM [Документы]', 'SELECT * FROM [Документы]');
 
 -- Колонки сеток (PageDataGrid.Setting по GroupID = Tag меню).
-INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 1, 'Название', 'Название', 200, 0);
-INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 2, 'Email', 'Email', 150, 0);
-INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Контрагенты', 3, 'ДатаДоговора', 'Дата договора', 100, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 1, 'Документ', 'Документ', 250, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 2, 'Дата', 'Дата', 100, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Вкладка_Документы', 3, 'Примечание', 'Примечание', 250, 0);
@@ -33,14 +30,17 @@ INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName
 
 -- Представления, которые ищут формы (INIT.AllViews - представления этой базы); запрос выполняется в рабочей базе.
 CREATE VIEW [Combobox_ALL_idБанк] AS
-SELECT [idБанк], [Название банка] FROM [Банки] ORDER BY [Название банка];
+SELECT [idБанк], [Название банка]
+FROM [Банки]
+ORDER BY [Название банка];
 
 CREATE VIEW [AutoComplete_Название] AS
-SELECT DISTINCT [Название] FROM [Контрагенты];
+SELECT DISTINCT [Название]
+FROM [Контрагенты];
 
--- Справочники рабочей базы для PageTables (меню 14).
-INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Банки', '', 1, 'SELECT * FROM [Банки]', 'Справочник', '', 'Банки', '');
-INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Документы', '', 1, 'SELECT * FROM [Документы]', 'Справочник', '', 'Документы', '');
+-- Справочники рабочей базы: PageTables (меню 14) и FormEditorTables (Type TableUser, Tag - надпись пункта).
+INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Банки', '', 1, 'SELECT * FROM [Банки]', 'TableUser', 'Справочники', 'Банки', 'Банки');
+INSERT INTO [SET_Tables] ([IsOn], [TableName], [Control], [ConnectionID], [SQL], [Type], [Parent], [Notes], [Tag]) VALUES (1, 'Документы', '', 1, 'SELECT * FROM [Документы]', 'TableUser', 'Справочники', 'Документы', 'Документы');
 
 -- Колонки вкладок Анализ (Каталог_Анализ) и Свойства (ВСЕ_Свойства).
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 1, 'Nдок', '№', 50, 0);
@@ -51,3 +51,18 @@ INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 6, 'Описание', 'Описание', 250, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 1, 'Свойство', 'Свойство', 200, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 2, 'Значение', 'Значение', 300, 0);
+
+-- Вкладка "Счета" формы записи контрагента (FormDefault: вкладка Счета -> меню Каталог_Счета, сетка из Каталог_Счета_SELECT).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (17, 0, 1, 92, 'Счета', 'Счета контрагента (вкладка)', 1, '', 'Каталог_Счета', 0, 'Каталог_Вкладка_Банки', 'idСчет', '-', 'SELECT * FROM [Каталог_Вкладка_Банки]', '');
+
+-- 18: карточка контрагента на панели полей (MyForm_Edit размещает MyPanelTable; поля - группа SET_Columns из свойства GroupID).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (18, 1, 1, 15, 'Карточки контрагентов', 'Карточка контрагента на панели полей (MyPanelTable)', 1, 'menu_card.png', 'MyPanelTable', 0, 'Контрагенты', 'idКонтрагент', 'MyForm_Edit', 'SELECT * FROM [Контрагенты]', '');
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (18, 'frmCatalog', '', 'ReadOnly', 'False', 0);
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (18, 'MyForm_Edit', 'MyPanelTable', 'GroupID', 'Карточка_Контрагенты', 0);
+-- Поля карточки: ColumnStyle 1 текст, 4 деньги, 6 список (Combobox_ALL_<поле>), 11 дата.
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 1, 'Название', 'Название:', 1, 300);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 2, 'idБанк', 'Банк:', 6, 300);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 3, 'Email', 'Email:', 1, 300);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 4, 'Сумма', 'Сумма:', 4, 150);

@@ -76,10 +76,13 @@ CREATE TABLE [SUPPORT_Files] (
 
 -- Списки и автозаполнение полей контрагента (MyComboBox, MyTextbox).
 CREATE VIEW [Combobox_ALL_idБанк] AS
-SELECT [idБанк], [Название банка] FROM [Банки] ORDER BY [Название банка];
+SELECT [idБанк], [Название банка]
+FROM [Банки]
+ORDER BY [Название банка];
 
 CREATE VIEW [AutoComplete_Название] AS
-SELECT DISTINCT [Название] FROM [Контрагенты];
+SELECT DISTINCT [Название]
+FROM [Контрагенты];
 
 INSERT INTO [Банки] ([idБанк], [Название банка], [БИК]) VALUES (1, 'Альфа-Банк', '044525593');
 INSERT INTO [Банки] ([idБанк], [Название банка], [БИК]) VALUES (2, 'Сбербанк', '044525225');
@@ -107,3 +110,8 @@ INSERT INTO [Документы] ([Документ], [Дата], [Примеч�
 
 INSERT INTO [SUPPORT_Files] ([FileName], [Notes], [GroupID]) VALUES ('\\Архив\Контрагенты\Договор.docx', 'Договор с ООО Ромашка', 'Контрагенты');
 INSERT INTO [SUPPORT_Files] ([FileName], [Notes], [GroupID]) VALUES ('\\Архив\Контрагенты\Реквизиты.txt', 'Реквизиты', 'Контрагенты');
+
+-- Сетка вкладки "Счета" формы контрагента (FormDefault: <тег вкладки>_SELECT по ключу формы).
+CREATE VIEW [Каталог_Счета_SELECT] AS
+SELECT [idСчет], [idФирма] AS [idКонтрагент], [Название банка], [Счет], [Комментарий]
+FROM [Каталог_Вкладка_Банки];
