@@ -166,6 +166,10 @@ Public Class MyComboBox : Inherits ComboBox
             BindingSource1 = PageNavigator1.BindingSource1
         End If
 
+        ' The bound column must carry the same name as My_Name, which falls back to the control's
+        ' Name.
+        Me.DataBindings.Add("SelectedValue", BindingSource1, Me.My_Name)
+
         If My_SQL = "" Then
             ' The asterisk is replaced by the binding name, so "Combobox_ALL_*" for a control
             ' named City looks up view "Combobox_ALL_City".
@@ -183,11 +187,6 @@ Public Class MyComboBox : Inherits ComboBox
             ' Под Mono привязка не перечитывает значение, когда список приходит после неё: читаем снова.
             Me.DataBindings("SelectedValue").ReadValue()
         End If
-
-        ' The bound column must carry the same name as My_Name, which falls back to the control's
-        ' Name. Bound after the list is filled: filling selects the first item, which would
-        ' otherwise replace the record's value.
-        Me.DataBindings.Add("SelectedValue", BindingSource1, Me.My_Name)
 
         Loaded = True
     End Sub

@@ -128,9 +128,7 @@ Partial Public Class MyPanelTable
     ''' </summary>
     Sub AddLabel(c As Control)
         Try
-            ' The cell c was added to: Mono's GetPositionFromControl throws until the panel's first
-            ' layout, and the designer formats the panel before that.
-            Dim pos As TableLayoutPanelCellPosition = GetCellPosition(c)
+            Dim pos As TableLayoutPanelCellPosition = GetPositionFromControl(c)
             If pos.Column >= 1 And pos.Row >= 0 Then
                 Dim ctr As Object = GetControlFromPosition(pos.Column - 1, pos.Row)
 
@@ -188,14 +186,13 @@ Partial Public Class MyPanelTable
             End If
 
 
-            ' Cells as in AddLabel (Mono's GetPositionFromControl throws before the first layout).
-            Dim posl As TableLayoutPanelCellPosition = GetCellPosition(l)
-            Dim posc As TableLayoutPanelCellPosition = GetCellPosition(c)
+            Dim posl As TableLayoutPanelCellPosition = GetPositionFromControl(l)
+            Dim posc As TableLayoutPanelCellPosition = GetPositionFromControl(c)
             If (posc.Column - 1) = posl.Column And posc.Row = posl.Row Then Exit Sub
 
 
             If l IsNot Nothing Then
-                Dim pos As TableLayoutPanelCellPosition = GetCellPosition(c)
+                Dim pos As TableLayoutPanelCellPosition = GetPositionFromControl(c)
                 If pos.Column >= 1 And pos.Row >= 0 Then
                     l.Dispose()
                     l = Nothing
