@@ -525,9 +525,7 @@ Partial Public Class PageDataGrid
     Private Sub PasteClipboard()
         Try
             Dim s As String = Clipboard.GetText()
-            ' Lines are split on LF only, so with CRLF text the last cell of each line keeps its
-            ' trailing CR.
-            Dim lines As String() = s.Split(ControlChars.Lf)
+            Dim lines As String() = s.Replace(ControlChars.Cr, "").Split(ControlChars.Lf)
 
             Dim failedSet As New List(Of DataGridViewCell)()
             Dim rowCount As Integer = 0
@@ -554,17 +552,16 @@ Partial Public Class PageDataGrid
                             ' the paste, and cells already set keep their new values.
                             cell.Value = Convert.ChangeType(cells(i), cell.ValueType)
                             cell.Style.BackColor = Color.Yellow
-                        Else
-                            rowCount += 1
                         End If
+                    Else
+                        rowCount += 1
                     End If
                 Next
                 row += 1
-
-                If rowCount > 0 Then
-                    MessageBox.Show(String.Format("{0} обновление не удалось из-за настройки колонки таблицы только для чтения", rowCount))
-                End If
             Next
+            If rowCount > 0 Then
+                MessageBox.Show(String.Format("{0} обновление не удалось из-за настройки колонки таблицы только для чтения", rowCount))
+            End If
         Catch ex As FormatException
             MessageBox.Show("Данные, которые Вы вставили имеют неправильный формат для ячейки")
             Return

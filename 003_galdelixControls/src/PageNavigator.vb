@@ -460,9 +460,10 @@ Public Class PageNavigator
         End If
     End Sub
 
+    Private Saving As Boolean
     ''' <summary>
     ''' Changes are saved automatically only when all of these hold: the navigator is in a
-    ''' PageDataGrid whose active control is a MyEditorTable, the editor is not of Form type, no
+    ''' PageDataGrid whose MyEditorTable holds the focus, the editor is not of Form type, no
     ''' adapter error is pending, and the current menu's EditorDataGrid property is true.
     ''' </summary>
     Public Sub BindingSource1_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles BindingSource1.ListChanged
@@ -472,10 +473,17 @@ Public Class PageNavigator
                 If Parameters.MyAdapter.CurrentError <> "" Then Exit Sub
                 If TypeOf (Me.Parent.GetContainerControl) Is PageDataGrid Then
                     If PageDataGrid1 Is Nothing Then Exit Sub
-                    If TypeOf (PageDataGrid1.ActiveControl) Is MyEditorTable Then
+                    If PageDataGrid1.DataGridView1.ContainsFocus Then
                         If Me.MyEditor.Type = EditorParameters.TypeEditor.Form Then Exit Sub
-                        If CBool(INIT.GetPropertyCurrentMenu("EditorDataGrid", True)) Then
-                            Record_Save()
+                        If CBool(INIT.GetPropertyCurrentMenu("EditorDataGrid", True)) AndAlso Not Saving Then
+                            ' Under Mono the row changes while the grid is still leaving the cell, and
+                            ' the save's own EndEdit raises this event again: the save waits for the
+                            ' grid to finish and runs once.
+                            Saving = True
+                            BeginInvoke(New MethodInvoker(Sub()
+                                                              Record_Save()
+                                                              Saving = False
+                                                          End Sub))
                         End If
                     End If
                 End If
