@@ -75,7 +75,7 @@ Partial Class MyForm_Edit
         Me.PanelMain.AutoSize = True
         Me.PanelMain.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.PanelMain.Controls.Add(Me.TableALL)
-        Me.PanelMain.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PanelMain.Dock = System.Windows.Forms.DockStyle.None
         Me.PanelMain.Location = New System.Drawing.Point(3, 16)
         Me.PanelMain.Name = "PanelMain"
         Me.PanelMain.Padding = New System.Windows.Forms.Padding(5, 5, 5, 5)

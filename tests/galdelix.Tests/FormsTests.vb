@@ -61,6 +61,16 @@ Public Class FormsTests
         frm.Dispose()
     End Sub
 
+    ' Поля, построенные по колонкам каталога, не раздувают форму за пределы экрана (Mono: панель с Dock=Fill в GroupBox с AutoSize).
+    <Theory>
+    <InlineData(2)>
+    <InlineData(10)>
+    Public Sub J8_MyFormEdit_FitsWorkingArea(ByVal MenuID As Integer)
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(MenuID, 0).PageNavigator1)
+        Pump()
+        Assert.InRange(frm.Height, 1, Screen.FromControl(frm).WorkingArea.Height)
+    End Sub
+
     <Fact>
     Public Sub J13_MyFormEdit_HostsPageBank_WithAccountsOfRecord()
         Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(11, 0).PageNavigator1)
