@@ -10,23 +10,11 @@ Public Class FormsTests
     ' Загрузка сетки (AsyncDataset) возвращается в поток окон, как в программе.
     Public Sub New()
         TestDb.Fresh()
-        If Not TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
-            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        End If
-    End Sub
-
-    Private Shared Sub Pump(Optional ByVal ms As Integer = 300)
-        Dim t As Date = Now.AddMilliseconds(ms)
-        Do While Now < t
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
+        TestDb.UseFormsContext()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Close()
-        Next
+        TestDb.CloseForms()
     End Sub
 
     ' Форма редактирования записи каталога: PageNavigator.Record_Edit открывает FormNameEdit меню по имени.

@@ -14,23 +14,11 @@ Public Class ReportsTests
         TestDb.Fresh()
         ' Как старт программы: CreateObject находит заместителей по ProgId в загруженных сборках.
         System.Reflection.Assembly.Load("galdelixOffice")
-        If Not TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
-            SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        End If
+        TestDb.UseFormsContext()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Close()
-        Next
-    End Sub
-
-    Private Shared Sub Pump(Optional ByVal ms As Integer = 300)
-        Dim t As Date = Now.AddMilliseconds(ms)
-        Do While Now < t
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop
+        TestDb.CloseForms()
     End Sub
 
     Private Shared Function Arc(ByVal name As String) As String

@@ -70,4 +70,26 @@ Public Module TestDb
         Catch
         End Try
     End Sub
+    ''' <summary>
+    ''' Загрузки в фоне (AsyncDataset) возвращаются в поток окон, как в программе.
+    ''' </summary>
+    Public Sub UseFormsContext()
+        If Not TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+            SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        End If
+    End Sub
+
+    Public Sub Pump(Optional ByVal ms As Integer = 300)
+        Dim t As Date = Now.AddMilliseconds(ms)
+        Do While Now < t
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Public Sub CloseForms()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Close()
+        Next
+    End Sub
 End Module
