@@ -10,23 +10,11 @@ Public Class FormsTests
     ' Загрузка сетки (AsyncDataset) возвращается в поток окон, как в программе.
     Public Sub New()
         TestDb.Fresh()
-        If Not TypeOf Threading.SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
-            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        End If
-    End Sub
-
-    Private Shared Sub Pump(Optional ByVal ms As Integer = 300)
-        Dim t As Date = Now.AddMilliseconds(ms)
-        Do While Now < t
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
+        TestDb.UseFormsContext()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            f.Close()
-        Next
+        TestDb.CloseForms()
     End Sub
 
     ' Форма редактирования записи каталога: PageNavigator.Record_Edit открывает FormNameEdit меню по имени.
@@ -59,6 +47,16 @@ Public Class FormsTests
         Assert.IsType(Of PageTables)(frm.GetUserControl("PageTables"))
         Assert.Null(frm.GetUserControl("Каталог_Контрагенты"))
         frm.Dispose()
+    End Sub
+
+    ' Поля, построенные по колонкам каталога, не раздувают форму за пределы экрана (Mono: панель с Dock=Fill в GroupBox с AutoSize).
+    <Theory>
+    <InlineData(2)>
+    <InlineData(10)>
+    Public Sub J8_MyFormEdit_FitsWorkingArea(ByVal MenuID As Integer)
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(MenuID, 0).PageNavigator1)
+        Pump()
+        Assert.InRange(frm.Height, 1, Screen.FromControl(frm).WorkingArea.Height)
     End Sub
 
     <Fact>
