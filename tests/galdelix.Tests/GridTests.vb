@@ -13,14 +13,6 @@ Public Class GridTests
         INIT.LoginConnectionID = 1
     End Sub
 
-    Private Shared Sub Pump(Optional ByVal ms As Integer = 300)
-        Dim t As Date = Now.AddMilliseconds(ms)
-        Do While Now < t
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
     ' FormEditorTables: правимая сетка справочника (PageDataGrid над MyEditorTable).
     Private Shared Function Goods(ByVal f As FormEditorTables) As PageDataGrid
         f.Show()
