@@ -473,7 +473,7 @@ Partial Class formРезультаты
         Me.idФирма.My_Filter = ""
         Me.idФирма.My_Name = "idФирма"
         Me.idФирма.My_SQL = ""
-        Me.idФирма.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
+        Me.idФирма.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Редактор_карточка
         Me.idФирма.Name = "idФирма"
         Me.idФирма.Size = New System.Drawing.Size(671, 25)
         Me.idФирма.TabIndex = 1
@@ -491,7 +491,7 @@ Partial Class formРезультаты
         Me.idФирма1.My_Filter = ""
         Me.idФирма1.My_Name = "idФирма"
         Me.idФирма1.My_SQL = ""
-        Me.idФирма1.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Расширяемый
+        Me.idФирма1.My_TypeCombobox = galdelix.Controls.MyComboBox.EnumTypeCombobox.Редактор_карточка
         Me.idФирма1.Name = "idФирма1"
         Me.idФирма1.Size = New System.Drawing.Size(671, 25)
         Me.idФирма1.TabIndex = 15

@@ -16,9 +16,12 @@ Public Module MyEvents
                 Case "Login" : FormName = "MyForm_Login"
                 Case "FormMain" : FormName = "MyForm_Main"
             End Select
+            ' Формы программы (galdelix.*) ищутся во всех загруженных сборках, сначала - в запущенной.
             Dim T As Type = Nothing
-            Dim Main As Assembly = Assembly.GetEntryAssembly()
-            If Main IsNot Nothing Then T = Main.GetType("galdelix." & FormName, False, True)
+            For Each Main As Assembly In {Assembly.GetEntryAssembly()}.Concat(AppDomain.CurrentDomain.GetAssemblies())
+                If Main IsNot Nothing Then T = Main.GetType("galdelix." & FormName, False, True)
+                If T IsNot Nothing Then Exit For
+            Next
             If T Is Nothing Then T = GetType(MyEvents).Assembly.GetType("galdelix.Controls." & FormName, False, True)
             If T Is Nothing OrElse Not GetType(Form).IsAssignableFrom(T) Then
                 MsgBox("Форма '" & FormName & "' не найдена!", MsgBoxStyle.Critical, "OpenFormByTag")

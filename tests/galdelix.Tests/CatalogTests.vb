@@ -85,13 +85,13 @@ Public Class CatalogTests
     Public Sub J7_AddCopyDeleteThroughToolbar()
         Dim frm As FormCatalog = OpenCatalog(2)
         Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
-        ' Добавить: новая запись получает счётчик и открывается в форме правки меню (MyForm_Edit).
+        ' Добавить: новая запись получает счётчик и открывается в форме правки меню (formФирмы).
         MyEvents.TopButtonClick(frm, "new")
         Pump()
-        Dim ed As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Single
+        Dim ed As Form = Application.OpenForms.OfType(Of galdelix.formФирмы).Single
         Assert.Equal(4, Work("SELECT COUNT(*) FROM [Фирмы]").Rows(0)(0))
         Assert.Empty(TestDb.Shown)
-        Assert.Equal(4, CType(INIT.FindControl(ed.Controls, "idФирма"), ComboBox).SelectedValue)
+        Assert.Equal("4", INIT.FindControl(ed.Controls, "idФирма").Text)
         Assert.Equal(1, g.Rows.Count)
         ed.Close()
         ' Копировать первую фирму.
@@ -103,7 +103,7 @@ Public Class CatalogTests
         Dim copy As DataTable = Work("SELECT * FROM [Фирмы] WHERE [idФирма]=5")
         Assert.Equal("ООО Ромашка", copy.Rows(0)("Фирма"))
         Assert.Equal("Москва", copy.Rows(0)("Город"))
-        ed = Application.OpenForms.OfType(Of MyForm_Edit).Single
+        ed = Application.OpenForms.OfType(Of galdelix.formФирмы).Single
         Assert.Equal("ООО Ромашка", INIT.FindControl(ed.Controls, "Фирма").Text)
         ed.Close()
         Assert.Empty(TestDb.Shown)
@@ -178,6 +178,26 @@ Public Class CatalogTests
         Field(card, "РезультатКонтакта").Text = "не сохранять"
         Click(card, "ButCancel")
         Assert.Equal("Договорились о поставке", Work("SELECT * FROM [Результаты] WHERE [idРезультатКонтакта]=1").Rows(0)("РезультатКонтакта"))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J11_FirmCardFromResultCard_OpensFirmAndSaves()
+        ' "Карточка" в меню поля idФирма открывает форму правки меню с таблицей списка (formФирмы) по выбранному коду.
+        Dim card As Form = OpenResult(OpenCatalog(1), 1)
+        Dim firm As MyComboBox = Field(card, "idФирма")
+        Dim item As ToolStripItem = firm.ContextMenuStrip.Items("Card")
+        Assert.True(item.Available)
+        Assert.False(firm.ContextMenuStrip.Items("EditMenuItem").Available)
+        item.PerformClick()
+        Pump()
+        Dim firmCard As Form = Application.OpenForms.OfType(Of galdelix.formФирмы).Single
+        Assert.Equal(CStr(firm.SelectedValue), Field(firmCard, "idФирма").Text)
+        Assert.Equal("АО Василёк", Field(firmCard, "Фирма").Text)
+        Field(firmCard, "Город").Text = "Тверь"
+        Click(firmCard, "ButOK")
+        Assert.Equal("Тверь", Work("SELECT [Город] FROM [Фирмы] WHERE [Фирма]='АО Василёк'").Rows(0)(0))
+        Assert.False(firmCard.Visible)
         Assert.Empty(TestDb.Shown)
     End Sub
 

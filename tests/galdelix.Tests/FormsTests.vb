@@ -51,7 +51,7 @@ Public Class FormsTests
 
     ' Поля, построенные по колонкам каталога, не раздувают форму за пределы экрана (Mono: панель с Dock=Fill в GroupBox с AutoSize).
     <Theory>
-    <InlineData(2)>
+    <InlineData(3)>
     <InlineData(10)>
     Public Sub J8_MyFormEdit_FitsWorkingArea(ByVal MenuID As Integer)
         Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(MenuID, 0).PageNavigator1)

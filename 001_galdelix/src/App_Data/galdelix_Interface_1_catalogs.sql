@@ -4,9 +4,9 @@
 -- 1: результаты контактов, карточка - форма программы formРезультаты (тег по имени формы: Каталог_Результаты).
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
 VALUES (1, 1, 1, 1, 'Результаты контактов', 'Результаты контактов с клиентами', 1, 'menu_results.png', 'Каталог_Результаты', 1, 'Результаты', 'idРезультатКонтакта', 'formРезультаты', 'SELECT * FROM [Результаты]', '');
--- 2: клиенты, без своей формы: карточка MyForm_Edit строится по колонкам каталога.
+-- 2: клиенты: карточка formФирмы (её же открывает пункт "Карточка" поля idФирма формы formРезультаты).
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
-VALUES (2, 1, 1, 2, 'Клиенты', 'Компании клиентов', 1, 'menu_clients.png', 'Каталог_Фирмы', 1, 'Фирмы', 'idФирма', 'MyForm_Edit', 'SELECT * FROM [Фирмы]', '');
+VALUES (2, 1, 1, 2, 'Клиенты', 'Компании клиентов', 1, 'menu_clients.png', 'Каталог_Фирмы', 1, 'Фирмы', 'idФирма', 'formФирмы', 'SELECT * FROM [Фирмы]', '');
 -- 3: журнал звонков: строк больше Page_Size.
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
 VALUES (3, 1, 1, 3, 'Журнал звонков', 'Звонки клиентов', 1, 'menu_calls.png', 'Каталог_Звонки', 1, 'Звонки', 'idЗвонок', 'MyForm_Edit', 'SELECT * FROM [Звонки]', '');
