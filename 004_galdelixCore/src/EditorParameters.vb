@@ -19,6 +19,16 @@ Public Class EditorParameters
     Public FormNameEdit As String = ""
     Public FormControlName As String = ""
     Public Status As String = ""
-    Public IsDataGridView As Boolean = False
+    Private _IsDataGridView As Boolean = False
+    ''' <summary>Записи правятся в сетке: редактор - DataGridView (PageDataGrid сохраняет строку при уходе с неё).</summary>
+    Public Property IsDataGridView As Boolean
+        Get
+            Return _IsDataGridView
+        End Get
+        Set(ByVal value As Boolean)
+            _IsDataGridView = value
+            If value Then Type = TypeEditor.DataGridView
+        End Set
+    End Property
     Public IsReadOnly As Boolean = True
 End Class

@@ -85,6 +85,32 @@ Public Class SettingsTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    ' Из главного окна, до каталога (текущего меню нет: вкладка "Свойства" - в базе интерфейса).
+    ' Правка в сетке настроек (PageDataGrid.Setting: записи правятся в сетке) пишется в базу при уходе со строки.
+    <Fact>
+    Public Sub J14_SettingGridEditIsSavedOnRowLeave()
+        INIT.CurrentMenu = Nothing
+        Using f As New FormSetting
+            f.Show()
+            Pump()
+            Settle()
+            Find(Of TabControl)(f, "groupTabs").SelectedIndex = 1
+            Pump()
+            Dim dgv As DataGridView = Find(Of PageDataGrid)(f, "PageDataGrid_Connections").DataGridView1
+            Loaded(Find(Of PageDataGrid)(f, "PageDataGrid_Connections").PageNavigator1)
+            Dim r As DataGridViewRow = dgv.Rows.Cast(Of DataGridViewRow).First(Function(x) x.Cells("ConnectionID").Value = 2)
+            dgv.Focus()
+            dgv.CurrentCell = r.Cells("Caption")
+            Pump()
+            dgv.BeginEdit(True)
+            dgv.EditingControl.Text = "[ИМПОРТ] 2"
+            dgv.CurrentCell = dgv.Rows(0).Cells("Caption")
+            Pump()
+            Assert.Equal("[ИМПОРТ] 2", Rows(0, "SELECT [Caption] FROM [SET_ConnectionStrings] WHERE [ConnectionID]=2").Rows(0)(0))
+        End Using
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
     <Fact>
     Public Sub J14_MenuRowOpensFormSettingMenuWithImageChooser()
         Using f As New FormSetting

@@ -22,3 +22,12 @@ VALUES (1, 'Товары', 1, 'TableUser', 'Товары', 'Товары');
 -- Сетки FormSetting (PageDataGrid.Setting по Tag): строка меню открывается в FormSettingMenu.
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [ProgramID], [Tag], [MainTable], [FieldID], [FormNameEdit])
 VALUES (21, 1, 0, 901, 'Настройки: меню', 0, 'Setting_Main_Menu', 'SET_Menu', 'MenuID', 'FormSettingMenu');
+
+-- Вкладка "Свойства" FormSetting (PageProperties, ParentID и MenuID - меню 20): до открытия каталога текущего меню нет, соединение 0 - эта база.
+CREATE TABLE [ВСЕ_Свойства] (
+    [СвойствоID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [ParentID] INTEGER,
+    [MenuID] INTEGER,
+    [Свойство] TEXT,
+    [Значение] TEXT
+);
