@@ -169,6 +169,19 @@ Partial Public Class PageDataGrid
         End If
     End Sub
 
+    ' Под Mono ячейка столбца-списка показывает код, а не текст списка: текст берётся из строк списка столбца.
+    Private Sub DataGridView1_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
+        Dim combo As DataGridViewComboBoxColumn = TryCast(DataGridView1.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If combo Is Nothing OrElse Not TypeOf combo.DataSource Is DataTable OrElse e.Value Is Nothing OrElse combo.DisplayMember = "" Then Return
+        For Each r As DataRow In CType(combo.DataSource, DataTable).Rows
+            If r(combo.ValueMember).ToString = e.Value.ToString Then
+                e.Value = r(combo.DisplayMember).ToString
+                e.FormattingApplied = True
+                Return
+            End If
+        Next
+    End Sub
+
     Private Sub DataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
         If (e.ColumnIndex = -1) Or (e.RowIndex = -1) Then Return
         ' Only combo columns are handled: a value missing from the list marks the row instead of

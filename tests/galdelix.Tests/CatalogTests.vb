@@ -36,6 +36,9 @@ Public Class CatalogTests
         Next
         Assert.Equal(3, g.Rows.Count)
         Assert.Equal("Договорились о поставке", g.Rows(0).Cells("РезультатКонтакта").Value)
+        ' Столбец-список (ColumnStyle 6) показывает текст из своего списка, а хранит код.
+        Assert.IsType(Of DataGridViewComboBoxColumn)(g.Columns("idФирма"))
+        Assert.Equal("ООО Ромашка", g.Rows(0).Cells("idФирма").FormattedValue)
         Assert.Empty(TestDb.Shown)
     End Sub
 
