@@ -17,28 +17,9 @@ Public Class SettingsTests
         INIT.LoginConnectionID = Work
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal f As Control, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Rows(ByVal connectionID As Integer, ByVal sql As String) As DataTable
         Return INIT.GetDataset(sql, CommandType.Text, connectionID).Tables(0)
     End Function
-
-    Private Shared Sub Pump()
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-        Next
-    End Sub
-
-    ' Дать фоновым загрузкам и окнам сообщений закончиться.
-    Private Shared Sub Settle()
-        Dim until As Date = Now.AddSeconds(1.5)
-        While Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
 
     ' Загрузка сетки асинхронная (AsyncDataset): ждём, пока строки дойдут до BindingSource.
     Private Shared Sub Loaded(ByVal nav As PageNavigator)
@@ -64,7 +45,7 @@ Public Class SettingsTests
             f.Show()
             Pump()
             ' Вкладка "Свойства" (PageProperties, J12) читает представление ВСЕ_Свойства рабочей базы - не эта работа.
-            Settle()
+            Pump(1500)
             TestDb.Shown.Clear()
             Find(Of CheckBox)(f, "cbГлавноеМеню").Checked = False
             Pump()
@@ -93,7 +74,7 @@ Public Class SettingsTests
         Using f As New FormSetting
             f.Show()
             Pump()
-            Settle()
+            Pump(1500)
             Find(Of TabControl)(f, "groupTabs").SelectedIndex = 1
             Pump()
             Dim dgv As DataGridView = Find(Of PageDataGrid)(f, "PageDataGrid_Connections").DataGridView1
@@ -115,7 +96,7 @@ Public Class SettingsTests
     Public Sub J14_MenuRowOpensFormSettingMenuWithImageChooser()
         Using f As New FormSetting
             f.Show()
-            Settle()
+            Pump(1500)
             TestDb.Shown.Clear()
             Find(Of CheckBox)(f, "cbГлавноеМеню").Checked = False
             Pump()
@@ -207,7 +188,7 @@ Public Class SettingsTests
             Dim sync As Button = Find(Of Button)(m, "But_Sync")
             Assert.True(sync.Visible)
             sync.PerformClick()
-            Settle()
+            Pump(1500)
         End Using
         Dim t As DataTable = Rows(Work, "SELECT [ТоварID], [Наименование], [Цена] FROM [Товары] ORDER BY [ТоварID]")
         Assert.Equal(New Integer() {1, 2, 4}, t.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray)
@@ -252,7 +233,7 @@ Public Class SettingsTests
             s.Show()
             Pump()
             Find(Of Button)(s, "OK").PerformClick()
-            Settle()
+            Pump(1500)
         End Using
         Dim t As DataTable = Rows(7, "SELECT [ТоварID], [Наименование] FROM [Товары] ORDER BY [ТоварID]")
         ' Строка 1 обновлена, 3 удалена; новая строка 2 уходит в SqlBulkCopy (Mono SqlClient), который
@@ -270,7 +251,7 @@ Public Class SettingsTests
             Dim book As ComboBox = Find(Of ComboBox)(f, "FileNameExcel")
             Assert.Equal("Товары.xlsx", book.Text)
             Find(Of Button)(f, "ButImport").PerformClick()
-            Settle()
+            Pump(1500)
         End Using
         Dim t As DataTable = Rows(Work, "SELECT [Код], [Наименование], [Цена] FROM [Товары] ORDER BY [Код]")
         Assert.Equal(New String() {"A-01", "A-02", "A-03", "A-05"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray)

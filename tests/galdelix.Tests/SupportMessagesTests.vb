@@ -17,10 +17,6 @@ Public Class SupportMessagesTests
         TestDb.Fresh()
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal f As Control, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Value(ByVal sql As String) As Object
         Return INIT.GetDataset(sql, CommandType.Text, Work).Tables(0).Rows(0)(0)
     End Function

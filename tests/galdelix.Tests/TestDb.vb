@@ -87,6 +87,11 @@ Public Module TestDb
         Loop
     End Sub
 
+    ''' <summary>Элемент формы по имени, на любой глубине.</summary>
+    Public Function Find(Of T As Control)(ByVal f As Control, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
     Public Sub CloseForms()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Close()
