@@ -99,25 +99,3 @@ INSERT INTO [MyData_BUFFER] ([Buffer], [ControlName]) VALUES ('Ромашка', 
 INSERT INTO [MyData_BUFFER] ([Buffer], [ControlName]) VALUES ('прайс', 'txtFind');
 INSERT INTO [MyData_BUFFER] ([Buffer], [ControlName]) VALUES ('Москва', 'txtFind');
 
--- Те же списки и в рабочей базе (запрос представления выполняется на соединении меню).
-CREATE VIEW [Combobox_ALL_idФирма] AS
-SELECT [idФирма], [Фирма]
-FROM [Фирмы] ORDER BY [Фирма];
-CREATE VIEW [Combobox_ALL_idКонтЛицо] AS
-SELECT [idКонтЛицо], [ФИО]
-FROM [КонтЛица] ORDER BY [ФИО];
-CREATE VIEW [Combobox_ALL_idВидКонтакта] AS
-SELECT [idВидКонтакта], [ВидКонтакта]
-FROM [ВидыКонтакта];
-CREATE VIEW [Combobox_ALL_idСпособКонтакта] AS
-SELECT [idСпособКонтакта], [СпособКонтакта]
-FROM [СпособыКонтакта];
-CREATE VIEW [Combobox_ALL_idСпособСледКонтакта] AS
-SELECT [idСпособКонтакта] AS [idСпособСледКонтакта], [СпособКонтакта]
-FROM [СпособыКонтакта];
-CREATE VIEW [Combobox_ALL_idМенеджер] AS
-SELECT [idМенеджер], [Менеджер]
-FROM [Менеджеры];
-CREATE VIEW [Combobox_ALL_idРезультатСтатус] AS
-SELECT [idРезультатСтатус], [РезультатСтатус]
-FROM [РезультатСтатусы];

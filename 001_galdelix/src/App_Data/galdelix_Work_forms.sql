@@ -75,11 +75,6 @@ CREATE TABLE [SUPPORT_Files] (
 );
 
 -- Списки и автозаполнение полей контрагента (MyComboBox, MyTextbox).
-CREATE VIEW [Combobox_ALL_idБанк] AS
-SELECT [idБанк], [Название банка]
-FROM [Банки]
-ORDER BY [Название банка];
-
 CREATE VIEW [AutoComplete_Название] AS
 SELECT DISTINCT [Название]
 FROM [Контрагенты];
