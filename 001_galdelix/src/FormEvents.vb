@@ -28,6 +28,8 @@ Public Module FormEvents
                 panel.My_AutoFormat = True
                 panel.My_GroupID = INIT.GetPropertyByName("GroupID", Menu.Tag, "MyForm_Edit", Menu.MenuID)
                 Dim bs As BindingSource = DirectCast(FindByType(frm, "PageNavigator"), PageNavigator).BindingSource1
+                ' Навигатор формы держит весь набор каталога: панель стоит на записи каталога.
+                bs.Position = bs.Find(Menu.FieldID, ParentID)
                 For Each c As Control In panel.Controls
                     If TypeOf c Is MyComboBox Then DirectCast(c, MyComboBox).LoadDataBindings(bs)
                     If TypeOf c Is MyTextbox Then DirectCast(c, MyTextbox).LoadDataBindings(bs)

@@ -7,6 +7,9 @@ Partial Class PageNavigator
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
             If disposing AndAlso components IsNot Nothing Then
+                ' Mono's BindingSource still hears its list after Dispose (.NET's stops): a closed form's
+                ' navigator on a list it shares (MyForm_Edit on the catalog's data set) must hear no more.
+                BindingSource1.RaiseListChangedEvents = False
                 components.Dispose()
             End If
         Finally

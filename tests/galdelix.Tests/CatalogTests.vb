@@ -204,6 +204,36 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    ''' <summary>Запись row каталога в MyForm_Edit, как её открывает кнопка "Изменить" верхней панели; страницу грузит обработчик программы (его зовёт MyEvents.RunMain).</summary>
+    Private Shared Function EditRecord(ByVal frm As FormCatalog, ByVal row As Integer) As MyForm_Edit
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        g.CurrentCell = g.Rows(row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        MyEvents.TopButtonClick(frm, "edit")
+        Dim ed As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
+        FormEvents.formDefault_Load(ed, EventArgs.Empty)
+        Pump()
+        Return ed
+    End Function
+
+    <Fact>
+    Public Sub J13_PanelCardOfSecondRecord_ShowsAndSavesIt()
+        Dim ed As MyForm_Edit = EditRecord(OpenCatalog(18), 1)
+        Assert.Equal("ИП Иванов", Field(ed, "Название").Text)
+        Field(ed, "Email").Text = "new@ivanov.ru"
+        Click(ed, "ButOK")
+        Assert.Equal("new@ivanov.ru", Work("SELECT [Email] FROM [Контрагенты] WHERE [idКонтрагент]=2").Rows(0)(0))
+        Assert.Equal("info@romashka.ru", Work("SELECT [Email] FROM [Контрагенты] WHERE [idКонтрагент]=1").Rows(0)(0))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J13_PanelCardAfterCancel_ShowsNewChoice()
+        Dim frm As FormCatalog = OpenCatalog(18)
+        Click(EditRecord(frm, 0), "ButCancel")
+        Assert.Equal("ИП Иванов", Field(EditRecord(frm, 1), "Название").Text)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
     <Fact>
     Public Sub J9_PagingWithPageSizeAndTrialCut()
         ' Пробный период не задан (Reg.d не выставляется): из 60 звонков при Page_Size 20 видны первые 50.
