@@ -159,7 +159,10 @@ Public Class FormMyCombobox_Edit
         Me.PageNavigator1.Record_Save1()
 
         Dim Grid As ComboBox = Me.MyArgs(0)
+        ' The new list stands on its first row: the value chosen in the list is set again.
+        Dim Value As Object = Grid.SelectedValue
         Fill.Combobox(Grid, Me.MyArgs(1), Me.MyArgs(2), True, False)
+        Grid.SelectedValue = Value
         Me.PageNavigator1.CloseParentForm()
     End Sub
 

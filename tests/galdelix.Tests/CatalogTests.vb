@@ -235,6 +235,21 @@ Public Class CatalogTests
     End Sub
 
     <Fact>
+    Public Sub J11_ChosenListValueSurvivesListEditorOK()
+        Dim ed As MyForm_Edit = EditRecord(OpenCatalog(10), 0)
+        Dim bank As ComboBox = Field(ed, "idБанк")
+        bank.SelectedValue = 3
+        bank.ContextMenuStrip.Items("ИзменитьToolStripMenuItem").PerformClick()
+        Dim list As FormMyCombobox_Edit = Application.OpenForms.OfType(Of FormMyCombobox_Edit).Single
+        Find(Of PageNavigator)(list, "PageNavigator1").Parameters.DataSet.Tables(0).Select("[idБанк]=3")(0)("Название банка") = "Банк ВТБ"
+        Click(list, "butOK")
+        Assert.Equal("Банк ВТБ", bank.Text)
+        Click(ed, "ButOK")
+        Assert.Equal(3, Work("SELECT [idБанк] FROM [Контрагенты] WHERE [idКонтрагент]=1").Rows(0)(0))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
     Public Sub J9_PagingWithPageSizeAndTrialCut()
         ' Пробный период не задан (Reg.d не выставляется): из 60 звонков при Page_Size 20 видны первые 50.
         Assert.Equal(Date.MinValue, Reg.d)
