@@ -210,15 +210,11 @@ Public Class FormsTests
 
     <Fact>
     Public Sub J11_MyTextbox_LookupPicker_FillsFields()
-        INIT.CurrentMenu = INIT.MenuInfo(10)
-        Dim tb As MyTextbox = Box("Название банка", MyTextbox.FormatType.NoSet)
-        Dim f As Form = tb.FindForm
-        Dim id As New TextBox With {.Name = "idБанк"}
-        f.Controls.Add(id)
-        f.Show()
-        tb.My_Fields = {"idБанк", "Название банка"}
-        tb.My_SQL = "SELECT 0 AS Выбрать, 0 AS Кол_во, [idБанк], [Название банка] FROM [Банки]"
-        ' Пользователь отмечает Сбербанк в окне выбора и нажимает OK
+        ' Поле "Название" формы контрагента (меню 19) выбирает название из фирм-клиентов
+        Dim f As FormDefault = OpenCard(1)
+        Dim tb As MyTextbox = Find(Of MyTextbox)(f, "Название")
+        Assert.Equal("ИП Иванов", tb.Text)
+        ' Пользователь отмечает АО Василёк в окне выбора и нажимает OK
         Dim listed As String = ""
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
@@ -228,8 +224,8 @@ Public Class FormsTests
                                Dim goods As Control = sel.Controls.Find("PageDataGrid1_Goods", True).Single
                                Try
                                    Dim rows = Data(goods)
-                                   listed = String.Join(",", rows.Select(Function(r) r("Название банка") & ""))
-                                   rows.First(Function(r) r("Название банка") = "Сбербанк")("Кол_во") = 1
+                                   listed = String.Join(",", rows.Select(Function(r) r("Название") & ""))
+                                   rows.First(Function(r) r("Название") = "АО Василёк")("Кол_во") = 1
                                Finally
                                    sel.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Single(Function(n) Not goods.Contains(n)).ButOK.PerformClick()
                                End Try
@@ -237,35 +233,17 @@ Public Class FormsTests
         t.Start()
         tb.ContextMenuStrip.Items("EditMenuItem").PerformClick()
         t.Stop()
-        Assert.Equal("Альфа-Банк,Сбербанк,ВТБ", listed)
-        Assert.Equal("Сбербанк", tb.Text)
-        Assert.Equal("2", id.Text)
+        Assert.Equal("ООО Ромашка,АО Василёк,ИП Лютиков", listed)
+        Assert.Equal("АО Василёк", tb.Text)
         Assert.Empty(TestDb.Shown)
     End Sub
 
-    ' Форма записи контрагента RowIndex: навигатор PageNavigator1 и список MyComboBox idБанк типа TypeCombobox.
-    Private Function ComboForm(ByVal TypeCombobox As MyComboBox.EnumTypeCombobox, ByVal RowIndex As Integer) As MyComboBox
-        INIT.CurrentMenu = INIT.MenuInfo(10)
-        Dim f As New Form With {.Width = 600, .Height = 400}
-        Dim pn As New PageNavigator With {.Name = "PageNavigator1", .Dock = DockStyle.Bottom}
-        Dim cb As New MyComboBox With {.Name = "idБанк", .My_TypeCombobox = TypeCombobox}
-        f.Controls.Add(cb) : f.Controls.Add(pn)
-        f.Show()
-        pn.LoadRecordSource(1, "SELECT * FROM [Контрагенты]", CommandType.Text, False, False)
-        pn.WaitLoading()
-        Pump()
-        pn.BindingSource1.Position = RowIndex
-        Application.DoEvents()
-        Return cb
-    End Function
-
     <Fact>
-    Public Sub J11_MyComboBox_ListFromView_AndReferenceEditor()
-        Dim cb As MyComboBox = ComboForm(MyComboBox.EnumTypeCombobox.Редактор_справочник, 0)
+    Public Sub J18_BankList_ReferenceEditor_ImportsBanksWorkbook()
+        Dim cb As MyComboBox = Find(Of MyComboBox)(OpenCard(0), "idБанк")
         Assert.Equal("Combobox_ALL_idБанк", cb.My_View.Name)
-        Assert.Equal({"Альфа-Банк", "ВТБ", "Сбербанк"}, cb.Items.Cast(Of Object).Select(Function(x) cb.GetItemText(x)).ToArray)
-        Assert.Equal(2, CInt(cb.SelectedValue))
-        ' "Справочник" открывает FormEditorTables на таблице представления списка
+        Assert.Equal("Сбербанк", cb.Text)
+        ' "Справочник" открывает FormEditorTables на таблице списка; импорт книги Templates\Excel\Банки.xlsx
         Dim shown As String = ""
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
@@ -274,6 +252,8 @@ Public Class FormsTests
                                t.Stop()
                                Try
                                    shown = String.Join(",", Data(ed).Select(Function(r) r("Название банка") & ""))
+                                   Find(Of Button)(ed, "ButImport").PerformClick()
+                                   Pump(1500)
                                Finally
                                    ed.Close()
                                End Try
@@ -282,34 +262,25 @@ Public Class FormsTests
         cb.ContextMenuStrip.Items("EditMenuItem").PerformClick()
         t.Stop()
         Assert.Equal("Альфа-Банк,Сбербанк,ВТБ", shown)
-        Assert.Empty(TestDb.Shown)
+        Dim banks = INIT.GetDataset("SELECT [Название банка] FROM [Банки] ORDER BY [idБанк]", CommandType.Text, 1).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r(0) & "")
+        Assert.Equal({"Альфа-Банк", "ПАО Сбербанк", "ВТБ", "Т-Банк"}, banks.ToArray)
+        Assert.Contains("Т-Банк", cb.Items.Cast(Of Object).Select(Function(x) cb.GetItemText(x)))
+        Assert.Equal({"Обновление"}, TestDb.Shown.ToArray)
     End Sub
 
-    ' Форма записи контрагента 1 на FormDefault (как формы программы): ключ idКонтрагент, вкладки groupTabs,
-    ' вкладка "Счета" с сеткой. Открыта навигатором каталога с позицией записи.
-    Private Function EditFormDefault() As FormDefault
-        INIT.CurrentMenu = INIT.MenuInfo(10)
-        Dim Parent As New PageNavigator
-        Parent.Parameters.CurrentPosition.Add("idКонтрагент", 1)
-        Dim f As New FormDefault With {.Name = "formКонтрагенты", .Width = 900, .Height = 600, .Tag = New Object() {Parent, "edit"}}
-        Dim tabs As New TabControl With {.Name = "groupTabs", .Dock = DockStyle.Fill}
-        tabs.TabPages.Add("Главная", "Главная")
-        tabs.TabPages.Add("Счета", "Счета")
-        tabs.TabPages("Счета").Controls.Add(New PageDataGrid With {.Name = "PageDataGrid1", .Dock = DockStyle.Fill})
-        ' Навигатор записи - первый PageNavigator1 формы (INIT.FindControl ищет в порядке элементов)
-        f.Controls.Add(New PageNavigator With {.Name = "PageNavigator1", .Dock = DockStyle.Bottom})
-        f.Controls.Add(New TextBox With {.Name = "idКонтрагент", .Dock = DockStyle.Top})
-        f.Controls.Add(tabs)
-        f.Show()
+    ' Запись RowIndex каталога меню 19 в его форме правки formКонтрагенты (форма программы на FormDefault).
+    Private Function OpenCard(ByVal RowIndex As Integer) As FormDefault
+        CatalogGrid(19, RowIndex).PageNavigator1.Record_Edit()
+        Dim f As FormDefault = Application.OpenForms.OfType(Of galdelix.formКонтрагенты).Single
         Pump()
         Return f
     End Function
 
     <Fact>
     Public Sub J12_EditFormTabs_PropertiesArchiveAndChildGrid()
-        Dim f As FormDefault = EditFormDefault()
+        Dim f As FormDefault = OpenCard(0)
         Dim tabs As TabControl = f.Controls.Find("groupTabs", True).OfType(Of TabControl).Single
-        Assert.Equal("1", f.Controls.Find("idКонтрагент", False).Single.Text)
+        Assert.Equal("1", Find(Of MyTextbox)(f, "idКонтрагент").Text)
         Assert.Equal({"Главная", "Счета", "Свойства", "Архив"}, tabs.TabPages.Cast(Of TabPage).Select(Function(t) t.Name).ToArray)
         ' Свойства записи 1 меню 10
         tabs.SelectedTab = tabs.TabPages("Свойства")
@@ -321,7 +292,7 @@ Public Class FormsTests
         Pump()
         Dim arc As PageArchive = tabs.TabPages("Архив").Controls.OfType(Of PageArchive).Single
         Dim files As PageArcFiles = arc.Controls.Find("PageArcFiles1", True).OfType(Of PageArcFiles).Single
-        Assert.Equal({"Договор с ООО Ромашка", "Реквизиты"}, Data(files).Select(Function(r) r("Notes") & "").ToArray)
+        Assert.Equal({"Выписка по счетам"}, Data(files).Select(Function(r) r("Notes") & "").ToArray)
         ' Дочерняя сетка вкладки из Каталог_Счета_SELECT по ключу записи
         tabs.SelectedTab = tabs.TabPages("Счета")
         Pump()

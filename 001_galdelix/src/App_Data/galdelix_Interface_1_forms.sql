@@ -66,3 +66,10 @@ INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Colum
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 2, 'idБанк', 'Банк:', 6, 300);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 3, 'Email', 'Email:', 1, 300);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [ColumnStyle], [Width]) VALUES ('Карточка_Контрагенты', 4, 'Сумма', 'Сумма:', 4, 150);
+
+-- 19: контрагент в форме программы formКонтрагенты (001, FormDefault; запись и Свойства - по меню Каталог_Контрагенты):
+-- вкладка "Счета" (сетка Каталог_Счета_SELECT), список банков - справочник (FormEditorTables, импорт Templates\Excel\Банки.xlsx),
+-- поле "Название" - выбор из фирм-клиентов (FormMyCombobox_Select).
+INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
+VALUES (19, 1, 1, 16, 'Контрагенты со счетами', 'Карточка контрагента в форме программы (вкладка Счета)', 1, 'menu_clients.png', 'Каталог_Контрагенты_Счета', 0, 'Контрагенты', 'idКонтрагент', 'formКонтрагенты', 'SELECT * FROM [Контрагенты]', '');
+INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue], [RoleID]) VALUES (19, 'frmCatalog', '', 'ReadOnly', 'False', 0);

@@ -110,3 +110,6 @@ INSERT INTO [SUPPORT_Files] ([FileName], [Notes], [GroupID]) VALUES ('\\Архи
 CREATE VIEW [Каталог_Счета_SELECT] AS
 SELECT [idСчет], [idФирма] AS [idКонтрагент], [Название банка], [Счет], [Комментарий]
 FROM [Каталог_Вкладка_Банки];
+
+-- Архив меню 19 "Контрагенты со счетами" (форма formКонтрагенты).
+INSERT INTO [SUPPORT_Files] ([FileName], [Notes], [GroupID]) VALUES ('\\Архив\Контрагенты со счетами\Выписка.txt', 'Выписка по счетам', 'Контрагенты со счетами');
