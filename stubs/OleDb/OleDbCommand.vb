@@ -72,7 +72,9 @@ Namespace Global.System.Data.OleDb
         Private Function MakeCommand() As SqliteCommand
             If _connection Is Nothing OrElse _connection.State <> ConnectionState.Open Then Throw New InvalidOperationException("Соединение не открыто.")
             Dim count As Integer = 0
-            Dim sql As String = JetSql.Translate(CommandText, CommandType, count)
+            If CommandType = CommandType.Text AndAlso SavedQueries.CreateRx.IsMatch(CommandText) Then Return SavedQueries.Save(CommandText, _connection.Inner)
+            Dim sql As String = If(CommandType = CommandType.StoredProcedure, SavedQueries.Find(CommandText, _connection.Inner, count), Nothing)
+            If sql Is Nothing Then sql = JetSql.Translate(CommandText, CommandType, count)
             If _connection.IsSqlServer Then sql = SqlServerFiles.Translate(sql, _connection)
             Dim cmd As New SqliteCommand(sql, _connection.Inner)
             For i As Integer = 0 To _parameters.Count - 1
@@ -508,6 +510,56 @@ Namespace Global.System.Data.OleDb
             Dim result As String = sb.ToString
             If limit IsNot Nothing Then result = result.TrimEnd().TrimEnd(";"c) & " LIMIT " & limit
             Return result
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Сохранённые запросы Jet: CREATE PROCEDURE имя [(параметр тип, ...)] AS SQL записывает запрос в таблицу MSysProcedures
+    ''' файла с определением, как его отдаёт Jet ("PARAMETERS параметр тип, ...;" и SQL). Вызов по имени
+    ''' (CommandType.StoredProcedure) выполняет SQL, параметры связываются по порядку объявления.
+    ''' </summary>
+    Friend NotInheritable Class SavedQueries
+        Public Shared ReadOnly CreateRx As New Regex("^\s*CREATE\s+PROC(EDURE)?\s+(\[[^\]]+\]|[^\s(]+)\s*(\(((?:[^()]|\([^()]*\))*)\))?\s*AS\s+", RegexOptions.IgnoreCase)
+        Private Shared ReadOnly ParametersRx As New Regex("^\s*PARAMETERS\s+([^;]*);\s*", RegexOptions.IgnoreCase)
+
+        Public Shared Function Save(ByVal sql As String, ByVal conn As SqliteConnection) As SqliteCommand
+            Dim m As Match = CreateRx.Match(sql)
+            Dim definition As String = sql.Substring(m.Length)
+            If m.Groups(4).Value.Trim <> "" Then definition = "PARAMETERS " & m.Groups(4).Value.Trim & ";" & vbCrLf & definition
+            Using create As New SqliteCommand("CREATE TABLE IF NOT EXISTS [MSysProcedures] ([Name] TEXT COLLATE NOCASE PRIMARY KEY, [Definition] MEMO)", conn)
+                create.ExecuteNonQuery()
+            End Using
+            Dim cmd As New SqliteCommand("INSERT INTO [MSysProcedures] ([Name], [Definition]) VALUES (@name, @definition)", conn)
+            cmd.Parameters.Add(New SqliteParameter("@name", m.Groups(2).Value.Trim("["c, "]"c)))
+            cmd.Parameters.Add(New SqliteParameter("@definition", definition))
+            Return cmd
+        End Function
+
+        ' SQL сохранённого запроса для SQLite, его параметры - @p1, @p2... по порядку объявления; нет такого - Nothing.
+        Public Shared Function Find(ByVal name As String, ByVal conn As SqliteConnection, ByRef count As Integer) As String
+            Dim definition As Object
+            Using cmd As New SqliteCommand("SELECT count(*) FROM sqlite_master WHERE name='MSysProcedures'", conn)
+                If CLng(cmd.ExecuteScalar()) = 0 Then Return Nothing
+                cmd.CommandText = "SELECT [Definition] FROM [MSysProcedures] WHERE [Name]=@name"
+                cmd.Parameters.Add(New SqliteParameter("@name", name.Trim.Trim("["c, "]"c)))
+                definition = cmd.ExecuteScalar()
+            End Using
+            If definition Is Nothing Then Return Nothing
+            Dim sql As String = CStr(definition)
+            Dim m As Match = ParametersRx.Match(sql)
+            If m.Success Then
+                sql = sql.Substring(m.Length)
+                For Each declared As String In m.Groups(1).Value.Split(","c)
+                    count += 1
+                    Dim p As String = Regex.Match(declared.Trim, "^(\[[^\]]+\]|\S+)").Value.Trim("["c, "]"c)
+                    Dim marker As String = "@p" & count
+                    ' Вне строк: [параметр] или параметр отдельным словом.
+                    sql = Regex.Replace(sql, "'(?:[^']|'')*'|""(?:[^""]|"""")*""|\[" & Regex.Escape(p) & "\]|(?<![\w\[.])" & Regex.Escape(p) & "(?!\w)",
+                                        Function(x) If(x.Value.StartsWith("'") OrElse x.Value.StartsWith(""""), x.Value, marker), RegexOptions.IgnoreCase)
+                Next
+            End If
+            Dim positional As Integer
+            Return JetSql.Translate(sql, CommandType.Text, positional)
         End Function
     End Class
 

@@ -267,7 +267,7 @@ Namespace Global.System.Data.OleDb
             t.Columns.Add("DATE_CREATED", GetType(Date))
             t.Columns.Add("DATE_MODIFIED", GetType(Date))
             For Each row As DataRow In Query("SELECT name, type FROM sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite\_%' ESCAPE '\' ORDER BY name").Rows
-                Dim type As String = If(CStr(row("type")) = "view", "VIEW", "TABLE")
+                Dim type As String = If(CStr(row("type")) = "view", "VIEW", If(CStr(row("name")).StartsWith("MSys"), "SYSTEM TABLE", "TABLE"))
                 If Fits(row("name"), Restriction(r, 2)) AndAlso Fits(type, Restriction(r, 3)) Then
                     t.Rows.Add(Nothing, Nothing, row("name"), type, Nothing, Nothing, Nothing, FileDate(True), FileDate(False))
                 End If
@@ -357,8 +357,8 @@ Namespace Global.System.Data.OleDb
             Return t
         End Function
 
-        ' Сохранённых процедур (запросов с параметрами) в SQLite нет: таблица пустая.
-        Private Shared Function SchemaProcedures() As DataTable
+        ' Сохранённые запросы (CREATE PROCEDURE) - строки таблицы MSysProcedures файла (SavedQueries).
+        Private Function SchemaProcedures() As DataTable
             Dim t As New DataTable("Procedures")
             t.Columns.Add("PROCEDURE_CATALOG", GetType(String))
             t.Columns.Add("PROCEDURE_SCHEMA", GetType(String))
@@ -368,6 +368,10 @@ Namespace Global.System.Data.OleDb
             t.Columns.Add("DESCRIPTION", GetType(String))
             t.Columns.Add("DATE_CREATED", GetType(Date))
             t.Columns.Add("DATE_MODIFIED", GetType(Date))
+            If Query("SELECT name FROM sqlite_master WHERE name='MSysProcedures'").Rows.Count = 0 Then Return t
+            For Each pr As DataRow In Query("SELECT [Name], [Definition] FROM [MSysProcedures] ORDER BY [Name]").Rows
+                t.Rows.Add(Nothing, Nothing, pr("Name"), 2, pr("Definition"), Nothing, FileDate(True), FileDate(False))
+            Next
             Return t
         End Function
 #End Region

@@ -18,11 +18,14 @@ Public Class CoreCallsTests
     End Sub
 
     <Fact>
-    Public Sub RunMsAccess_WithoutAccessReturnsTheError()
-        Dim result As String = Run.MsAccess()
-        Assert.NotEqual("", result)
-        StartTests.Pump(Function() TestDb.Shown.Count > 0)
-        Assert.Equal({"Admin"}, TestDb.Shown.ToArray)
+    Public Sub RunMsAccess_StartsAccessWithTheDatabaseAndTheCommand()
+        Dim Database As String = INIT.GetDatabase(0, -1)
+        Dim AccessLog As String = Path.ChangeExtension(Database, ".access.log")
+        File.Delete(AccessLog)
+        Assert.Equal("", Run.MsAccess("", "Отчет Результат"))
+        StartTests.Pump(Function() File.Exists(AccessLog))
+        Assert.Contains(vbTab & "MsAccess.exe" & vbTab & Database & vbTab & "/cmd Отчет Результат" & vbLf, File.ReadAllText(AccessLog))
+        Assert.Empty(TestDb.Shown)
     End Sub
 
     <Fact>
@@ -63,12 +66,14 @@ Public Class CoreCallsTests
     End Sub
 
     <Fact>
-    Public Sub INITExecuteNonQueryParams_RunsASavedQuery()
+    Public Sub INITExecuteNonQueryParams_RunsASavedActionQueryWithItsParameter()
+        Assert.Equal("", INIT.ExecuteNonQuery(Work, "CREATE PROCEDURE [Заметка] (Текст TEXT) AS UPDATE [Adm_LoginUsers] SET [Notes]=Текст WHERE [UserName]='Пользователь'"))
         Dim ParameterType As Type = GetType(INIT).Assembly.GetType("System.Data.OleDb.OleDbParameter")
-        Dim NoParameters As Object = Array.CreateInstance(ParameterType, 0)
-        Assert.Equal("", INIT.ExecuteNonQueryParams(0, "SET_Columns_GroupID_Qry", NoParameters))
+        Dim Parameters As Array = Array.CreateInstance(ParameterType, 1)
+        Parameters.SetValue(Activator.CreateInstance(ParameterType, "Текст", "Оплачено"), 0)
+        Assert.Equal("", INIT.ExecuteNonQueryParams(Work, "Заметка", Parameters))
+        Assert.Equal("Оплачено", INIT.Dlookup("SELECT [Notes] FROM [Adm_LoginUsers] WHERE [UserName]='Пользователь'", Work).Rows(0)(0))
         Assert.Empty(TestDb.Shown)
-        Assert.NotEqual("", INIT.ExecuteNonQueryParams(0, "Нет_такого_запроса", NoParameters))
     End Sub
 
     <Fact>
