@@ -561,9 +561,12 @@ Partial Public Class PageDataGrid
                     Dim cell As DataGridViewCell = Me.DataGridView1(col + i, row)
                     If cell.ReadOnly = False Then
                         If cell.Value.ToString <> cells(i) Then
-                            ' Values are converted to the cell's ValueType. A FormatException ends
-                            ' the paste, and cells already set keep their new values.
+                            ' Values are converted to the cell's ValueType. A FormatException (under
+                            ' Mono an ArgumentException from the bound column) ends the paste, and
+                            ' cells already set keep their new values.
                             cell.Value = Convert.ChangeType(cells(i), cell.ValueType)
+                            ' Под Mono поле правки открытой ячейки не берёт новое значение само и при уходе вернуло бы старое.
+                            If cell.IsInEditMode Then DataGridView1.RefreshEdit()
                             cell.Style.BackColor = Color.Yellow
                         End If
                     Else
@@ -575,7 +578,7 @@ Partial Public Class PageDataGrid
             If rowCount > 0 Then
                 MessageBox.Show(String.Format("{0} обновление не удалось из-за настройки колонки таблицы только для чтения", rowCount))
             End If
-        Catch ex As FormatException
+        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentException
             MessageBox.Show("Данные, которые Вы вставили имеют неправильный формат для ячейки")
             Return
         End Try

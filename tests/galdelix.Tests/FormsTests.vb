@@ -171,6 +171,29 @@ Public Class FormsTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    <Fact>
+    Public Sub J10_ComboEditor_PasteIntoCellInEditModeIsSaved()
+        Dim frm As MyForm_Edit = OpenEdit(CatalogGrid(10, 0).PageNavigator1)
+        frm.Controls.Find("idБанк", True).OfType(Of ComboBox).Single.ContextMenuStrip.Items("ИзменитьToolStripMenuItem").PerformClick()
+        Dim ed As FormMyCombobox_Edit = Application.OpenForms.OfType(Of FormMyCombobox_Edit).Single
+        Data(ed)
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(ed, "PageDataGrid1").DataGridView1
+        Clipboard.SetText("Банк ВТБ")
+        ' Текст в числовой столбец: сообщение о формате, программа работает дальше.
+        dgv.CurrentCell = dgv("idБанк", 1)
+        dgv.ContextMenuStrip.Items("pasteCtrlVToolStripMenuItem").PerformClick()
+        StartTests.Pump(Function() TestDb.Shown.Count > 0)
+        Assert.Single(TestDb.Shown)
+        ' Ячейка в режиме правки (Ctrl+V в открытой ячейке): вставленное остаётся после ухода со строки и сохраняется по OK.
+        dgv.CurrentCell = dgv("Название банка", 1)
+        dgv.BeginEdit(True)
+        dgv.ContextMenuStrip.Items("pasteCtrlVToolStripMenuItem").PerformClick()
+        dgv.CurrentCell = dgv("Название банка", 0)
+        ed.Controls.Find("butOK", True).OfType(Of Button).Single.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("Банк ВТБ", INIT.Dlookup("Название банка", "Банки", "[idБанк]=3"))
+    End Sub
+
     ' Поле на форме: правила MyTextbox действуют, когда у поля есть родитель.
     Private Function Box(ByVal Name As String, ByVal Format As MyTextbox.FormatType) As MyTextbox
         Dim f As New Form
