@@ -45,6 +45,8 @@ Public Class MyForm_ReportSupport
 
     Private Sub Form_OpenReports_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         AddHandler ComboBoxChooseReport.SelectedIndexChanged, AddressOf ComboBoxChooseReport_SelectedIndexChanged
+        ' Под Mono список при показе формы не меняет выбор: отчет, выбранный в списке, строится здесь.
+        ComboBoxChooseReport_SelectedIndexChanged(Nothing, Nothing)
     End Sub
     Private Sub ComboBox_Records_SelectedIndexChanged(sender As Object, e As EventArgs)
         If Me.Visible Then ComboBoxChooseReport_SelectedIndexChanged(Nothing, Nothing)

@@ -104,6 +104,23 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub J21_SupportReportButtonShowsTheReport()
+        ' Обращение 1 в MyForm_Support, кнопка "Отчеты" (MyEvents.OpenFormByTag("Form_OpenReports"), без SetFormReport).
+        INIT.CurrentMenu = INIT.MenuTagInfo(Menus.Support.Каталог)
+        Dim nav As New PageNavigator
+        nav.Parameters.CurrentPosition.Add("SupportID", 1)
+        Dim f As New MyForm_Support With {.Tag = New Object() {nav}}
+        f.Show()
+        Pump()
+        Find(Of Button)(f, "ButReport").PerformClick()
+        Dim frm As galdelix.Form_OpenReports = Application.OpenForms.OfType(Of galdelix.Form_OpenReports).Single
+        Pump()
+        Assert.Contains("Техническое задание на доработку", Find(Of Control)(frm, "ReportViewer1").Controls(0).Text)
+        Find(Of Button)(frm, "Button1").PerformClick()
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
     Public Sub ReportInit_PathsByTemplateAndDispatchByMode()
         Dim r As New ReportInit(Report("Ms Word", "Справка.dot", "Q1;Q2"), 1)
         Assert.EndsWith("\Templates\Справка.dot", r.PathDot)
