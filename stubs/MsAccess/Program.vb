@@ -13,8 +13,10 @@ Module Program
             End If
             If database = "" Then database = args(i)
         Next
-        If Not File.Exists(database) Then Return 1
-        File.AppendAllText(Path.ChangeExtension(database, ".access.log"), Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & "MsAccess.exe" & vbTab & database & vbTab & "/cmd " & cmd & vbLf, New UTF8Encoding(False))
+        ' A Windows path (.\App_Data\x.mdb) is read with this system's separator.
+        Dim file1 As String = database.Replace("\"c, Path.DirectorySeparatorChar)
+        If Not File.Exists(file1) Then Return 1
+        File.AppendAllText(Path.ChangeExtension(file1, ".access.log"), Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & "MsAccess.exe" & vbTab & database & vbTab & "/cmd " & cmd & vbLf, New UTF8Encoding(False))
         Return 0
     End Function
 End Module
