@@ -59,7 +59,11 @@ Public Class FormCatalog
     '     Обработка перерисовки формы
     '-----------------------------------------------------
     Private Sub FormКаталог_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
-
+        ' Без оконного менеджера Mono не разворачивает форму (WindowState = Maximized): она сама занимает рабочую область экрана.
+        If WindowState = FormWindowState.Maximized AndAlso Not Bounds.Contains(Screen.FromControl(Me).WorkingArea) Then
+            AutoSize = False
+            Bounds = Screen.FromControl(Me).WorkingArea
+        End If
     End Sub
     ''' <summary>
     ''' Создаем панель верхнего меню-иконки

@@ -59,7 +59,10 @@ Public Class CatalogTests
         Dim root As TreeNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Категория")
         Dim russia As TreeNode = root.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Россия")
         Assert.Equal(2, russia.Nodes.Count)
-        frm.SetFilter(russia.Tag(0))
+        ' Узел виден на вкладке "Меню" (левая колонка других меню не вытесняет дерево), отметка фильтрует.
+        Assert.True(frm.PanelMenu1.ClientRectangle.Contains(frm.PanelMenu1.RectangleToClient(tree.RectangleToScreen(russia.Bounds))))
+        tree.Focus()
+        russia.Checked = True
         Pump()
         Assert.Equal(2, g.Rows.Count)
         Assert.Empty(TestDb.Shown)
