@@ -1101,11 +1101,13 @@ Public Class PageNavigator
                     ID = DataGridView1.CurrentRow.Cells(key).Value
                     If DataGridView1.Columns(key).ValueType Is GetType(String) Then ID = "'" & Replace(ID, "'", "''") & "'"
                     If ID IsNot Nothing Then
-                        ' The grid row is removed only after ExecuteNonQuery returns. An exception
-                        ' from it leaves the row in place.
+                        ' The row is removed only after ExecuteNonQuery returns. An exception
+                        ' from it leaves the row in place. It is removed from the bound list: Mono's
+                        ' grid, told Rows.Remove, drops its own row but leaves the list and moves
+                        ' the list position past the rows that the reload brings.
                         Dim SQL As String = String.Format("DELETE FROM [{0}] WHERE [{1}]={2}", MainTable, key, ID)
                         INIT.ExecuteNonQuery(Parameters.ConnectionID, SQL, CommandType.Text)
-                        If DataGridView1.CurrentRow IsNot Nothing Then DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
+                        If DataGridView1.CurrentRow IsNot Nothing Then BindingSource1.RemoveCurrent()
                     End If
                     Record_Refresh()
                     RaiseEvent OnAfterDeleteRecord()

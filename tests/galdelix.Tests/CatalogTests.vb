@@ -114,19 +114,37 @@ Public Class CatalogTests
         ed.Close()
         Assert.Empty(TestDb.Shown)
         ' Удалить: сначала вопрос, после "ОК" строки нет ни в таблице, ни в сетке.
+        Assert.Equal(New String() {"Удаление"}, Delete(frm))
+        Assert.Empty(Work("SELECT * FROM [Фирмы] WHERE [idФирма]=5").Rows)
+        Assert.DoesNotContain(g.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("idФирма").Value) = 5)
+    End Sub
+
+    ''' <summary>"Удалить" верхней панели с ответом "ОК"; возвращает заголовки показанных окон.</summary>
+    Private Shared Function Delete(ByVal frm As FormCatalog) As String()
         Dim asked As New List(Of String)
         TestDb.Answering = True
         Try
             Using t As System.Windows.Forms.Timer = Confirm(asked)
                 MyEvents.TopButtonClick(frm, "delete")
+                frm.PageDataGrid1.PageNavigator1.WaitLoading()
                 Pump()
             End Using
         Finally
             TestDb.Answering = False
         End Try
-        Assert.Equal(New String() {"Удаление"}, asked.ToArray)
-        Assert.Empty(Work("SELECT * FROM [Фирмы] WHERE [idФирма]=5").Rows)
-        Assert.DoesNotContain(g.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("idФирма").Value) = 5)
+        Return asked.ToArray
+    End Function
+
+    <Fact>
+    Public Sub J7_DeleteOfALaterRowShowsTheRowsLeft()
+        Dim frm As FormCatalog = OpenCatalog(2)
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        g.CurrentCell = g.Rows(1).Cells("Фирма")
+        Assert.Equal(New String() {"Удаление"}, Delete(frm))
+        Assert.Equal({"ООО Ромашка", "ИП Лютиков"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Фирма").Value)).ToArray)
+        ' Щелчок по сетке после удаления.
+        g.CurrentCell = g.Rows(0).Cells("Фирма")
+        Assert.Equal("ООО Ромашка", CType(frm.PageDataGrid1.PageNavigator1.BindingSource1.Current, DataRowView)("Фирма"))
     End Sub
 
     ''' <summary>Карточка меню 1, как её открывает PageNavigator.Record_Edit через MyEvents.OpenFormByTag.</summary>
