@@ -15,7 +15,7 @@ Public Class FormExportExcel
 
     Private Sub FormExportExcel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CaptionName.Text = "Экспорт от " & Now.ToString
-        FileName.Text = My.Application.Info.DirectoryPath & "\Архив\Export.xls"
+        FileName.Text = IO.Path.Combine(My.Application.Info.DirectoryPath, "Архив", "Export.xls")
     End Sub
 
     Private Sub ButOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOK.Click
@@ -33,16 +33,11 @@ Public Class FormExportExcel
         GroupBox1.Enabled = True
         ButOK.Enabled = True
         ' An empty result means ExportToExcel caught no exception. The saved file is then opened
-        ' with its associated program.
+        ' with its associated program (xdg-open: Mono's Process.Start doesn't hand a document to
+        ' the desktop).
         If Label_Status.Text = "" Then
             Me.Close()
-            Dim Ps As Process
-            Dim Psi As New ProcessStartInfo
-            Psi.FileName = FileName.Text
-            Psi.Arguments = ""
-            Psi.WindowStyle = ProcessWindowStyle.Maximized
-            Psi.CreateNoWindow = True
-            Ps = Process.Start(Psi)
+            Process.Start("xdg-open", """" & FileName.Text & """")
         Else
             Label_Status.ForeColor = Color.Red
             GroupBox_Status.Visible = 1

@@ -29,7 +29,7 @@ Public Class Log
     ''' <param name="FlagExecute">если 0 то очищает файл / если 1 только пиши / 2- выполни файл</param>
     Public Shared Sub Debug(ByVal Text As String, Optional ByVal FlagExecute As Integer = 1)
         If IsDebug Then
-            Dim FileName As String = My.Application.Info.DirectoryPath + "\Архив\Log.txt"
+            Dim FileName As String = Path.Combine(My.Application.Info.DirectoryPath, "Архив", "Log.txt")
 
             If FlagExecute = 0 Then File.Delete(FileName)
 
@@ -37,7 +37,8 @@ Public Class Log
             sr.WriteLine(Now.ToString("yyyy-MM-dd HH:mm:ss") + "." + Text)
             sr.Close()
 
-            If FlagExecute = 2 Then System.Diagnostics.Process.Start(FileName)
+            ' Открывает файл программой рабочего стола (xdg-open: Process.Start в Mono не отдаёт ей документ).
+            If FlagExecute = 2 Then System.Diagnostics.Process.Start("xdg-open", """" & FileName & """")
         End If
     End Sub
 End Class

@@ -267,4 +267,26 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    <Fact>
+    Public Sub J10_ToolbarExcelWritesTheFileOpensItAndGoesOn()
+        Dim frm As FormCatalog = OpenCatalog(2)
+        Dim file As String = IO.Path.Combine(TestDb.OutDir, "Архив", "Export.xls")
+        IO.File.Delete(file)
+        ' "ОК" окна выгрузки, когда оно откроется (ShowDialog).
+        Using t As New System.Windows.Forms.Timer With {.Interval = 30}
+            AddHandler t.Tick, Sub()
+                                   For Each ex As FormExportExcel In Application.OpenForms.OfType(Of FormExportExcel).ToList
+                                       t.Stop()
+                                       Find(Of Button)(ex, "ButOK").PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            MyEvents.TopButtonClick(frm, "excel")
+        End Using
+        Assert.Equal(4, IO.File.ReadAllLines(file).Length)
+        Assert.Empty(Application.OpenForms.OfType(Of FormExportExcel))
+        Pump()
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
 End Class

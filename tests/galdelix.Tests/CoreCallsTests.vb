@@ -45,9 +45,11 @@ Public Class CoreCallsTests
             Log.IsDebug = True
             Log.Debug("первая", 0)
             Log.Debug("вторая")
+            ' 2 - запись и открытие файла программой рабочего стола.
+            Log.Debug("третья", 2)
             Dim lines As String() = File.ReadAllLines(file1)
-            Assert.Equal(2, lines.Length)
-            Assert.EndsWith(".первая", lines(0)) : Assert.EndsWith(".вторая", lines(1))
+            Assert.Equal(3, lines.Length)
+            Assert.EndsWith(".первая", lines(0)) : Assert.EndsWith(".вторая", lines(1)) : Assert.EndsWith(".третья", lines(2))
         Finally
             Log.IsDebug = False
         End Try
