@@ -283,7 +283,10 @@ Public Class CatalogTests
             t.Start()
             MyEvents.TopButtonClick(frm, "excel")
         End Using
-        Assert.Equal(4, IO.File.ReadAllLines(file).Length)
+        ' Файл убирается: окно письма (MyForm_Email) берёт первый *.xls из Архив.
+        Dim lines As String() = IO.File.ReadAllLines(file)
+        IO.File.Delete(file)
+        Assert.Equal(4, lines.Length)
         Assert.Empty(Application.OpenForms.OfType(Of FormExportExcel))
         Pump()
         Assert.Empty(TestDb.Shown)
