@@ -59,7 +59,10 @@ Public Class CatalogTests
         Dim root As TreeNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Категория")
         Dim russia As TreeNode = root.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Россия")
         Assert.Equal(2, russia.Nodes.Count)
-        frm.SetFilter(russia.Tag(0))
+        ' Узел виден на вкладке "Меню" (левая колонка других меню не вытесняет дерево), отметка фильтрует.
+        Assert.True(frm.PanelMenu1.ClientRectangle.Contains(frm.PanelMenu1.RectangleToClient(tree.RectangleToScreen(russia.Bounds))))
+        tree.Focus()
+        russia.Checked = True
         Pump()
         Assert.Equal(2, g.Rows.Count)
         Assert.Empty(TestDb.Shown)
@@ -111,19 +114,37 @@ Public Class CatalogTests
         ed.Close()
         Assert.Empty(TestDb.Shown)
         ' Удалить: сначала вопрос, после "ОК" строки нет ни в таблице, ни в сетке.
+        Assert.Equal(New String() {"Удаление"}, Delete(frm))
+        Assert.Empty(Work("SELECT * FROM [Фирмы] WHERE [idФирма]=5").Rows)
+        Assert.DoesNotContain(g.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("idФирма").Value) = 5)
+    End Sub
+
+    ''' <summary>"Удалить" верхней панели с ответом "ОК"; возвращает заголовки показанных окон.</summary>
+    Private Shared Function Delete(ByVal frm As FormCatalog) As String()
         Dim asked As New List(Of String)
         TestDb.Answering = True
         Try
             Using t As System.Windows.Forms.Timer = Confirm(asked)
                 MyEvents.TopButtonClick(frm, "delete")
+                frm.PageDataGrid1.PageNavigator1.WaitLoading()
                 Pump()
             End Using
         Finally
             TestDb.Answering = False
         End Try
-        Assert.Equal(New String() {"Удаление"}, asked.ToArray)
-        Assert.Empty(Work("SELECT * FROM [Фирмы] WHERE [idФирма]=5").Rows)
-        Assert.DoesNotContain(g.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("idФирма").Value) = 5)
+        Return asked.ToArray
+    End Function
+
+    <Fact>
+    Public Sub J7_DeleteOfALaterRowShowsTheRowsLeft()
+        Dim frm As FormCatalog = OpenCatalog(2)
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        g.CurrentCell = g.Rows(1).Cells("Фирма")
+        Assert.Equal(New String() {"Удаление"}, Delete(frm))
+        Assert.Equal({"ООО Ромашка", "ИП Лютиков"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Фирма").Value)).ToArray)
+        ' Щелчок по сетке после удаления.
+        g.CurrentCell = g.Rows(0).Cells("Фирма")
+        Assert.Equal("ООО Ромашка", CType(frm.PageDataGrid1.PageNavigator1.BindingSource1.Current, DataRowView)("Фирма"))
     End Sub
 
     ''' <summary>Карточка меню 1, как её открывает PageNavigator.Record_Edit через MyEvents.OpenFormByTag.</summary>
@@ -288,6 +309,31 @@ Public Class CatalogTests
         Assert.Equal(4, lines.Length)
         Assert.Contains("РезультатКонтакта", lines(0))
         Assert.Contains("Запросили прайс", lines(2))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J10_ToolbarExcelWritesTheFileOpensItAndGoesOn()
+        Dim frm As FormCatalog = OpenCatalog(2)
+        Dim file As String = IO.Path.Combine(TestDb.OutDir, "Архив", "Export.xls")
+        IO.File.Delete(file)
+        ' "ОК" окна выгрузки, когда оно откроется (ShowDialog).
+        Using t As New System.Windows.Forms.Timer With {.Interval = 30}
+            AddHandler t.Tick, Sub()
+                                   For Each ex As FormExportExcel In Application.OpenForms.OfType(Of FormExportExcel).ToList
+                                       t.Stop()
+                                       Find(Of Button)(ex, "ButOK").PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            MyEvents.TopButtonClick(frm, "excel")
+        End Using
+        ' Файл убирается: окно письма (MyForm_Email) берёт первый *.xls из Архив.
+        Dim lines As String() = IO.File.ReadAllLines(file)
+        IO.File.Delete(file)
+        Assert.Equal(4, lines.Length)
+        Assert.Empty(Application.OpenForms.OfType(Of FormExportExcel))
+        Pump()
         Assert.Empty(TestDb.Shown)
     End Sub
 
