@@ -169,6 +169,12 @@ Partial Public Class PageDataGrid
         End If
     End Sub
 
+    ' Под Mono щелчок по заголовку строки только выделяет её; как в .NET, строка становится и текущей (её берёт "Удалить").
+    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DataGridView1.MouseDown
+        Dim hit As DataGridView.HitTestInfo = DataGridView1.HitTest(e.X, e.Y)
+        If hit.Type = DataGridViewHitTestType.RowHeader Then DataGridView1.CurrentCell = DataGridView1.Rows(hit.RowIndex).Cells(DataGridView1.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+    End Sub
+
     ' Под Mono ячейка столбца-списка показывает код, а не текст списка: текст берётся из строк списка столбца.
     Private Sub DataGridView1_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
         Dim combo As DataGridViewComboBoxColumn = TryCast(DataGridView1.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)

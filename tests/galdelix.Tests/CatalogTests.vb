@@ -147,6 +147,18 @@ Public Class CatalogTests
         Assert.Equal("ООО Ромашка", CType(frm.PageDataGrid1.PageNavigator1.BindingSource1.Current, DataRowView)("Фирма"))
     End Sub
 
+    <Fact>
+    Public Sub J7_DeleteOfARowChosenByItsRowHeader()
+        Dim frm As FormCatalog = OpenCatalog(2)
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        ' Щелчок мышью по заголовку третьей строки: его разбирает OnMouseDown сетки.
+        Dim r As Drawing.Rectangle = g.GetRowDisplayRectangle(2, False)
+        GetType(DataGridView).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, g.RowHeadersWidth \ 2, r.Y + r.Height \ 2, 0)})
+        Assert.True(g.Rows(2).Selected)
+        Assert.Equal(New String() {"Удаление"}, Delete(frm))
+        Assert.Equal({"ООО Ромашка", "АО Василёк"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Фирма").Value)).ToArray)
+    End Sub
+
     ''' <summary>Карточка меню 1, как её открывает PageNavigator.Record_Edit через MyEvents.OpenFormByTag.</summary>
     Private Shared Function OpenResult(ByVal frm As FormCatalog, ByVal row As Integer) As Form
         Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
