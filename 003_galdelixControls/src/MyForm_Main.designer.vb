@@ -437,6 +437,7 @@ Partial Class MyForm_Main
         Me.ОтчетыToolStripMenuItem.Name = "ОтчетыToolStripMenuItem"
         Me.ОтчетыToolStripMenuItem.Size = New System.Drawing.Size(71, 26)
         Me.ОтчетыToolStripMenuItem.Text = "Отчеты"
+        Me.ОтчетыToolStripMenuItem.Visible = False
         '
         'ToolTip1
         '
