@@ -36,7 +36,7 @@ Public Class FormSettingMenu
     Private Sub Image_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Image.SelectedIndexChanged
         ' The preview uses the images folder beside the executable; a missing file or no selection
         ' gives a folder path that fails File.Exists, so the picture is cleared.
-        Dim path As String = My.Application.Info.DirectoryPath & "\images\" & Image.SelectedValue
+        Dim path As String = My.Application.Info.DirectoryPath & "/images/" & Image.SelectedValue
         If System.IO.File.Exists(path) Then
             Logo.Image = System.Drawing.Image.FromFile(path)
         Else

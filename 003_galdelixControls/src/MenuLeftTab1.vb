@@ -25,7 +25,7 @@ Public Class MenuLeftTab1
 		Me.DoubleBuffered = True
 		MenuData = MenuInfo(MenuID)
 		Me.MenuOpen.Text = " " & MenuData.MenuName
-		Dim FileImage As String = My.Application.Info.DirectoryPath & "\images\" & MenuData.Image
+		Dim FileImage As String = My.Application.Info.DirectoryPath & "/images/" & MenuData.Image
 		If IO.File.Exists(FileImage) Then
 			' The image is scaled to 24x24 to fit the 33-pixel button.
 			Me.MenuOpen.Image = Image.FromFile(FileImage).GetThumbnailImage(24, 24, Nothing, IntPtr.Zero)
