@@ -216,7 +216,7 @@ Partial Class FormSettingMenu
         Me.FormNameEdit.My_Format = Nothing
         Me.FormNameEdit.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.FormNameEdit.My_IsMultiselect = False
-        Me.FormNameEdit.My_Name = "MainTable"
+        Me.FormNameEdit.My_Name = "FormNameEdit"
         Me.FormNameEdit.My_RegularExpression = ""
         Me.FormNameEdit.My_SQL = ""
         Me.FormNameEdit.My_WaterMarkColor = System.Drawing.Color.Gray
@@ -237,7 +237,7 @@ Partial Class FormSettingMenu
         Me.FieldID.My_Format = Nothing
         Me.FieldID.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.FieldID.My_IsMultiselect = False
-        Me.FieldID.My_Name = "MainTable"
+        Me.FieldID.My_Name = "FieldID"
         Me.FieldID.My_RegularExpression = ""
         Me.FieldID.My_SQL = ""
         Me.FieldID.My_WaterMarkColor = System.Drawing.Color.Gray

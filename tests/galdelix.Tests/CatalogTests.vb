@@ -204,6 +204,27 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    ' "Настройка" каталога: строка меню в FormSettingMenu со списками соединений, программ и ролей; ОК пишет имя, форму и ключ.
+    <Fact>
+    Public Sub J14_CatalogSettingButton_SavesMenuNameFormAndKey()
+        MyEvents.TopButtonClick(OpenCatalog(3), "admin")
+        Pump()
+        Dim ed As FormSettingMenu = Application.OpenForms.OfType(Of FormSettingMenu).Single
+        For Each list As String In {"ConnectionID", "ProgramID", "RoleID"}
+            Assert.NotEmpty(CType(Field(ed, list), ComboBox).Items)
+        Next
+        Assert.NotNull(CType(Field(ed, "Logo"), PictureBox).Image)
+        Assert.Equal("Журнал звонков", Field(ed, "MenuName").Text)
+        Assert.Equal("MyForm_Edit", Field(ed, "FormNameEdit").Text)
+        Field(ed, "MenuName").Text = "Звонки"
+        Field(ed, "FormNameEdit").Text = "formФирмы"
+        Field(ed, "FieldID").Text = "idФирма"
+        Click(ed, "ButOK")
+        Dim row As DataRow = INIT.Dlookup("SELECT * FROM [SET_Menu] WHERE [MenuID]=3", 0).Rows(0)
+        Assert.Equal({"Звонки", "formФирмы", "idФирма", "Звонки", "1"}, {row("MenuName"), row("FormNameEdit"), row("FieldID"), row("MainTable"), CStr(row("ConnectionID"))})
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
     <Fact>
     Public Sub J9_PagingWithPageSizeAndTrialCut()
         ' Пробный период не задан (Reg.d не выставляется): из 60 звонков при Page_Size 20 видны первые 50.

@@ -31,3 +31,18 @@ CREATE TABLE [ВСЕ_Свойства] (
     [Свойство] TEXT,
     [Значение] TEXT
 );
+
+-- ---- Списки FormSettingMenu (представления, которые называет его дизайнер): соединения, программы и роли этой базы.
+CREATE VIEW [Combobox_ConnectionID] AS
+SELECT [ConnectionID], [Caption]
+FROM [SET_ConnectionStrings];
+CREATE VIEW [Combobox_ALL_ProgramID] AS
+SELECT [ProgramID], [ProgramName]
+FROM [SET_Programs];
+CREATE VIEW [Combobox_ALL_RoleID] AS
+SELECT DISTINCT [UserID] AS [RoleID]
+FROM [SET_UsersRoles];
+-- Роли: по одной на категорию пользователей рабочей базы (Adm_LoginUsers.Category).
+INSERT INTO [SET_UsersRoles] ([UserID]) VALUES ('Администратор');
+INSERT INTO [SET_UsersRoles] ([UserID]) VALUES ('Пользователь');
+-- ---- конец списков FormSettingMenu.
