@@ -278,7 +278,7 @@ Partial Class MyForm_LoginUsers
         'Photo
         '
         Me.Photo.BackgroundImage = My.Resources.Resources.background
-        Me.Photo.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Photo.Dock = System.Windows.Forms.DockStyle.None
         Me.Photo.Location = New System.Drawing.Point(3, 20)
         Me.Photo.Margin = New System.Windows.Forms.Padding(4)
         Me.Photo.Name = "Photo"
@@ -518,7 +518,7 @@ Partial Class MyForm_LoginUsers
         Me.MyPanelTable2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.MyPanelTable2.Controls.Add(Me.Password2, 1, 1)
         Me.MyPanelTable2.Controls.Add(Me.Password1, 1, 0)
-        Me.MyPanelTable2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MyPanelTable2.Dock = System.Windows.Forms.DockStyle.Top
         Me.MyPanelTable2.ForeColor = System.Drawing.Color.Black
         Me.MyPanelTable2.Location = New System.Drawing.Point(4, 22)
         Me.MyPanelTable2.My_AutoFormat = False
@@ -603,7 +603,7 @@ Partial Class MyForm_LoginUsers
         Me.MyPanelTable1.Controls.Add(Me.DateEntry, 1, 1)
         Me.MyPanelTable1.Controls.Add(Me.DateExit, 1, 2)
         Me.MyPanelTable1.Controls.Add(Me.DateCreated, 1, 0)
-        Me.MyPanelTable1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MyPanelTable1.Dock = System.Windows.Forms.DockStyle.Top
         Me.MyPanelTable1.Location = New System.Drawing.Point(4, 22)
         Me.MyPanelTable1.My_AutoFormat = False
         Me.MyPanelTable1.My_Command = galdelix.Controls.MyPanelTable.ObjectCommand.NoSet

@@ -89,6 +89,22 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' Фото пользователя и "Даты операций" видны на форме (Mono: GroupBox с AutoSize в ячейке с Dock Fill).
+    <Fact>
+    Public Sub J3_UsersFormShowsThePhotoInsideTheForm()
+        Using frm As New MyForm_LoginUsers With {.ConnectionID = 1}
+            frm.Show()
+            Ctl(Of PageNavigator)(frm, "PageNavigator1").WaitLoading()
+            Ctl(Of MyTextbox)(frm, "PhotoFile").Text = ".\images\Logo_400.png"
+            Dim photo As PictureBox = Ctl(Of PictureBox)(frm, "Photo")
+            Pump(Function() photo.Image IsNot Nothing AndAlso photo.Image.Width = 400)
+            For Each c As Control In {photo, Ctl(Of GroupBox)(frm, "GroupBox3")}
+                Dim r As Drawing.Rectangle = frm.RectangleToClient(c.RectangleToScreen(c.ClientRectangle))
+                Assert.True(frm.ClientRectangle.Contains(r.X + r.Width \ 2, r.Y + r.Height \ 2), c.Name & " " & r.ToString)
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub J4_MainWindowShowsATilePerEnabledMenuInPosOrder()
         Dim n As Integer = INIT.AllMenu.Where(Function(m) m.ProgramID = 1 AndAlso m.IsOn).Count
