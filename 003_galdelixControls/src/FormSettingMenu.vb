@@ -7,6 +7,9 @@ Public Class FormSettingMenu
     Private Sub formDefault_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any setup failure is shown in a message box, and the form still opens.
         Try
+            ' The images list is filled before the binding, which then selects the menu's own image
+            ' (filled after, its first file was shown and saved over the menu's).
+            Fill.Images(Image, ".\images\")
             ' The lists (MyComboBox) read the current menu's connection, and the SET_ tables are in the
             ' interface database: while they bind, the current menu is this form's own (connection 0)
             ' instead of the caller's (a catalog's).
@@ -14,7 +17,6 @@ Public Class FormSettingMenu
             INIT.CurrentMenu = INIT.MenuTagInfo("Setting_Main_Menu")
             PageNavigator1.SetDataSource("SELECT * FROM [SET_Menu] WHERE {0}={1}", 0, False)
             INIT.CurrentMenu = CallerMenu
-            Fill.Images(Image, ".\images\")
             MyForm.LoadTabPages(groupTabs, New String() {"Архив"}, Nothing)
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -221,7 +221,7 @@ Public Class CatalogTests
         Field(ed, "FieldID").Text = "idФирма"
         Click(ed, "ButOK")
         Dim row As DataRow = INIT.Dlookup("SELECT * FROM [SET_Menu] WHERE [MenuID]=3", 0).Rows(0)
-        Assert.Equal({"Звонки", "formФирмы", "idФирма", "Звонки", "1"}, {row("MenuName"), row("FormNameEdit"), row("FieldID"), row("MainTable"), CStr(row("ConnectionID"))})
+        Assert.Equal({"Звонки", "formФирмы", "idФирма", "Звонки", "1", "menu_calls.png"}, {row("MenuName"), row("FormNameEdit"), row("FieldID"), row("MainTable"), CStr(row("ConnectionID")), row("Image")})
         Assert.Empty(TestDb.Shown)
     End Sub
 
