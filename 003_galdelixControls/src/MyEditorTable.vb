@@ -220,5 +220,34 @@ Public Class MyEditorTable
         End If
     End Sub
 #End Region
-    
+
+    ' Под Mono сетка добавляет запись, едва в её новую строку вошли, отменяя правку оставленной строки, а перемещение
+    ' на эту запись добавляет вторую, принимая первую пустой. Как в .NET: уход со строки принимает её, а запись
+    ' добавляется одна, когда в новой строке начинают ввод, и получает значения по умолчанию (DefaultValuesNeeded).
+    Private Adding As Boolean
+    Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+        Dim bs As BindingSource = TryCast(DataSource, BindingSource)
+        If bs IsNot Nothing AndAlso (Not Adding OrElse (TypeOf bs.Current Is DataRowView AndAlso CType(bs.Current, DataRowView).IsNew)) Then Return
+        MyBase.OnUserAddedRow(e)
+        If bs IsNot Nothing Then OnDefaultValuesNeeded(New DataGridViewRowEventArgs(CurrentRow))
+    End Sub
+    Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+        Dim bs As BindingSource = TryCast(DataSource, BindingSource)
+        If bs IsNot Nothing AndAlso Not Adding AndAlso Rows(e.RowIndex).IsNewRow AndAlso Not (TypeOf bs.Current Is DataRowView AndAlso CType(bs.Current, DataRowView).IsNew) Then
+            e.Cancel = True
+            Adding = True
+            OnUserAddedRow(New DataGridViewRowEventArgs(Rows(e.RowIndex)))
+            Adding = False
+            BeginEdit(True)
+            Return
+        End If
+        MyBase.OnCellBeginEdit(e)
+    End Sub
+    ' Принятая новая запись приходит в сетку второй строкой (Mono): когда сетка закончит переход, она строится заново.
+    Protected Overrides Sub OnRowLeave(ByVal e As DataGridViewCellEventArgs)
+        Dim bs As BindingSource = TryCast(DataSource, BindingSource)
+        If bs IsNot Nothing AndAlso TypeOf bs.Current Is DataRowView AndAlso CType(bs.Current, DataRowView).IsNew Then BeginInvoke(New MethodInvoker(Sub() bs.ResetBindings(False)))
+        If bs IsNot Nothing Then bs.EndEdit()
+        MyBase.OnRowLeave(e)
+    End Sub
 End Class

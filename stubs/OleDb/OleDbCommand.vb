@@ -74,6 +74,7 @@ Namespace Global.System.Data.OleDb
             Dim count As Integer = 0
             Dim sql As String = JetSql.Translate(CommandText, CommandType, count)
             If _connection.IsSqlServer Then sql = SqlServerFiles.Translate(sql, _connection)
+            sql = Regex.Replace(sql, "\[([^\]]*[^\x00-\x7F][^\]]*)\]", Function(x) "[" & _connection.TableName(x.Groups(1).Value) & "]")
             Dim cmd As New SqliteCommand(sql, _connection.Inner)
             For i As Integer = 0 To _parameters.Count - 1
                 Dim p As OleDbParameter = _parameters(i)

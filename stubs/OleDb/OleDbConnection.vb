@@ -247,6 +247,13 @@ Namespace Global.System.Data.OleDb
             Return t
         End Function
 
+        ' Jet находит таблицу по имени без учёта регистра любых букв, SQLite - только латинских: берётся имя, как его пишет база.
+        Friend Function TableName(ByVal name As String) As String
+            Dim names = Query("SELECT name FROM sqlite_master WHERE type IN ('table','view')").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))
+            If names.Contains(name) Then Return name
+            Return If(names.FirstOrDefault(Function(n) String.Equals(n, name, StringComparison.OrdinalIgnoreCase)), name)
+        End Function
+
         Private Shared Function Quote(ByVal name As String) As String
             Return "'" & name.Replace("'", "''") & "'"
         End Function

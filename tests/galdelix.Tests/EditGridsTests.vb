@@ -1,0 +1,67 @@
+Imports galdelix.Core
+Imports galdelix.Controls
+
+''' <summary>
+''' Сетки форм записи (J10, J12, J13, J21): правка строки сохраняется один раз, вход в новую строку ничего не пишет,
+''' набранная новая строка сохраняется с ключами своей записи.
+''' </summary>
+Public Class EditGridsTests
+    Implements IDisposable
+
+    Public Sub New()
+        TestDb.Fresh()
+        TestDb.UseFormsContext()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TestDb.CloseForms()
+    End Sub
+
+    Private Shared Function Rows(ByVal sql As String) As String()
+        Return INIT.GetDataset(sql, CommandType.Text, 1).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray
+    End Function
+
+    ' Пользователь переходит на ячейку (в сетке с фокусом) и, если задан текст, набирает его.
+    Private Shared Sub Type(ByVal dgv As DataGridView, ByVal col As String, ByVal row As Integer, Optional ByVal text As String = Nothing)
+        dgv.Focus()
+        dgv.CurrentCell = dgv(dgv.Columns(col).Index, row)
+        Pump()
+        If text Is Nothing Then Return
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = text
+    End Sub
+
+    ' Запись RowIndex каталога меню MenuID в MyForm_Edit, как её открывает "Изменить"; страница грузится по записи.
+    Private Shared Function EditForm(ByVal MenuID As Integer, ByVal RowIndex As Integer) As MyForm_Edit
+        Dim Menu As Menus = INIT.MenuInfo(MenuID)
+        INIT.CurrentMenu = Menu
+        Dim host As New Form
+        Dim g As New PageDataGrid With {.Dock = DockStyle.Fill}
+        host.Controls.Add(g)
+        host.Show()
+        g.Setting(Menu.Tag, Menu.SQL_Catalog, Menu.ConnectionID, True, INIT.GetMenuReadOnly(MenuID))
+        g.PageNavigator1.WaitLoading()
+        Pump()
+        g.DataGridView1.CurrentCell = g.DataGridView1(g.DataGridView1.Columns("Название").Index, RowIndex)
+        g.PageNavigator1.Record_Edit()
+        Dim frm As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
+        FormEvents.formDefault_Load(frm, EventArgs.Empty)
+        frm.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Last.WaitLoading()
+        Pump()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub J13_PageAnalyse_KeepsEditAndTypedRowOnly()
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(12, 0), "PageDataGrid1").DataGridView1
+        Const Sql As String = "SELECT [ParentID],[MenuID],[Описание] FROM [АНАЛИЗ проводки] ORDER BY [ФинансыID]"
+        Type(dgv, "Описание", 0, "Paid")
+        Type(dgv, "Описание", 1)
+        Assert.Equal({"1,12,Paid", "2,12,Оплата наличными"}, Rows(Sql))
+        Type(dgv, "Описание", 0)
+        Type(dgv, "Описание", 1, "New")
+        Type(dgv, "Описание", 0)
+        Assert.Equal({"1,12,Paid", "2,12,Оплата наличными", "1,12,New"}, Rows(Sql))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+End Class
