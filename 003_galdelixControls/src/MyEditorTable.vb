@@ -243,11 +243,17 @@ Public Class MyEditorTable
         End If
         MyBase.OnCellBeginEdit(e)
     End Sub
-    ' Принятая новая запись приходит в сетку второй строкой (Mono): когда сетка закончит переход, она строится заново.
+    ' Принятая новая запись приходит в сетку второй строкой (Mono): когда сетка закончит переход, она строится заново
+    ' и остаётся на той же ячейке.
     Protected Overrides Sub OnRowLeave(ByVal e As DataGridViewCellEventArgs)
         Dim bs As BindingSource = TryCast(DataSource, BindingSource)
-        If bs IsNot Nothing AndAlso TypeOf bs.Current Is DataRowView AndAlso CType(bs.Current, DataRowView).IsNew Then BeginInvoke(New MethodInvoker(Sub() bs.ResetBindings(False)))
-        If bs IsNot Nothing Then bs.EndEdit()
+        Dim row As DataRowView = If(bs IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < bs.Count, TryCast(bs(e.RowIndex), DataRowView), Nothing)
+        If row IsNot Nothing AndAlso row.IsNew Then BeginInvoke(New MethodInvoker(Sub()
+                                                                              Dim at As Point = CurrentCellAddress
+                                                                              bs.ResetBindings(False)
+                                                                              If at.X >= 0 AndAlso at.Y >= 0 AndAlso at.Y < RowCount Then CurrentCell = Me(at.X, at.Y)
+                                                                          End Sub))
+        If row IsNot Nothing Then row.EndEdit()
         MyBase.OnRowLeave(e)
     End Sub
 End Class

@@ -36,6 +36,7 @@ Public Class PageBank
                 PageDataGrid1.LoadRecordSource(AdapterPar.ConnectionID, AdapterPar.SQL, AdapterPar.CommandType, AdapterPar.IsReadOnly, True)
 
                 PageNavigator1.SetDefaultButtons(True, False, False, False, False, False, False, True, True)
+                PageNavigator1.PageDataGrid1 = PageDataGrid1
             End If
 
         Catch ex As Exception

@@ -480,8 +480,11 @@ Public Class PageNavigator
                             ' the save's own EndEdit raises this event again: the save waits for the
                             ' grid to finish and runs once.
                             Saving = True
+                            ' Mono's grid then builds its rows anew on the first column: the cell stays where the user is.
                             BeginInvoke(New MethodInvoker(Sub()
+                                                              Dim at As Point = DataGridView1.CurrentCellAddress
                                                               Record_Save()
+                                                              If at.Y >= 0 AndAlso at.Y < DataGridView1.RowCount Then DataGridView1.CurrentCell = DataGridView1(at.X, at.Y)
                                                               Saving = False
                                                           End Sub))
                         End If

@@ -64,4 +64,18 @@ Public Class EditGridsTests
         Assert.Equal({"1,12,Paid", "2,12,Оплата наличными", "1,12,New"}, Rows(Sql))
         Assert.Empty(TestDb.Shown)
     End Sub
+
+    <Fact>
+    Public Sub J13_PageBank_SavesTypedAccountOfItsCompany()
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(11, 1), "PageDataGrid1").DataGridView1
+        Const Sql As String = "SELECT [idФирма],[Счет] FROM [Каталог_Вкладка_Банки] WHERE [idФирма]=2 ORDER BY [idСчет]"
+        Type(dgv, "Счет", 1)
+        Type(dgv, "Счет", 0)
+        Assert.Equal({"2,40802810100000000003"}, Rows(Sql))
+        Type(dgv, "Счет", 1, "40802810200000000004")
+        Type(dgv, "Счет", 0, "40802810100000000005")
+        Type(dgv, "Счет", 1)
+        Assert.Equal({"2,40802810100000000005", "2,40802810200000000004"}, Rows(Sql))
+        Assert.Empty(TestDb.Shown)
+    End Sub
 End Class
