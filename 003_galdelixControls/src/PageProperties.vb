@@ -58,6 +58,7 @@ Public Class PageProperties
                 .Setting("ВСЕ_Свойства", SQL, MyMenu.ConnectionID, True, False)
             End If
             .PageNavigator1.SetDefaultButtons(True, False, False, True, True, False, False, True, False)
+            .PageNavigator1.PageDataGrid1 = PageDataGrid1
             ' Переопределим функцию кнопки Добавить
             .PageNavigator1.SetButtonEvent("butAdd", AddressOf ButAdd_Click)
             ' Массовое редактирование вкл.

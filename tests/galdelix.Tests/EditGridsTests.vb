@@ -78,4 +78,25 @@ Public Class EditGridsTests
         Assert.Equal({"2,40802810100000000005", "2,40802810200000000004"}, Rows(Sql))
         Assert.Empty(TestDb.Shown)
     End Sub
+
+    <Fact>
+    Public Sub J12_PageProperties_SavesTypedPropertyOfTheRecord()
+        MyEvents.MenuOpen_Click(1)
+        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
+        cat.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        cat.PageDataGrid1.PageNavigator1.Record_Edit()
+        Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
+        tabs.SelectedTab = tabs.TabPages("Свойства")
+        Pump()
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(tabs.TabPages("Свойства"), "PageDataGrid1").DataGridView1
+        Const Sql As String = "SELECT [ParentID],[MenuID],[Свойство],[Значение] FROM [ВСЕ_Свойства] WHERE [MenuID]=1 ORDER BY [СвойствоID]"
+        Type(dgv, "Значение", 1)
+        Type(dgv, "Значение", 0, "+7 495 100-00-02")
+        Type(dgv, "Значение", 1, "Cherry St 1")
+        Type(dgv, "Свойство", 1, "Address")
+        Type(dgv, "Значение", 0)
+        Assert.Equal({"1,1,Телефон,+7 495 100-00-02", "2,1,Email,price@firm.example", "1,1,Address,Cherry St 1"}, Rows(Sql))
+        Assert.Empty(TestDb.Shown)
+    End Sub
 End Class

@@ -51,6 +51,9 @@ INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_Анализ', 6, 'Описание', 'Описание', 250, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 1, 'Свойство', 'Свойство', 200, 0);
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('ВСЕ_Свойства', 2, 'Значение', 'Значение', 300, 0);
+-- Новая строка свойств берёт ключи записи из скрытых полей ParentID и MenuID вкладки (ColumnStyle 2 - скрытая колонка).
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [DefaultValue], [ColumnStyle]) VALUES ('ВСЕ_Свойства', 3, 'ParentID', 'ParentID', '{ParentID}', 2);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [DefaultValue], [ColumnStyle]) VALUES ('ВСЕ_Свойства', 4, 'MenuID', 'MenuID', '{MenuID}', 2);
 
 -- Вкладка "Счета" формы записи контрагента (FormDefault: вкладка Счета -> меню Каталог_Счета, сетка из Каталог_Счета_SELECT).
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [EditorID], [MainTable], [FieldID], [FormNameEdit], [SQL_Catalog], [SQL_Form])
