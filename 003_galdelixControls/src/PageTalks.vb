@@ -11,6 +11,7 @@ Public Class PageTalks
                          String.Format("SELECT * FROM [SUPPORT_Tickets_Message] WHERE [SupportID]={0}", SupportID), _
                          CurrentMenu.ConnectionID, True, False)
                 .PageNavigator1.SetDefaultButtons(PageNavigator.TypeView.TableOnly)
+                .PageNavigator1.PageDataGrid1 = Me.PageDataGrid_Talks
                 ' Removing first keeps the handler attached once when LoadTable runs again.
                 RemoveHandler .DataGridView1.DefaultValuesNeeded, AddressOf DataGridView1_DefaultValuesNeeded
                 AddHandler .DataGridView1.DefaultValuesNeeded, AddressOf DataGridView1_DefaultValuesNeeded

@@ -99,4 +99,26 @@ Public Class EditGridsTests
         Assert.Equal({"1,1,Телефон,+7 495 100-00-02", "2,1,Email,price@firm.example", "1,1,Address,Cherry St 1"}, Rows(Sql))
         Assert.Empty(TestDb.Shown)
     End Sub
+
+    <Fact>
+    Public Sub J21_PageTalks_SavesMessagesOfTheTicket()
+        MyEvents.MenuOpen_Click(40)
+        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
+        cat.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        cat.PageDataGrid1.PageNavigator1.Record_Edit()
+        Dim g As PageDataGrid = Find(Of PageDataGrid)(Application.OpenForms.OfType(Of MyForm_Support).Single, "PageDataGrid_Talks")
+        Const Sql As String = "SELECT [SupportID],[Message],[DateCreated] IS NOT NULL FROM [SUPPORT_Tickets_Message] WHERE [SupportID]=1 ORDER BY [MessageID]"
+        g.PageNavigator1.WaitLoading()
+        Pump()
+        Type(g.DataGridView1, "Message", 0, "Blank page")
+        Type(g.DataGridView1, "Message", 2)
+        Type(g.DataGridView1, "Message", 2, "Fixed")
+        Type(g.DataGridView1, "Message", 1)
+        Assert.Equal({"1,Blank page,1", "1,Проверьте шаблон в папке Templates,1", "1,Fixed,1"}, Rows(Sql))
+        g.PageNavigator1.ButAdd.PerformClick()
+        Pump()
+        Assert.Equal("1,,1", Rows(Sql).Last)
+        Assert.Empty(TestDb.Shown)
+    End Sub
 End Class

@@ -4,7 +4,7 @@
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
 VALUES (40, 1, 1, 40, 'Техподдержка проекта', 'Обращения в техподдержку', 1, 'support.png', 'Каталог_SUPPORT', 'SUPPORT_Tickets', 'SupportID', 'MyForm_Support', 1);
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
-VALUES (41, 0, 1, 41, 'Переписка по обращению', 'Сообщения обращения (PageTalks)', 1, '', 'Каталог_SUPPORT_Message', 'SUPPORT_Tickets_Message', 'MessageID', '', 0);
+VALUES (41, 0, 1, 41, 'Переписка по обращению', 'Сообщения обращения (PageTalks)', 1, '', 'Каталог_SUPPORT_Message', 'SUPPORT_Tickets_Message', 'MessageID', '-', 0);
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
 VALUES (42, 1, 1, 42, 'Сообщения Email', 'Отправленные письма', 1, 'email.png', 'КЛИЕНТЫ_Сообщения_Email', 'КЛИЕНТЫ_Сообщения_Email', 'EmailID', 'MyForm_Email', 1);
 INSERT INTO [SET_Menu] ([MenuID], [IsOn], [ConnectionID], [Pos], [MenuName], [MenuNotes], [ProgramID], [Image], [Tag], [MainTable], [FieldID], [FormNameEdit], [EditorID])
@@ -16,8 +16,10 @@ INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName
 INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (43, 'frmCatalog', 'Menu', 'ReadOnly', 'False');
 
 -- Колонки переписки (PageTalks: PageDataGrid.Setting по тегу Каталог_SUPPORT_Message)
-INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_SUPPORT_Message', 1, 'DateCreated', 'Дата', 140, 0);
+-- Сообщения правятся в самой сетке (FormNameEdit '-'); новое получает обращение из поля SupportID формы и дату.
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly], [DefaultValue]) VALUES ('Каталог_SUPPORT_Message', 1, 'DateCreated', 'Дата', 140, 0, 'Now()');
 INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [Width], [IsReadOnly]) VALUES ('Каталог_SUPPORT_Message', 2, 'Message', 'Сообщение', 400, 0);
+INSERT INTO [SET_Columns] ([GroupID], [Pos], [ColumnName], [DisplayName], [DefaultValue], [ColumnStyle]) VALUES ('Каталог_SUPPORT_Message', 3, 'SupportID', 'SupportID', '{SupportID}', 2);
 
 -- Почта: SMTP-приёмник stubs/Servers (StubServers.exe smtp 2525 DIR); пароль шифруется при сохранении (Save.Properties).
 INSERT INTO [SET_Properties] ([MenuID], [FormName], [ControlName], [PropertyName], [PropertyValue]) VALUES (0, 'PageEmailSMS', 'Email_Is_SMTP', 'Email_Is_SMTP', 'True');
