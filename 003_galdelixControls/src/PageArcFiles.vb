@@ -67,10 +67,11 @@ Public Class PageArcFiles
 
             PageDataGrid_Files.LoadRecordSource(par.ConnectionID, par.SQL, par.CommandType, par.IsReadOnly, True)
             ' The editor needs the key field and table name to write grid edits back to
-            ' SUPPORT_Files by FileID.
+            ' SUPPORT_Files by FileID. Files are edited in the grid itself: there is no edit form ("-").
             With PageDataGrid_Files.PageNavigator1.MyEditor
                 .FieldID = "FileID"
                 .MainTable = "SUPPORT_Files"
+                .FormNameEdit = "-"
                 .IsReadOnly = False
             End With
 

@@ -121,4 +121,34 @@ Public Class EditGridsTests
         Assert.Equal("1,,1", Rows(Sql).Last)
         Assert.Empty(TestDb.Shown)
     End Sub
+
+    <Fact>
+    Public Sub J12_PageArchive_AddsChosenFileWithoutAnEditForm()
+        Dim file As String = IO.Path.Combine(TestDb.OutDir, "Архив", "note.txt")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, "note")
+        MyEvents.MenuOpen_Click(1)
+        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
+        cat.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        cat.PageDataGrid1.PageNavigator1.Record_Edit()
+        Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
+        tabs.SelectedTab = tabs.TabPages("Архив")
+        Pump()
+        Dim files As PageDataGrid = Find(Of PageDataGrid)(tabs.TabPages("Архив"), "PageDataGrid_Files")
+        ' Пользователь выбирает файл в окне открытия файла и нажимает Open.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "DialogForm")
+                               If dlg Is Nothing Then Exit Sub
+                               t.Stop()
+                               dlg.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                           End Sub
+        t.Start()
+        files.PageNavigator1.ButAdd.PerformClick()
+        Pump()
+        Assert.Equal({file & ",note.txt,Результаты контактов"}, Rows("SELECT [FileName],[Notes],[GroupID] FROM [SUPPORT_Files] WHERE [Notes]='note.txt'"))
+        Assert.Empty(TestDb.Shown)
+    End Sub
 End Class
