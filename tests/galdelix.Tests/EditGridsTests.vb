@@ -33,13 +33,8 @@ Public Class EditGridsTests
 
     ' Запись RowIndex каталога меню MenuID в MyForm_Edit, как её открывает "Изменить"; страница грузится по записи.
     Private Shared Function EditForm(ByVal MenuID As Integer, ByVal RowIndex As Integer) As MyForm_Edit
-        Dim Menu As Menus = INIT.MenuInfo(MenuID)
-        INIT.CurrentMenu = Menu
-        Dim host As New Form
-        Dim g As New PageDataGrid With {.Dock = DockStyle.Fill}
-        host.Controls.Add(g)
-        host.Show()
-        g.Setting(Menu.Tag, Menu.SQL_Catalog, Menu.ConnectionID, True, INIT.GetMenuReadOnly(MenuID))
+        MyEvents.MenuOpen_Click(MenuID)
+        Dim g As PageDataGrid = Application.OpenForms.OfType(Of FormCatalog).Last.PageDataGrid1
         g.PageNavigator1.WaitLoading()
         Pump()
         g.DataGridView1.CurrentCell = g.DataGridView1(g.DataGridView1.Columns("Название").Index, RowIndex)
