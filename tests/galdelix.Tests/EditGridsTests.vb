@@ -1,0 +1,149 @@
+Imports galdelix.Core
+Imports galdelix.Controls
+
+''' <summary>
+''' Сетки форм записи (J10, J12, J13, J21): правка строки сохраняется один раз, вход в новую строку ничего не пишет,
+''' набранная новая строка сохраняется с ключами своей записи.
+''' </summary>
+Public Class EditGridsTests
+    Implements IDisposable
+
+    Public Sub New()
+        TestDb.Fresh()
+        TestDb.UseFormsContext()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TestDb.CloseForms()
+    End Sub
+
+    Private Shared Function Rows(ByVal sql As String) As String()
+        Return INIT.GetDataset(sql, CommandType.Text, 1).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray
+    End Function
+
+    ' Пользователь переходит на ячейку (в сетке с фокусом) и, если задан текст, набирает его.
+    Private Shared Sub Type(ByVal dgv As DataGridView, ByVal col As String, ByVal row As Integer, Optional ByVal text As String = Nothing)
+        dgv.Focus()
+        dgv.CurrentCell = dgv(dgv.Columns(col).Index, row)
+        Pump()
+        If text Is Nothing Then Return
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = text
+    End Sub
+
+    ' Запись RowIndex каталога меню MenuID в MyForm_Edit, как её открывает "Изменить"; страница грузится по записи.
+    Private Shared Function EditForm(ByVal MenuID As Integer, ByVal RowIndex As Integer) As MyForm_Edit
+        MyEvents.MenuOpen_Click(MenuID)
+        Dim g As PageDataGrid = Application.OpenForms.OfType(Of FormCatalog).Last.PageDataGrid1
+        g.PageNavigator1.WaitLoading()
+        Pump()
+        g.DataGridView1.CurrentCell = g.DataGridView1(g.DataGridView1.Columns("Название").Index, RowIndex)
+        g.PageNavigator1.Record_Edit()
+        Dim frm As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
+        FormEvents.formDefault_Load(frm, EventArgs.Empty)
+        frm.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Last.WaitLoading()
+        Pump()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub J13_PageAnalyse_KeepsEditAndTypedRowOnly()
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(12, 0), "PageDataGrid1").DataGridView1
+        Const Sql As String = "SELECT [ParentID],[MenuID],[Описание] FROM [АНАЛИЗ проводки] ORDER BY [ФинансыID]"
+        Type(dgv, "Описание", 0, "Paid")
+        Type(dgv, "Описание", 1)
+        Assert.Equal({"1,12,Paid", "2,12,Оплата наличными"}, Rows(Sql))
+        Type(dgv, "Описание", 0)
+        Type(dgv, "Описание", 1, "New")
+        Type(dgv, "Описание", 0)
+        Assert.Equal({"1,12,Paid", "2,12,Оплата наличными", "1,12,New"}, Rows(Sql))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J13_PageBank_SavesTypedAccountOfItsCompany()
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(11, 1), "PageDataGrid1").DataGridView1
+        Const Sql As String = "SELECT [idФирма],[Счет] FROM [Каталог_Вкладка_Банки] WHERE [idФирма]=2 ORDER BY [idСчет]"
+        Type(dgv, "Счет", 1)
+        Type(dgv, "Счет", 0)
+        Assert.Equal({"2,40802810100000000003"}, Rows(Sql))
+        Type(dgv, "Счет", 1, "40802810200000000004")
+        Type(dgv, "Счет", 0, "40802810100000000005")
+        Type(dgv, "Счет", 1)
+        Assert.Equal({"2,40802810100000000005", "2,40802810200000000004"}, Rows(Sql))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J12_PageProperties_SavesTypedPropertyOfTheRecord()
+        MyEvents.MenuOpen_Click(1)
+        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
+        cat.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        cat.PageDataGrid1.PageNavigator1.Record_Edit()
+        Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
+        tabs.SelectedTab = tabs.TabPages("Свойства")
+        Pump()
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(tabs.TabPages("Свойства"), "PageDataGrid1").DataGridView1
+        Const Sql As String = "SELECT [ParentID],[MenuID],[Свойство],[Значение] FROM [ВСЕ_Свойства] WHERE [MenuID]=1 ORDER BY [СвойствоID]"
+        Type(dgv, "Значение", 1)
+        Type(dgv, "Значение", 0, "+7 495 100-00-02")
+        Type(dgv, "Значение", 1, "Cherry St 1")
+        Type(dgv, "Свойство", 1, "Address")
+        Type(dgv, "Значение", 0)
+        Assert.Equal({"1,1,Телефон,+7 495 100-00-02", "2,1,Email,price@firm.example", "1,1,Address,Cherry St 1"}, Rows(Sql))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J21_PageTalks_SavesMessagesOfTheTicket()
+        MyEvents.MenuOpen_Click(40)
+        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
+        cat.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        cat.PageDataGrid1.PageNavigator1.Record_Edit()
+        Dim g As PageDataGrid = Find(Of PageDataGrid)(Application.OpenForms.OfType(Of MyForm_Support).Single, "PageDataGrid_Talks")
+        Const Sql As String = "SELECT [SupportID],[Message],[DateCreated] IS NOT NULL FROM [SUPPORT_Tickets_Message] WHERE [SupportID]=1 ORDER BY [MessageID]"
+        g.PageNavigator1.WaitLoading()
+        Pump()
+        Type(g.DataGridView1, "Message", 0, "Blank page")
+        Type(g.DataGridView1, "Message", 2)
+        Type(g.DataGridView1, "Message", 2, "Fixed")
+        Type(g.DataGridView1, "Message", 1)
+        Assert.Equal({"1,Blank page,1", "1,Проверьте шаблон в папке Templates,1", "1,Fixed,1"}, Rows(Sql))
+        g.PageNavigator1.ButAdd.PerformClick()
+        Pump()
+        Assert.Equal("1,,1", Rows(Sql).Last)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub J12_PageArchive_AddsChosenFileWithoutAnEditForm()
+        Dim file As String = IO.Path.Combine(TestDb.OutDir, "Архив", "note.txt")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, "note")
+        MyEvents.MenuOpen_Click(1)
+        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
+        cat.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        cat.PageDataGrid1.PageNavigator1.Record_Edit()
+        Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
+        tabs.SelectedTab = tabs.TabPages("Архив")
+        Pump()
+        Dim files As PageDataGrid = Find(Of PageDataGrid)(tabs.TabPages("Архив"), "PageDataGrid_Files")
+        ' Пользователь выбирает файл в окне открытия файла и нажимает Open.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "DialogForm")
+                               If dlg Is Nothing Then Exit Sub
+                               t.Stop()
+                               dlg.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                           End Sub
+        t.Start()
+        files.PageNavigator1.ButAdd.PerformClick()
+        Pump()
+        Assert.Equal({file & ",note.txt,Результаты контактов"}, Rows("SELECT [FileName],[Notes],[GroupID] FROM [SUPPORT_Files] WHERE [Notes]='note.txt'"))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+End Class
