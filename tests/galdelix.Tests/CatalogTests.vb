@@ -17,14 +17,6 @@ Public Class CatalogTests
         TestDb.CloseForms()
     End Sub
 
-    Private Shared Function OpenCatalog(ByVal MenuID As Integer) As FormCatalog
-        MyEvents.MenuOpen_Click(MenuID)
-        Dim frm As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
-        frm.PageDataGrid1.PageNavigator1.WaitLoading()
-        Pump()
-        Return frm
-    End Function
-
     <Fact>
     Public Sub J5_TileOpensCatalogWithColumnsToolbarAndTree()
         Dim frm As FormCatalog = OpenCatalog(1)

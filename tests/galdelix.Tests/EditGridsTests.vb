@@ -33,10 +33,7 @@ Public Class EditGridsTests
 
     ' Запись RowIndex каталога меню MenuID в MyForm_Edit, как её открывает "Изменить"; страница грузится по записи.
     Private Shared Function EditForm(ByVal MenuID As Integer, ByVal RowIndex As Integer) As MyForm_Edit
-        MyEvents.MenuOpen_Click(MenuID)
-        Dim g As PageDataGrid = Application.OpenForms.OfType(Of FormCatalog).Last.PageDataGrid1
-        g.PageNavigator1.WaitLoading()
-        Pump()
+        Dim g As PageDataGrid = OpenCatalog(MenuID).PageDataGrid1
         g.DataGridView1.CurrentCell = g.DataGridView1(g.DataGridView1.Columns("Название").Index, RowIndex)
         g.PageNavigator1.Record_Edit()
         Dim frm As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
@@ -76,10 +73,7 @@ Public Class EditGridsTests
 
     <Fact>
     Public Sub J12_PageProperties_SavesTypedPropertyOfTheRecord()
-        MyEvents.MenuOpen_Click(1)
-        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
-        cat.PageDataGrid1.PageNavigator1.WaitLoading()
-        Pump()
+        Dim cat As FormCatalog = OpenCatalog(1)
         cat.PageDataGrid1.PageNavigator1.Record_Edit()
         Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
         tabs.SelectedTab = tabs.TabPages("Свойства")
@@ -97,10 +91,7 @@ Public Class EditGridsTests
 
     <Fact>
     Public Sub J21_PageTalks_SavesMessagesOfTheTicket()
-        MyEvents.MenuOpen_Click(40)
-        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
-        cat.PageDataGrid1.PageNavigator1.WaitLoading()
-        Pump()
+        Dim cat As FormCatalog = OpenCatalog(40)
         cat.PageDataGrid1.PageNavigator1.Record_Edit()
         Dim g As PageDataGrid = Find(Of PageDataGrid)(Application.OpenForms.OfType(Of MyForm_Support).Single, "PageDataGrid_Talks")
         Const Sql As String = "SELECT [SupportID],[Message],[DateCreated] IS NOT NULL FROM [SUPPORT_Tickets_Message] WHERE [SupportID]=1 ORDER BY [MessageID]"
@@ -122,10 +113,7 @@ Public Class EditGridsTests
         Dim file As String = IO.Path.Combine(TestDb.OutDir, "Архив", "note.txt")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
         IO.File.WriteAllText(file, "note")
-        MyEvents.MenuOpen_Click(1)
-        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
-        cat.PageDataGrid1.PageNavigator1.WaitLoading()
-        Pump()
+        Dim cat As FormCatalog = OpenCatalog(1)
         cat.PageDataGrid1.PageNavigator1.Record_Edit()
         Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
         tabs.SelectedTab = tabs.TabPages("Архив")

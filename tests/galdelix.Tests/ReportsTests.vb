@@ -36,10 +36,7 @@ Public Class ReportsTests
             File.Delete(f)
         Next
         ' Каталог меню 1 и его форма правки formРезультаты на первой записи, как MyEvents.OpenFormByTag.
-        MyEvents.MenuOpen_Click(1)
-        Dim cat As FormCatalog = Application.OpenForms.OfType(Of FormCatalog).Last
-        cat.PageDataGrid1.PageNavigator1.WaitLoading()
-        Pump()
+        Dim cat As FormCatalog = OpenCatalog(1)
         cat.PageDataGrid1.PageNavigator1.Record_SavePosition()
         Dim frm As New galdelix.formРезультаты
         frm.Tag = New Object() {cat.PageDataGrid1.PageNavigator1, "edit"}

@@ -92,6 +92,15 @@ Public Module TestDb
         Return CType(f.Controls.Find(name, True)(0), T)
     End Function
 
+    ''' <summary>Каталог меню, как его открывает плитка (MyEvents.MenuOpen_Click), с загруженной сеткой.</summary>
+    Public Function OpenCatalog(ByVal MenuID As Integer) As galdelix.Controls.FormCatalog
+        galdelix.Controls.MyEvents.MenuOpen_Click(MenuID)
+        Dim frm As galdelix.Controls.FormCatalog = Application.OpenForms.OfType(Of galdelix.Controls.FormCatalog).Last
+        frm.PageDataGrid1.PageNavigator1.WaitLoading()
+        Pump()
+        Return frm
+    End Function
+
     Public Sub CloseForms()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Close()
