@@ -224,9 +224,12 @@ Public Class MyEditorTable
     ' Под Mono сетка добавляет запись, едва в её новую строку вошли, отменяя правку оставленной строки, а перемещение
     ' на эту запись добавляет вторую, принимая первую пустой. Как в .NET: уход со строки принимает её, а запись
     ' добавляется одна, когда в новой строке начинают ввод, и получает значения по умолчанию (DefaultValuesNeeded).
+    ' Входя в новую строку, сетка ставит позицию источника на её номер; без записи позиция встаёт на последнюю, и
+    ' сетка уходит за ней на строку выше: текущей остаётся новая строка.
     Private Adding As Boolean
     Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
         Dim bs As BindingSource = TryCast(DataSource, BindingSource)
+        If bs IsNot Nothing AndAlso Not Adding Then CurrentCell = Me(CurrentCellAddress.X, e.Row.Index)
         If bs IsNot Nothing AndAlso (Not Adding OrElse (TypeOf bs.Current Is DataRowView AndAlso CType(bs.Current, DataRowView).IsNew)) Then Return
         MyBase.OnUserAddedRow(e)
         If bs IsNot Nothing Then OnDefaultValuesNeeded(New DataGridViewRowEventArgs(CurrentRow))

@@ -72,6 +72,23 @@ Public Class EditGridsTests
     End Sub
 
     <Fact>
+    Public Sub J13_PageBank_ClickFromUpperRowIntoNewRowAddsAnAccount()
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(11, 0), "PageDataGrid1").DataGridView1
+        Type(dgv, "Счет", 0)
+        ' Щелчок мышью по ячейке новой строки, как его получает сетка, затем набор.
+        Dim r As Drawing.Rectangle = dgv.GetCellDisplayRectangle(dgv.Columns("Счет").Index, 2, False)
+        For Each m As String In {"OnMouseDown", "OnMouseUp"}
+            dgv.GetType.GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + 5, 0)})
+        Next
+        Pump()
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = "40702810000000000009"
+        Type(dgv, "Счет", 0)
+        Assert.Equal({"1,40702810900000000001", "1,40702810500000000002", "1,40702810000000000009"}, Rows("SELECT [idФирма],[Счет] FROM [Каталог_Вкладка_Банки] WHERE [idФирма]=1 ORDER BY [idСчет]"))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    <Fact>
     Public Sub J12_PageProperties_SavesTypedPropertyOfTheRecord()
         Dim cat As FormCatalog = OpenCatalog(1)
         cat.PageDataGrid1.PageNavigator1.Record_Edit()
