@@ -76,7 +76,8 @@ Namespace Global.System.Data.OleDb
             Dim sql As String = If(CommandType = CommandType.StoredProcedure, SavedQueries.Find(CommandText, _connection.Inner, count), Nothing)
             If sql Is Nothing Then sql = JetSql.Translate(CommandText, CommandType, count)
             If _connection.IsSqlServer Then sql = SqlServerFiles.Translate(sql, _connection)
-            sql = Regex.Replace(sql, "\[([^\]]*[^\x00-\x7F][^\]]*)\]", Function(x) "[" & _connection.TableName(x.Groups(1).Value) & "]")
+            Dim names As List(Of String) = Nothing
+            sql = Regex.Replace(sql, "\[([^\]]*[^\x00-\x7F][^\]]*)\]", Function(x) "[" & _connection.TableName(x.Groups(1).Value, names) & "]")
             Dim cmd As New SqliteCommand(sql, _connection.Inner)
             For i As Integer = 0 To _parameters.Count - 1
                 Dim p As OleDbParameter = _parameters(i)

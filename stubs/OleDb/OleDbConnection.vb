@@ -248,8 +248,9 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ' Jet находит таблицу по имени без учёта регистра любых букв, SQLite - только латинских: берётся имя, как его пишет база.
-        Friend Function TableName(ByVal name As String) As String
-            Dim names = Query("SELECT name FROM sqlite_master WHERE type IN ('table','view')").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))
+        ' Имена базы читаются один раз на команду (names).
+        Friend Function TableName(ByVal name As String, ByRef names As List(Of String)) As String
+            If names Is Nothing Then names = Query("SELECT name FROM sqlite_master WHERE type IN ('table','view')").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList
             If names.Contains(name) Then Return name
             Return If(names.FirstOrDefault(Function(n) String.Equals(n, name, StringComparison.OrdinalIgnoreCase)), name)
         End Function
