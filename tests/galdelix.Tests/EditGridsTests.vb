@@ -136,17 +136,20 @@ Public Class EditGridsTests
         tabs.SelectedTab = tabs.TabPages("Архив")
         Pump()
         Dim files As PageDataGrid = Find(Of PageDataGrid)(tabs.TabPages("Архив"), "PageDataGrid_Files")
-        ' Пользователь выбирает файл в окне открытия файла и нажимает Open.
+        ' Пользователь в окне открытия файла переходит в папку файла (Mono помнит последнюю папку окна в ~/.mono, и она
+        ' может быть любой), затем выбирает файл; окно, не закрытое за 5 с, закрывает Cancel (тест падает, а не висит).
         Dim t As New Timer With {.Interval = 200}
+        Dim tries As Integer = 0
         AddHandler t.Tick, Sub()
                                Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "DialogForm")
                                If dlg Is Nothing Then Exit Sub
-                               t.Stop()
-                               dlg.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                               dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                               tries += 1
+                               dlg.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = If(tries Mod 2 = 1, IO.Path.GetDirectoryName(file), IO.Path.GetFileName(file))
+                               dlg.Controls.OfType(Of Button).First(Function(b) b.Text = If(tries < 25, "Open", "Cancel")).PerformClick()
                            End Sub
         t.Start()
         files.PageNavigator1.ButAdd.PerformClick()
+        t.Stop()
         Pump()
         Assert.Equal({file & ",note.txt,Результаты контактов"}, Rows("SELECT [FileName],[Notes],[GroupID] FROM [SUPPORT_Files] WHERE [Notes]='note.txt'"))
         Assert.Empty(TestDb.Shown)
