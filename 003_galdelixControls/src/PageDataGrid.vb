@@ -144,6 +144,8 @@ Partial Public Class PageDataGrid
 
     Private Sub DataGridView1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridView1.DoubleClick
         Try
+            ' Правка ячейки, начатая двойным щелчком, заканчивается до формы: иначе обновление сетки по OK формы пишет её поверх сохранённой строки.
+            DataGridView1.EndEdit()
             PageNavigator1.Record_Edit()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Admin")

@@ -960,7 +960,7 @@ Public Class PageNavigator
                 If TypeOf (pg) Is PageNavigator Then
                     Dim ParentNavigator As PageNavigator
                     ParentNavigator = CType(pg, PageNavigator)
-                    If ParentNavigator.PageDataGrid1 IsNot Nothing Then
+                    If ParentNavigator.DataGridView1 IsNot Nothing Then
                         Dim row As DataRow = CType(BindingSource1.Current, DataRowView).Row
                         ParentNavigator.Record_Refresh(row)
                     End If

@@ -118,6 +118,37 @@ Public Class SettingsTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    ' Из главного окна: OK в FormSettingMenu сохраняет строку, и сетка "Меню" показывает новое имя.
+    <Fact>
+    Public Sub J14_MenuRowOkRefreshesTheSettingGrid()
+        INIT.CurrentMenu = Nothing
+        Using f As New FormSetting
+            f.Show()
+            Pump(1500)
+            TestDb.Shown.Clear()
+            Dim nav As PageNavigator = Find(Of PageDataGrid)(f, "PageDataGrid_Menu").PageNavigator1
+            Loaded(nav)
+            nav.BindingSource1.Position = nav.BindingSource1.Find("MenuID", 2)
+            ' Двойной щелчок: второй щелчок начинает правку ячейки, затем сетка открывает строку (PageDataGrid.DoubleClick).
+            Dim dgv As DataGridView = nav.DataGridView1
+            dgv.Focus()
+            dgv.CurrentCell = dgv.CurrentRow.Cells("MenuName")
+            dgv.BeginEdit(True)
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {EventArgs.Empty})
+            Pump()
+            Dim ed As FormSettingMenu = Application.OpenForms.OfType(Of FormSettingMenu).Single
+            Dim edNav As PageNavigator = Find(Of PageNavigator)(ed, "PageNavigator1")
+            Loaded(edNav)
+            Find(Of Control)(ed, "MenuName").Text = "Клиенты 2"
+            Find(Of Button)(edNav, "ButOK").PerformClick()
+            Pump()
+            Loaded(nav)
+            Assert.Equal("Клиенты 2", nav.BindingSource1.List.Cast(Of DataRowView).Single(Function(r) r("MenuID") = 2)("MenuName"))
+        End Using
+        Assert.Equal("Клиенты 2", Rows(0, "SELECT [MenuName] FROM [SET_Menu] WHERE [MenuID]=2").Rows(0)(0))
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
     <Fact>
     Public Sub J15_FormConnectAccess_CopiesExampleAndSavesAnEncryptedConnectionToTheFile()
         Dim dir As String = Path.Combine(Path.GetTempPath, "galdelix_access_" & Guid.NewGuid.ToString("N"))
