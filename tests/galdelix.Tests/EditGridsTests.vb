@@ -43,6 +43,15 @@ Public Class EditGridsTests
         Return frm
     End Function
 
+    ' Вкладка формы formРезультаты первой записи каталога "Результаты контактов", как её открывает "Изменить".
+    Private Shared Function ResultsTab(ByVal name As String) As TabPage
+        OpenCatalog(1).PageDataGrid1.PageNavigator1.Record_Edit()
+        Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
+        tabs.SelectedTab = tabs.TabPages(name)
+        Pump()
+        Return tabs.SelectedTab
+    End Function
+
     <Fact>
     Public Sub J13_PageAnalyse_KeepsEditAndTypedRowOnly()
         Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(12, 0), "PageDataGrid1").DataGridView1
@@ -90,12 +99,8 @@ Public Class EditGridsTests
 
     <Fact>
     Public Sub J12_PageProperties_SavesTypedPropertyOfTheRecord()
-        Dim cat As FormCatalog = OpenCatalog(1)
-        cat.PageDataGrid1.PageNavigator1.Record_Edit()
-        Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
-        tabs.SelectedTab = tabs.TabPages("Свойства")
-        Pump()
-        Dim dgv As DataGridView = Find(Of PageDataGrid)(tabs.TabPages("Свойства"), "PageDataGrid1").DataGridView1
+        Dim page As TabPage = ResultsTab("Свойства")
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(page, "PageDataGrid1").DataGridView1
         Const Sql As String = "SELECT [ParentID],[MenuID],[Свойство],[Значение] FROM [ВСЕ_Свойства] WHERE [MenuID]=1 ORDER BY [СвойствоID]"
         Type(dgv, "Значение", 1)
         Type(dgv, "Значение", 0, "+7 495 100-00-02")
@@ -130,12 +135,8 @@ Public Class EditGridsTests
         Dim file As String = IO.Path.Combine(TestDb.OutDir, "Архив", "note.txt")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
         IO.File.WriteAllText(file, "note")
-        Dim cat As FormCatalog = OpenCatalog(1)
-        cat.PageDataGrid1.PageNavigator1.Record_Edit()
-        Dim tabs As TabControl = INIT.FindControl(Application.OpenForms.OfType(Of galdelix.formРезультаты).Single.Controls, "groupTabs")
-        tabs.SelectedTab = tabs.TabPages("Архив")
-        Pump()
-        Dim files As PageDataGrid = Find(Of PageDataGrid)(tabs.TabPages("Архив"), "PageDataGrid_Files")
+        Dim page As TabPage = ResultsTab("Архив")
+        Dim files As PageDataGrid = Find(Of PageDataGrid)(page, "PageDataGrid_Files")
         ' Пользователь в окне открытия файла переходит в папку файла (Mono помнит последнюю папку окна в ~/.mono, и она
         ' может быть любой), затем выбирает файл; окно, не закрытое за 5 с, закрывает Cancel (тест падает, а не висит).
         Dim t As New Timer With {.Interval = 200}
