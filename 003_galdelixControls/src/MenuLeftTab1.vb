@@ -155,7 +155,7 @@ Public Class MenuLeftTab1
                             ' The root is created only on the first non-empty value, so a column
                             ' with only empty values gets no node.
                             If NodeParent Is Nothing Then
-                                NodeParent = New TreeNode(ColumnNames(col.ColumnName))
+                                NodeParent = New TreeNode(If(ColumnNames(col.ColumnName), col.ColumnName))
                                 NodeParent.Tag = col
                                 ' A root Tag holds the DataColumn, not a filter string. AfterCheck
                                 ' reads only its FilterID and passes its children to

@@ -60,6 +60,24 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
+    <Fact>
+    Public Sub J6_TreeOfAMenuWithoutColumnSettings_NamesEachRootByItsColumnAndFilters()
+        ' У меню 10 нет строк SET_Columns: дерево группирует по всем колонкам, корень - имя колонки.
+        Dim frm As FormCatalog = OpenCatalog(10)
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        Dim tree As TreeView = frm.MenuItemCatalog1.Controls.Find("TreeViewSetting", True)(0)
+        Dim names As List(Of String) = g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.DataPropertyName).ToList
+        Assert.NotEmpty(tree.Nodes)
+        Assert.All(tree.Nodes.Cast(Of TreeNode), Sub(n) Assert.Contains(n.Text, names))
+        Dim firm As TreeNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Название").Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "ИП Иванов")
+        tree.Focus()
+        firm.Checked = True
+        Pump()
+        Assert.Equal(1, g.Rows.Count)
+        Assert.Equal(2, g.Rows(0).Cells("idКонтрагент").Value)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
     ''' <summary>Отвечает "ОК" на окна сообщений, пока жив таймер (таймер формы тикает и в модальном цикле окна).</summary>
     Private Shared Function Confirm(ByVal captions As List(Of String)) As System.Windows.Forms.Timer
         Dim t As New System.Windows.Forms.Timer With {.Interval = 30}
