@@ -148,7 +148,7 @@ Partial Class FormSettingMenu
         Me.SQL.My_Format = Nothing
         Me.SQL.My_FormatType = galdelix.Controls.MyTextbox.FormatType.NoSet
         Me.SQL.My_IsMultiselect = False
-        Me.SQL.My_Name = "SQL"
+        Me.SQL.My_Name = "SQL_Catalog"
         Me.SQL.My_RegularExpression = ""
         Me.SQL.My_SQL = ""
         Me.SQL.My_WaterMarkColor = System.Drawing.Color.Gray

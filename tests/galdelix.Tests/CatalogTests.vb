@@ -304,12 +304,14 @@ Public Class CatalogTests
         Assert.NotNull(CType(Field(ed, "Logo"), PictureBox).Image)
         Assert.Equal("Журнал звонков", Field(ed, "MenuName").Text)
         Assert.Equal("MyForm_Edit", Field(ed, "FormNameEdit").Text)
+        Assert.Equal("SELECT * FROM [Звонки]", Field(ed, "SQL").Text)
+        Field(ed, "SQL").Text = "SELECT * FROM [Звонки] WHERE [idЗвонок]=1"
         Field(ed, "MenuName").Text = "Звонки"
         Field(ed, "FormNameEdit").Text = "formФирмы"
         Field(ed, "FieldID").Text = "idФирма"
         Click(ed, "ButOK")
         Dim row As DataRow = INIT.Dlookup("SELECT * FROM [SET_Menu] WHERE [MenuID]=3", 0).Rows(0)
-        Assert.Equal({"Звонки", "formФирмы", "idФирма", "Звонки", "1", "menu_calls.png"}, {row("MenuName"), row("FormNameEdit"), row("FieldID"), row("MainTable"), CStr(row("ConnectionID")), row("Image")})
+        Assert.Equal({"Звонки", "formФирмы", "idФирма", "Звонки", "1", "menu_calls.png", "SELECT * FROM [Звонки] WHERE [idЗвонок]=1"}, {row("MenuName"), row("FormNameEdit"), row("FieldID"), row("MainTable"), CStr(row("ConnectionID")), row("Image"), row("SQL_Catalog")})
         Assert.Empty(TestDb.Shown)
     End Sub
 
