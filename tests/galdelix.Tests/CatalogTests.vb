@@ -247,17 +247,6 @@ Public Class CatalogTests
         Assert.Empty(TestDb.Shown)
     End Sub
 
-    ''' <summary>Запись row каталога в MyForm_Edit, как её открывает кнопка "Изменить" верхней панели; страницу грузит обработчик программы (его зовёт MyEvents.RunMain).</summary>
-    Private Shared Function EditRecord(ByVal frm As FormCatalog, ByVal row As Integer) As MyForm_Edit
-        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
-        g.CurrentCell = g.Rows(row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-        MyEvents.TopButtonClick(frm, "edit")
-        Dim ed As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
-        FormEvents.formDefault_Load(ed, EventArgs.Empty)
-        Pump()
-        Return ed
-    End Function
-
     <Fact>
     Public Sub J13_PanelCardOfSecondRecord_ShowsAndSavesIt()
         Dim ed As MyForm_Edit = EditRecord(OpenCatalog(18), 1)

@@ -31,18 +31,6 @@ Public Class EditGridsTests
         dgv.EditingControl.Text = text
     End Sub
 
-    ' Запись RowIndex каталога меню MenuID в MyForm_Edit, как её открывает "Изменить"; страница грузится по записи.
-    Private Shared Function EditForm(ByVal MenuID As Integer, ByVal RowIndex As Integer) As MyForm_Edit
-        Dim g As PageDataGrid = OpenCatalog(MenuID).PageDataGrid1
-        g.DataGridView1.CurrentCell = g.DataGridView1(g.DataGridView1.Columns("Название").Index, RowIndex)
-        g.PageNavigator1.Record_Edit()
-        Dim frm As MyForm_Edit = Application.OpenForms.OfType(Of MyForm_Edit).Last
-        FormEvents.formDefault_Load(frm, EventArgs.Empty)
-        frm.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Last.WaitLoading()
-        Pump()
-        Return frm
-    End Function
-
     ' Вкладка формы formРезультаты первой записи каталога "Результаты контактов", как её открывает "Изменить".
     Private Shared Function ResultsTab(ByVal name As String) As TabPage
         OpenCatalog(1).PageDataGrid1.PageNavigator1.Record_Edit()
@@ -54,7 +42,7 @@ Public Class EditGridsTests
 
     <Fact>
     Public Sub J13_PageAnalyse_KeepsEditAndTypedRowOnly()
-        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(12, 0), "PageDataGrid1").DataGridView1
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditRecord(OpenCatalog(12), 0), "PageDataGrid1").DataGridView1
         Const Sql As String = "SELECT [ParentID],[MenuID],[Описание] FROM [АНАЛИЗ проводки] ORDER BY [ФинансыID]"
         Type(dgv, "Описание", 0, "Paid")
         Type(dgv, "Описание", 1)
@@ -68,7 +56,7 @@ Public Class EditGridsTests
 
     <Fact>
     Public Sub J13_PageBank_SavesTypedAccountOfItsCompany()
-        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(11, 1), "PageDataGrid1").DataGridView1
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditRecord(OpenCatalog(11), 1), "PageDataGrid1").DataGridView1
         Const Sql As String = "SELECT [idФирма],[Счет] FROM [Каталог_Вкладка_Банки] WHERE [idФирма]=2 ORDER BY [idСчет]"
         Type(dgv, "Счет", 1)
         Type(dgv, "Счет", 0)
@@ -82,7 +70,7 @@ Public Class EditGridsTests
 
     <Fact>
     Public Sub J13_PageBank_ClickFromUpperRowIntoNewRowAddsAnAccount()
-        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditForm(11, 0), "PageDataGrid1").DataGridView1
+        Dim dgv As DataGridView = Find(Of PageDataGrid)(EditRecord(OpenCatalog(11), 0), "PageDataGrid1").DataGridView1
         Type(dgv, "Счет", 0)
         ' Щелчок мышью по ячейке новой строки, как его получает сетка, затем набор.
         Dim r As Drawing.Rectangle = dgv.GetCellDisplayRectangle(dgv.Columns("Счет").Index, 2, False)

@@ -11,10 +11,6 @@ Public Class StartTests
         TestDb.Fresh()
     End Sub
 
-    Friend Shared Function Ctl(Of T As Control)(ByVal frm As Control, ByVal name As String) As T
-        Return CType(frm.Controls.Find(name, True)(0), T)
-    End Function
-
     Friend Shared Sub Pump(ByVal done As Func(Of Boolean))
         Dim stopAt As Date = Now.AddSeconds(20)
         Do Until done() OrElse Now > stopAt
@@ -27,7 +23,7 @@ Public Class StartTests
     Public Sub J1_SplashShowsInterfaceLoadStatus()
         Using Splash As New MyForm_SplashScreen
             Global.galdelix.Program.LoadInterface(Splash, New String() {"/x"})
-            Assert.Equal("OK", Ctl(Of Label)(Splash, "LabelStatus").Text)
+            Assert.Equal("OK", Find(Of Label)(Splash, "LabelStatus").Text)
             Assert.Equal("galdelix", INIT.ProgramInfo(1).ProgramName)
             Assert.Contains("/x", INIT.AllArgs.Cast(Of Object).Select(Function(a) CStr(a)))
 
@@ -35,8 +31,8 @@ Public Class StartTests
             File.Delete(Path.Combine(TestDb.OutDir, "App_Data", "galdelix_Interface_1.mdb"))
             INIT.LoadALL()
             Global.galdelix.Program.LoadInterface(Splash, New String() {})
-            Assert.NotEqual("OK", Ctl(Of Label)(Splash, "LabelStatus").Text)
-            Assert.Equal(INIT.ErrorText, Ctl(Of Label)(Splash, "LabelStatus").Text)
+            Assert.NotEqual("OK", Find(Of Label)(Splash, "LabelStatus").Text)
+            Assert.Equal(INIT.ErrorText, Find(Of Label)(Splash, "LabelStatus").Text)
         End Using
         TestDb.Fresh()
     End Sub
@@ -45,7 +41,7 @@ Public Class StartTests
     Public Sub J2_LoginChecksPasswordAgainstAdmLoginUsers()
         Using frm As New MyForm_Login
             frm.BindingContext = New BindingContext
-            Assert.Equal(1, CInt(Ctl(Of ComboBox)(frm, "ConnectionID").SelectedValue))
+            Assert.Equal(1, CInt(Find(Of ComboBox)(frm, "ConnectionID").SelectedValue))
             Assert.True(CBool(frm.IsVerifyUser("Администратор", "admin")))
             Assert.Empty(TestDb.Shown)
             Assert.False(CBool(frm.IsVerifyUser("Администратор", "1")))
@@ -58,25 +54,25 @@ Public Class StartTests
     Public Sub J3_UsersFormAddsUserAndSetsPassword()
         Using frm As New MyForm_LoginUsers With {.ConnectionID = 1}
             frm.Show()
-            Dim nav As PageNavigator = Ctl(Of PageNavigator)(frm, "PageNavigator1")
+            Dim nav As PageNavigator = Find(Of PageNavigator)(frm, "PageNavigator1")
             nav.WaitLoading()
-            Assert.Equal(2, Ctl(Of ListBox)(frm, "ListUsers").Items.Count)
+            Assert.Equal(2, Find(Of ListBox)(frm, "ListUsers").Items.Count)
 
-            Ctl(Of Button)(nav, "ButAdd").PerformClick()
-            Assert.Equal(3, Ctl(Of ListBox)(frm, "ListUsers").Items.Count)
+            Find(Of Button)(nav, "ButAdd").PerformClick()
+            Assert.Equal(3, Find(Of ListBox)(frm, "ListUsers").Items.Count)
             ' Фото через AsyncImage: без файла фотографии - логотип из images\
-            Pump(Function() Ctl(Of PictureBox)(frm, "Photo").Image IsNot Nothing)
-            Assert.NotNull(Ctl(Of PictureBox)(frm, "Photo").Image)
-            Ctl(Of MyTextbox)(frm, "UserName").Text = "Тестовый"
-            Ctl(Of MyTextbox)(frm, "PhotoFile").Text = ".\images\Logo_400.png"
-            Pump(Function() Ctl(Of PictureBox)(frm, "Photo").Image.Width = 400)
-            Assert.Equal(400, Ctl(Of PictureBox)(frm, "Photo").Image.Width)
-            Ctl(Of MyTextbox)(frm, "Password1").Text = "пароль"
-            Dim p2 As MyTextbox = Ctl(Of MyTextbox)(frm, "Password2")
+            Pump(Function() Find(Of PictureBox)(frm, "Photo").Image IsNot Nothing)
+            Assert.NotNull(Find(Of PictureBox)(frm, "Photo").Image)
+            Find(Of MyTextbox)(frm, "UserName").Text = "Тестовый"
+            Find(Of MyTextbox)(frm, "PhotoFile").Text = ".\images\Logo_400.png"
+            Pump(Function() Find(Of PictureBox)(frm, "Photo").Image.Width = 400)
+            Assert.Equal(400, Find(Of PictureBox)(frm, "Photo").Image.Width)
+            Find(Of MyTextbox)(frm, "Password1").Text = "пароль"
+            Dim p2 As MyTextbox = Find(Of MyTextbox)(frm, "Password2")
             p2.Text = "пароль"
             ' Уход из поля подтверждения пароля: Password2.Validated пишет MD5 пароля в поле Password
             GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p2, {EventArgs.Empty})
-            Ctl(Of Button)(nav, "ButOK").PerformClick()
+            Find(Of Button)(nav, "ButOK").PerformClick()
             Pump(Function() TestDb.Shown.Count > 0)
             Assert.Equal({"Редактирование пользователя"}, TestDb.Shown.ToArray)
         End Using
@@ -94,11 +90,11 @@ Public Class StartTests
     Public Sub J3_UsersFormShowsThePhotoInsideTheForm()
         Using frm As New MyForm_LoginUsers With {.ConnectionID = 1}
             frm.Show()
-            Ctl(Of PageNavigator)(frm, "PageNavigator1").WaitLoading()
-            Ctl(Of MyTextbox)(frm, "PhotoFile").Text = ".\images\Logo_400.png"
-            Dim photo As PictureBox = Ctl(Of PictureBox)(frm, "Photo")
+            Find(Of PageNavigator)(frm, "PageNavigator1").WaitLoading()
+            Find(Of MyTextbox)(frm, "PhotoFile").Text = ".\images\Logo_400.png"
+            Dim photo As PictureBox = Find(Of PictureBox)(frm, "Photo")
             Pump(Function() photo.Image IsNot Nothing AndAlso photo.Image.Width = 400)
-            For Each c As Control In {photo, Ctl(Of GroupBox)(frm, "GroupBox3")}
+            For Each c As Control In {photo, Find(Of GroupBox)(frm, "GroupBox3")}
                 Dim r As Drawing.Rectangle = frm.RectangleToClient(c.RectangleToScreen(c.ClientRectangle))
                 Assert.True(frm.ClientRectangle.Contains(r.X + r.Width \ 2, r.Y + r.Height \ 2), c.Name & " " & r.ToString)
             Next
@@ -114,13 +110,13 @@ Public Class StartTests
         INIT.LoadALL()
         Using frm As New MyForm_Main
             frm.Show()
-            Dim tiles As List(Of MenuItemMain) = Ctl(Of Panel)(frm, "PanelMenu").Controls.OfType(Of MenuItemMain).OrderBy(Function(t) t.Top).ThenBy(Function(t) t.Left).ToList
+            Dim tiles As List(Of MenuItemMain) = Find(Of Panel)(frm, "PanelMenu").Controls.OfType(Of MenuItemMain).OrderBy(Function(t) t.Top).ThenBy(Function(t) t.Left).ToList
             Assert.Equal(n + 2, tiles.Count)
-            Assert.Equal({"Плитка А", "Плитка Б"}, tiles.Skip(n).Select(Function(t) Ctl(Of Label)(t, "MenuName").Text).ToArray)
-            Assert.NotNull(Ctl(Of PictureBox)(tiles.Last, "MenuImage").Image)
-            Assert.NotNull(Ctl(Of Button)(frm, "ButLogo").Image)
+            Assert.Equal({"Плитка А", "Плитка Б"}, tiles.Skip(n).Select(Function(t) Find(Of Label)(t, "MenuName").Text).ToArray)
+            Assert.NotNull(Find(Of PictureBox)(tiles.Last, "MenuImage").Image)
+            Assert.NotNull(Find(Of Button)(frm, "ButLogo").Image)
             For Each b As String In {"But_Buy", "But_Support", "But_Sync", "But_Reg"}
-                Assert.True(Ctl(Of Button)(frm, b).Visible, b)
+                Assert.True(Find(Of Button)(frm, b).Visible, b)
             Next
             Assert.Equal(App.Caption, frm.Text)
         End Using

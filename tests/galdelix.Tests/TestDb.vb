@@ -101,6 +101,18 @@ Public Module TestDb
         Return frm
     End Function
 
+    ''' <summary>Запись row каталога в MyForm_Edit, как её открывает кнопка "Изменить" верхней панели; страницу грузит обработчик программы (его зовёт MyEvents.RunMain), её сетка загружена.</summary>
+    Public Function EditRecord(ByVal frm As galdelix.Controls.FormCatalog, ByVal row As Integer) As galdelix.Controls.MyForm_Edit
+        Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        g.CurrentCell = g.Rows(row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        galdelix.Controls.MyEvents.TopButtonClick(frm, "edit")
+        Dim ed As galdelix.Controls.MyForm_Edit = Application.OpenForms.OfType(Of galdelix.Controls.MyForm_Edit).Last
+        FormEvents.formDefault_Load(ed, EventArgs.Empty)
+        ed.Controls.Find("PageNavigator1", True).OfType(Of galdelix.Controls.PageNavigator).Last.WaitLoading()
+        Pump()
+        Return ed
+    End Function
+
     Public Sub CloseForms()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Close()
