@@ -35,8 +35,7 @@ Public Class Email
         If e.Cancelled Then
             StatusEmail = String.Format("{0}. Сообщение отменено", token)
             ResultError = True
-        End If
-        If (e.Error IsNot Nothing) Then
+        ElseIf (e.Error IsNot Nothing) Then
             StatusEmail = String.Format("{0}. {1}", token, e.Error.ToString())
             ResultError = True
         Else
@@ -52,8 +51,8 @@ Public Class Email
     Public Function SendEmail(ByVal MailFrom As String, ByVal MailTo As String, ByVal MailSubject As String, _
                               ByVal MailBody As String, ByVal userState As String, Optional ByVal FileName As String = "",
                               Optional ByVal MailBcc As String = "") As String
+        Dim message As MailMessage = New MailMessage()
         Try
-            Dim message As MailMessage = New MailMessage()
             message.From = New MailAddress(MailFrom)
 
             ' Empty items are skipped, so trailing or doubled semicolons are allowed; a bad
@@ -102,6 +101,8 @@ Public Class Email
             SendEmail = ex.Message
         Catch ex As Exception
             SendEmail = ex.Message
+        Finally
+            message.Dispose()
         End Try
     End Function
 
