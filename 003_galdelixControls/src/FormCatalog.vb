@@ -72,7 +72,8 @@ Public Class FormCatalog
     ''' <remarks></remarks>
     Public Sub CreateTopMenu(ByVal IsReadOnly1 As Boolean)
         Try
-            For Each ctrl As Control In PanelTop.Controls
+            For idx As Integer = PanelTop.Controls.Count - 1 To 0 Step -1
+                Dim ctrl As Control = PanelTop.Controls(idx)
                 If Not ctrl.Name = "LogoProgramText" Then
                     PanelTop.Controls.Remove(ctrl)
                 End If
@@ -97,6 +98,7 @@ Public Class FormCatalog
         frmFind.CreateObject(DataGridView1)
         frmFind.ShowDialog()
         Dim str As String = frmFind.Filter
+        frmFind.Dispose()
         SetFilter(str)
     End Sub
     '-----------------------------------------------------
@@ -145,7 +147,7 @@ Public Class FormCatalog
         txtFind.Text = ""
         MyFilter(TabGroup.SelectedIndex) = ""
         SetFilter("")
-        MenuItemCatalog1.UncheckTreeNode()
+        If MenuItemCatalog1 IsNot Nothing Then MenuItemCatalog1.UncheckTreeNode()
     End Sub
     '-----------------------------------------------------
     '     Загрузка меню
@@ -188,7 +190,7 @@ Public Class FormCatalog
                     PanelMenu1.Controls.Clear()
                     PanelMenu2.Controls.Clear()
                     Dim ListLeftMenu As List(Of Core.Menus) = galdelix.Core.INIT.AllMenu.FindAll(Function(p) p.ProgramID = 1 And p.IsOn)
-                    ListLeftMenu.Sort(Function(p1, p2) If(p1.Pos > p2.Pos, -1, 0))
+                    ListLeftMenu.Sort(Function(p1, p2) If(p1.Pos > p2.Pos, -1, If(p1.Pos < p2.Pos, 1, 0)))
                     Dim i As Integer = 0
                     Dim Menu As Core.Menus
                     For Each Menu In ListLeftMenu
