@@ -134,10 +134,13 @@ Public Class FormCatalogFind
             End If
         End If
 
-        ' Find stays disabled while the message is non-empty.
+        Me.ErrorProvider1.SetError(sender, strID)
+        ' Find stays disabled while any input still has a non-empty message.
+        For Each c As Control In Me.TableLayoutPanel2.Controls
+            If strID.Length <= 0 Then strID = Me.ErrorProvider1.GetError(c)
+        Next
         Me.ButFind.Enabled = (strID.Length <= 0)
         Me.LabelError.Text = strID
         Me.LabelError.Visible = Not Me.ButFind.Enabled
-        Me.ErrorProvider1.SetError(sender, strID)
     End Sub
 End Class
