@@ -66,6 +66,12 @@ Public Class FormEditorTables
         End Try
     End Sub
 
+    Private Sub FormEditorTables_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        For Each img As Image In BackgroundSelect
+            If img IsNot Nothing Then img.Dispose()
+        Next
+    End Sub
+
     Private Sub LoadMenu()
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -115,6 +121,7 @@ Public Class FormEditorTables
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Critical, "LoadMenu")
         End Try
     End Sub
@@ -166,7 +173,7 @@ Public Class FormEditorTables
 
     Private Sub ButImport_Click(sender As Object, e As EventArgs) Handles ButImport.Click
         Dim FileName As String = GetFileNameExcel
-        If FileName <> "" Then
+        If FileName <> "" AndAlso PrevItemMenu IsNot Nothing Then
             Dim Import As New ImportExcelSheet 'Объявляем новый экземпляр класса импорта
             ' The sheet is looked up by the selected menu item's caption.
             Dim ExcelData As DataTable = Import.LoadExcelTable(FileName, ImportExcelSheet.HDR.Yes, PrevItemMenu.Text)
