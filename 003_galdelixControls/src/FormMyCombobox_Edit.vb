@@ -193,8 +193,8 @@ Public Class FormMyCombobox_Edit
                 sRowFilter &= " AND "
             End If
 
-            If TypeOf Me.GroupID.SelectedValue Is FilterList Then
-                Dim tmp As FilterList = Me.GroupID.SelectedValue
+            If TypeOf Me.GroupID.SelectedItem Is FilterList Then
+                Dim tmp As FilterList = Me.GroupID.SelectedItem
                 ' The linked control's Name is used as the column name, so it must match a grid
                 ' column. Example: search filter F, control CategoryID and group 5 give "F AND
                 ' ([CategoryID]=5)".
