@@ -16,9 +16,9 @@ Public Class ImportExcelSheet
         If Not File.Exists(FilePath) Then Return ""
         Dim ext As String = Path.GetExtension(FilePath)
         Dim Index As Integer = 0 '.xls
-        ' Only the exact lowercase ".xlsx" selects the ACE provider. Every other extension uses
+        ' Only ".xlsx", in any letter case, selects the ACE provider. Every other extension uses
         ' Jet with IMEX=1.
-        If ext = ".xlsx" Then Index = 1
+        If String.Equals(ext, ".xlsx", StringComparison.OrdinalIgnoreCase) Then Index = 1
         ' LoadExcelTable and Get_FilterBySheet read the workbook from this field, so the last path
         ' passed here decides which file the Setting sheet comes from.
         FileNameExcel = FilePath
@@ -65,20 +65,21 @@ Public Class ImportExcelSheet
             End If
             If CatSheets.ContainsKey(SheetName) Then
                 Dim ConnectionString As String = GetConnectionString(FilePath, IsHeader)
-                Dim conn As New OleDb.OleDbConnection(ConnectionString)
-                Dim cmd As New OleDb.OleDbCommand
-                Dim adp As New OleDb.OleDbDataAdapter
-                Dim dt As New DataTable
-                cmd.Connection = conn
-                conn.Open()
-                Dim StrQuery As String = "SELECT * From [" & SheetName & "]"
-                cmd.CommandText = StrQuery
-                adp.SelectCommand = cmd
-                adp.Fill(dt)
-                dt.TableName = SheetName
-                conn.Close()
-                ' A sheet name that is not in the workbook returns Nothing without a message.
-                Return dt
+                Using conn As New OleDb.OleDbConnection(ConnectionString)
+                    Dim cmd As New OleDb.OleDbCommand
+                    Dim adp As New OleDb.OleDbDataAdapter
+                    Dim dt As New DataTable
+                    cmd.Connection = conn
+                    conn.Open()
+                    Dim StrQuery As String = "SELECT * From [" & SheetName & "]"
+                    cmd.CommandText = StrQuery
+                    adp.SelectCommand = cmd
+                    adp.Fill(dt)
+                    dt.TableName = SheetName
+                    conn.Close()
+                    ' A sheet name that is not in the workbook returns Nothing without a message.
+                    Return dt
+                End Using
             End If
 
         Catch ex As Exception
@@ -438,9 +439,11 @@ Public Class ImportExcelSheet
             Dim ТемаID As Integer
             ' Topics in a cell are separated by ";;". Each one is found or created, then linked to
             ' the expert.
-            For Each Тема In Split(r("Тема"), ";;")
-                ТемаID = GetТема.SaveInfo(New String() {Тема})
-                GetТемаExpertID.SaveInfo(New String() {ExpertID, ТемаID})
+            For Each Тема In Split(INIT.nz(r("Тема"), ""), ";;")
+                If Тема <> "" Then
+                    ТемаID = GetТема.SaveInfo(New String() {Тема})
+                    GetТемаExpertID.SaveInfo(New String() {ExpertID, ТемаID})
+                End If
             Next
             If GetРегионID Is Nothing Then GetРегионID = New GetID(GetID.TableKey.РегионID)
             If GetСтранаID Is Nothing Then GetСтранаID = New GetID(GetID.TableKey.СтранаID)
