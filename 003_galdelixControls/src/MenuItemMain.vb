@@ -49,6 +49,7 @@ Public Class MenuItemMain
     End Sub
 
     Public Sub MenuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOpen.Click
+        If Me.MenuData Is Nothing Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         ' Set before the open call, so the current connection already matches this entry.
         Core.Init.CurrentConnectionID = Me.MenuData.ConnectionID
