@@ -11,7 +11,9 @@ Public Class MenuItemTopButton
         Dim xImageFileName As String = My.Application.Info.DirectoryPath & "\Images\" & imageFileName
         If System.IO.File.Exists(xImageFileName) Then
             ' Scaled to 40x40 regardless of proportions; a missing file leaves no image.
-            ButOK.Image = Image.FromFile(xImageFileName).GetThumbnailImage(40, 40, Nothing, System.IntPtr.Zero)
+            Using fullImage As Image = Image.FromFile(xImageFileName)
+                ButOK.Image = fullImage.GetThumbnailImage(40, 40, Nothing, System.IntPtr.Zero)
+            End Using
         End If
         ButOK.Text = vbCrLf & PropertyData.PropertyName
         ' The click sends this name lowercased, so the image file name without extension acts as
