@@ -219,19 +219,22 @@ Public Class MyComboBox : Inherits ComboBox
         If My_SQL <> "" Then
             ' When the query already has WHERE, the filter goes in front of the existing
             ' conditions. "SELECT * FROM T WHERE A=1" with filter on P=5 becomes "SELECT * FROM T
-            ' WHERE [P]=5 AND A=1". The check is case-sensitive, and the split needs "WHERE "
+            ' WHERE [P]=5 AND (A=1)". The check is case-sensitive, and the split needs "WHERE "
             ' followed by a space.
             If InStr(My_SQL, "WHERE") > 0 Then
                 If sFilter <> "" Then
-                    Dim StringArray() = Split(My_SQL, "WHERE ")
-                    s = (StringArray(0) & sFilter & " AND " & StringArray(1))
+                    Dim StringArray() = Split(My_SQL, "WHERE ", 2)
+                    Dim iTail As Integer = TailClauseIndex(StringArray(1))
+                    s = (StringArray(0) & sFilter & " AND (" & StringArray(1).Substring(0, iTail) & ")" & StringArray(1).Substring(iTail))
                 Else
                     s = (My_SQL)
                 End If
             Else
-                ' Without WHERE, semicolons are stripped so the appended filter lands inside the
-                ' statement. "SELECT * FROM T;" becomes "SELECT * FROM T WHERE [P]=5".
-                s = (My_SQL.Replace(";", "") & sFilter)
+                ' Without WHERE, semicolons are stripped and the filter is placed before any
+                ' GROUP BY, HAVING or ORDER BY. "SELECT * FROM T;" becomes "SELECT * FROM T WHERE [P]=5".
+                Dim sBase As String = My_SQL.Replace(";", "")
+                Dim iEnd As Integer = TailClauseIndex(sBase)
+                s = (sBase.Substring(0, iEnd) & sFilter & sBase.Substring(iEnd))
             End If
 
 
@@ -245,15 +248,44 @@ Public Class MyComboBox : Inherits ComboBox
 
     ''' <summary>
     ''' Numbers go unquoted in invariant form, and anything else is quoted with inner quotes
-    ''' doubled. " -3.50 " gives -3.50, "1,5" gives '1,5' and "O'Neil" gives 'O''Neil'.
+    ''' doubled. " -3.50 " gives -3.50, "1,5" gives '1,5', "007" gives '007' and "O'Neil" gives 'O''Neil'.
     ''' </summary>
     Private Shared Function FormatFilterValue(ByVal value As Object) As String
         Dim text As String = Convert.ToString(value, CultureInfo.InvariantCulture)
         Dim d As Decimal
-        If Decimal.TryParse(text, NumberStyles.AllowLeadingWhite Or NumberStyles.AllowTrailingWhite Or NumberStyles.AllowLeadingSign Or NumberStyles.AllowDecimalPoint, CultureInfo.InvariantCulture, d) Then
+        If Decimal.TryParse(text, NumberStyles.AllowLeadingWhite Or NumberStyles.AllowTrailingWhite Or NumberStyles.AllowLeadingSign Or NumberStyles.AllowDecimalPoint, CultureInfo.InvariantCulture, d) _
+            AndAlso d.ToString(CultureInfo.InvariantCulture) = text.Trim Then
             Return d.ToString(CultureInfo.InvariantCulture)
         End If
         Return "'" & text.Replace("'", "''") & "'"
+    End Function
+
+    ''' <summary>
+    ''' Position of the first top-level GROUP BY, HAVING, ORDER BY or semicolon, or the length.
+    ''' </summary>
+    Private Shared Function TailClauseIndex(ByVal sql As String) As Integer
+        Dim depth As Integer = 0
+        Dim inQuote As Boolean = False
+        For i As Integer = 0 To sql.Length - 1
+            Dim ch As Char = sql(i)
+            If ch = "'"c Then
+                inQuote = Not inQuote
+            ElseIf Not inQuote Then
+                If ch = "("c Then
+                    depth += 1
+                ElseIf ch = ")"c Then
+                    depth -= 1
+                ElseIf depth = 0 Then
+                    If ch = ";"c Then Return i
+                    If Char.IsWhiteSpace(ch) Then
+                        For Each k As String In {"GROUP BY", "HAVING", "ORDER BY"}
+                            If String.Compare(sql, i + 1, k, 0, k.Length, StringComparison.OrdinalIgnoreCase) = 0 Then Return i
+                        Next
+                    End If
+                End If
+            End If
+        Next
+        Return sql.Length
     End Function
 
     ''' <summary>
@@ -285,7 +317,7 @@ Public Class MyComboBox : Inherits ComboBox
             sPath = My.Application.Info.DirectoryPath & "\Images\menu_edit.png"
             ' The icon is optional and is loaded only when the file exists under Images next to
             ' the application.
-            If System.IO.File.Exists(sPath) Then .Image = Image.FromFile(sPath)
+            If .Image Is Nothing AndAlso System.IO.File.Exists(sPath) Then .Image = Image.FromFile(sPath)
             ' Removing before adding keeps a single handler when the menu is rebuilt by every SQL
             ' or DataSource assignment.
             RemoveHandler .Click, AddressOf EditMenuItem_Click
@@ -305,7 +337,7 @@ Public Class MyComboBox : Inherits ComboBox
             RemoveHandler .Click, AddressOf CardMenuItem_Click
             AddHandler .Click, AddressOf CardMenuItem_Click
             sPath = My.Application.Info.DirectoryPath & "\Images\menu_card.png"
-            If System.IO.File.Exists(sPath) Then .Image = Image.FromFile(sPath)
+            If .Image Is Nothing AndAlso System.IO.File.Exists(sPath) Then .Image = Image.FromFile(sPath)
         End With
 
         ''''''''''''''''''''''''''''''''''''''
@@ -318,7 +350,7 @@ Public Class MyComboBox : Inherits ComboBox
             .Size = New System.Drawing.Size(152, 22)
             .Text = "Очистить поле"
             sPath = My.Application.Info.DirectoryPath & "\Images\menu_cut.png"
-            If System.IO.File.Exists(sPath) Then .Image = Image.FromFile(sPath)
+            If .Image Is Nothing AndAlso System.IO.File.Exists(sPath) Then .Image = Image.FromFile(sPath)
             RemoveHandler .Click, AddressOf CutMenuItem_Click
             AddHandler .Click, AddressOf CutMenuItem_Click
         End With
@@ -350,7 +382,7 @@ Public Class MyComboBox : Inherits ComboBox
         For Each Menu In AllMenu
             ' My_View is assigned only by LoadDataBindings when no SQL was given beforehand. The
             ' first menu whose main table matches opens the card.
-            If Menu.MainTable = My_View.TableName Then
+            If My_View IsNot Nothing AndAlso Menu.MainTable = My_View.TableName Then
                 PN = New PageNavigator
                 If Me.SelectedValue IsNot Nothing Then
 
@@ -393,6 +425,7 @@ Public Class MyComboBox : Inherits ComboBox
                 ' afterwards shows edits made there.
                 Form.Tag = {Me, My_SQL, My_ConnectionID}
                 Form.ShowDialog()
+                Form.Dispose()
                 Requery()
 
             End If
@@ -403,6 +436,7 @@ Public Class MyComboBox : Inherits ComboBox
             Dim ef As New FormEditorTables("", "TableUser", "SELECT * FROM [{0}]")
             ef.Tag = {Me, My_SQL, My_ConnectionID}
             ef.ShowDialog()
+            ef.Dispose()
             Requery()
 
         End If
@@ -415,7 +449,7 @@ Public Class MyComboBox : Inherits ComboBox
         For Each s In My_Fields
             Dim C As Windows.Forms.Control = INIT.FindControl(Me.FindForm.Controls, s)
             If C IsNot Nothing Then
-                C.Text = Rows(0).Item(s)
+                C.Text = Convert.ToString(Rows(0).Item(s))
             End If
         Next
 
@@ -544,9 +578,8 @@ Public Class MyComboBox : Inherits ComboBox
             ' the first visibility change.
             If My_CaptionLabel Is Nothing Then
                 CreateCaption()
-            Else
-                MyBase.OnVisibleChanged(e)
             End If
+            MyBase.OnVisibleChanged(e)
             If My_CaptionLabel IsNot Nothing Then My_CaptionLabel.Visible = Me.Visible
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "OnVisibleChanged")
