@@ -235,6 +235,8 @@ Public Class MyForm
         Return Nothing
     End Function
 
+    Private Shared EditButtonImage As System.Drawing.Image
+
     Shared Function GetContextMenu(ByVal args As Object) As ContextMenuStrip
         ' Only Изменить gets a handler; Закрыть just dismisses the menu like any item click.
         Dim ContextMenuStrip1 = New ContextMenuStrip
@@ -251,7 +253,12 @@ Public Class MyForm
             .Text = "Изменить"
             .Tag = args
             Dim imgs As String = My.Application.Info.DirectoryPath & "\Images\edit_button.png"
-            If System.IO.File.Exists(imgs) Then .Image = System.Drawing.Image.FromFile(imgs)
+            If EditButtonImage Is Nothing AndAlso System.IO.File.Exists(imgs) Then
+                Using img = System.Drawing.Image.FromFile(imgs)
+                    EditButtonImage = New System.Drawing.Bitmap(img)
+                End Using
+            End If
+            If EditButtonImage IsNot Nothing Then .Image = EditButtonImage
         End With
 
         With ToolStripMenuItem2
