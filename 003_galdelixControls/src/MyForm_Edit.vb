@@ -65,7 +65,7 @@ Public Class MyForm_Edit
                         Else
                             sqlstr = "SELECT * FROM [" & MainTable & "] WHERE " & cp.Keys(0) & " = " & str & keyValue & str
                         End If
-                        PageNavigator1.LoadRecordSource(Parent_Parameters.ConnectionID, sqlstr, CommandType.Text, Parent_Parameters.IsReadOnly, False, Nothing)
+                        PageNavigator1.LoadRecordSource(ConnectionID, sqlstr, CommandType.Text, Parent_Parameters.IsReadOnly, False, Nothing)
                     Else
                         PageNavigator1.LoadRecordSource(Parent_Parameters)
                     End If
@@ -208,7 +208,7 @@ Public Class MyForm_Edit
                     MyControl.Tag = col
                     ' Data rows start at 1 because row 0 holds the designer's hidden
                     ' Caption0/Value0 pair.
-                    TableALL.Controls.Add(MyControl, 0, NumerRow + 1)
+                    TableALL.Controls.Add(MyControl, 1, NumerRow + 1)
                 Else
                     If col.ValueType Is GetType(DateTime) Then
                         Dim lookup As New MyDateTimePicker
@@ -219,7 +219,7 @@ Public Class MyForm_Edit
                         lookup.Tag = col
                         lookup.CustomFormat = "dd.MM.yyyy HH:mm:ss"
                         lookup.Format = DateTimePickerFormat.Custom
-                        TableALL.Controls.Add(lookup, 0, NumerRow + 1)
+                        TableALL.Controls.Add(lookup, 1, NumerRow + 1)
                     Else
                         Dim c As Control = MyForm.GetControl(col.Name, ConnectionID, {"Combobox_ALL_"})
                         c.Name = col.Name
@@ -233,7 +233,7 @@ Public Class MyForm_Edit
                             ' before any typing.
                             AddHandler c.BindingContextChanged, AddressOf textBox1_TextChanged
                         End If
-                        TableALL.Controls.Add(c, 0, NumerRow + 1)
+                        TableALL.Controls.Add(c, 1, NumerRow + 1)
                     End If
                 End If
                 TableALL.Controls.Add(MyLabel1, 0, NumerRow + 1)

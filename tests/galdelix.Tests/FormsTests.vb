@@ -142,6 +142,9 @@ Public Class FormsTests
         Assert.Equal("Сбербанк", bank.Text)
         Dim d As MyDateTimePicker = frm.Controls.Find("ДатаДоговора", True).OfType(Of MyDateTimePicker).Single
         Assert.Equal(#3/15/2024#, d.Value)
+        ' Подпись - в колонке 0 таблицы формы, поле - рядом, в колонке 1.
+        Dim table As TableLayoutPanel = d.Parent
+        Assert.Equal({0, 1}, {table.GetColumn(frm.Controls.Find("lblДатаДоговора", True).Single), table.GetColumn(d)})
         frm.Close()
         ' Контрагент 2: дата договора пустая
         Pick(g, 1)
