@@ -87,9 +87,10 @@ Public Class MyForm_Email
             End If
 
             Debug_Print("MyForm_Email.InitForm", "Настраиваем значения по умолчанию")
-            ' SetValues runs in every mode and appends its default recipient to EmailALL after any
-            ' parsed addresses. It also resets the date, sender, subject and text.
-            SetValues()
+            ' SetValues runs for a record with no sender yet, such as the new row that the
+            ' catalog's Add opens with "edit", and appends its default recipient to EmailALL. It
+            ' also resets the date, sender, subject and text.
+            If Parent_Command <> "Edit" OrElse ОтКого.Text = "" Then SetValues()
 
             Debug_Print("MyForm_Email.InitForm", "Заполняем список файлами")
             ' The relative path resolves against the current working directory.
@@ -242,6 +243,7 @@ Public Class MyForm_Email
             Me.ShowProgress(False)
             Debug_Print("SendEmail", "Конец")
         Catch ex As Exception
+            Me.ShowProgress(False)
             Debug_Print("SendEmail", ex.ToString, True)
         End Try
         Return result
@@ -264,9 +266,9 @@ Public Class MyForm_Email
     End Sub
     Private Function IsEmail(ByVal Email As String) As Boolean
         If Email = "" Then Return False
-        ' The domain must contain at least one dot, so "a@localhost" fails. "+" is not allowed
-        ' anywhere.
-        If Not System.Text.RegularExpressions.Regex.IsMatch(Email, "^([\w-]+\.)*?[\w-]+@[\w-]+\.([\w-]+\.)*?[\w]+$") Then
+        ' The domain must contain at least one dot, so "a@localhost" fails. "+" is allowed only
+        ' before the "@".
+        If Not System.Text.RegularExpressions.Regex.IsMatch(Email, "^([\w+-]+\.)*?[\w+-]+@[\w-]+\.([\w-]+\.)*?[\w]+$") Then
             Return False
         End If
         Return True

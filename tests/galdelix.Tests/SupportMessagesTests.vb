@@ -88,6 +88,8 @@ Public Class SupportMessagesTests
             Assert.Equal("client@mail.example", first.Email)
             Assert.Equal("Тестовый Получатель", first.Notes)
             Assert.True(first.IsOn)
+            ' Сохранённое письмо открывается со своим заголовком, а не с заготовкой SetValues.
+            Assert.Equal("Счёт", Find(Of TextBox)(f, "Заголовок").Text)
         End Using
     End Sub
 
