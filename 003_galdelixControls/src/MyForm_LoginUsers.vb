@@ -42,7 +42,9 @@ Public Class MyForm_LoginUsers
 
     Private Sub ButOK_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         PageNavigator1.Record_Save(False) 'Сохраняем пользователя
+        Dim SavedUserID As Integer = MyUserID
         LoadUsersALL() 'Обновляем весь список пользователей слева
+        If Users.ContainsKey(SavedUserID) Then ListUsers.SelectedItem = Users(SavedUserID) 'Возвращаемся к сохранённому пользователю
         MsgBox("Данные сохранены!", MsgBoxStyle.Information, "Редактирование пользователя")
     End Sub
 
@@ -65,17 +67,26 @@ Public Class MyForm_LoginUsers
         Dim AsyncImage1 As New AsyncImage(AddressOf Download_ReturnResult, ImageFile, "")
     End Sub
     Public Function Download_ReturnResult(ByVal par As AsyncImage.AsyncParameters) As String
+        Dim OldImage As Image = Photo.Image
         If par.CurrentError = "" And IO.File.Exists(par.ImageFile) Then
-            Photo.Image = Image.FromFile(par.ImageFile)
+            Photo.Image = LoadImageCopy(par.ImageFile)
         Else
             GroupBox1.Text = ""
             Photo.Image = Nothing
             For Each FileNm As String In New String() {"Logo_300.png", "Logo_400.png"}
                 Dim NewFile As String : NewFile = My.Application.Info.DirectoryPath & "/images/" & FileNm
-                If IO.File.Exists(NewFile) Then Photo.Image = Image.FromFile(NewFile) : Exit For
+                If IO.File.Exists(NewFile) Then Photo.Image = LoadImageCopy(NewFile) : Exit For
             Next
         End If
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         Return par.CurrentError
+    End Function
+
+    'Загружаем копию изображения, не удерживая файл
+    Private Function LoadImageCopy(ByVal FileName As String) As Image
+        Using Img As Image = Image.FromFile(FileName)
+            Return New Bitmap(Img)
+        End Using
     End Function
 
     'Загружаем выбранного пользователя (clickEvent & AddUserButton)

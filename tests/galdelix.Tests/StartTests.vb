@@ -75,6 +75,11 @@ Public Class StartTests
             Find(Of Button)(nav, "ButOK").PerformClick()
             Pump(Function() TestDb.Shown.Count > 0)
             Assert.Equal({"Редактирование пользователя"}, TestDb.Shown.ToArray)
+            ' ОК у пользователя не последнего в списке оставляет его выбранным.
+            Dim users As ListBox = Find(Of ListBox)(frm, "ListUsers")
+            users.SelectedIndex = 0
+            Find(Of Button)(nav, "ButOK").PerformClick()
+            Assert.Equal(0, users.SelectedIndex)
         End Using
 
         Dim row As DataRow = INIT.Dlookup("SELECT * FROM [Adm_LoginUsers] WHERE [UserName]='Тестовый'", 1).Rows(0)
