@@ -61,7 +61,11 @@ Public Class MyForm_Main
                                         "Logo_400.png"}
                 Path = My.Application.Info.DirectoryPath & "/images/" & item
                 If IO.File.Exists(Path) Then
-                    ButLogo.Image = Image.FromFile(Path)
+                    Dim OldImage As Image = ButLogo.Image
+                    Using Img As Image = Image.FromFile(Path)
+                        ButLogo.Image = New Bitmap(Img)
+                    End Using
+                    If OldImage IsNot Nothing Then OldImage.Dispose()
                     Exit For
                 End If
             Next
@@ -87,7 +91,7 @@ Public Class MyForm_Main
             Dim i12 As Integer
 
             For Each M In INIT.AllMenu
-                If M.IsOn Then
+                If M.ProgramID = ProgramID And M.IsOn Then
                     CntMenu = CntMenu + 1
                 End If
             Next
@@ -105,11 +109,11 @@ Public Class MyForm_Main
 
                         PanelMenu.MaximumSize = New Size(0, Screen.PrimaryScreen.WorkingArea.Height - (2 * v))
                         ' Counts how many tiles fit in one column. For example, with a 1040 px
-                        ' work area, v = 39 and 100 px tiles: (1040 - 78) / 100 = 9.62, which CInt
-                        ' rounds to 10.
-                        j = CInt(PanelMenu.MaximumSize.Height / MIM.Height)
-                        ' CntMenu counts enabled menus of every program, not only ProgramID, so
-                        ' two columns can be chosen even when this program has fewer tiles.
+                        ' work area, v = 39 and 100 px tiles: (1040 - 78) \ 100 = 9, since integer
+                        ' division drops the fraction.
+                        j = PanelMenu.MaximumSize.Height \ MIM.Height
+                        ' CntMenu counts only enabled menus of ProgramID, so two columns are
+                        ' chosen only when this program's tiles do not fit in one.
                         If j < CntMenu Then
                             IsReWidthForm = True
                         End If
@@ -273,9 +277,10 @@ Public Class MyForm_Main
     Function VerifyConnection(ConnectionID As Integer) As String
         Dim ErrInfo As String = ""
         Try
-            Dim DbConnect As DbConnection = GetDbConnection(ConnectionID)
-            DbConnect.Open()
-            DbConnect.Close()
+            Using DbConnect As DbConnection = GetDbConnection(ConnectionID)
+                DbConnect.Open()
+                DbConnect.Close()
+            End Using
             ErrInfo = ErrorText
         Catch ex As Exception
             ErrInfo = ex.Message
