@@ -107,6 +107,7 @@ Public Class MyForm_SMS
             Cursor = Cursors.Default
             Me.Close()
         Catch ex As Exception
+            Cursor = Cursors.Default
             Статус.Text = "Ошибка"
             MsgBox(ex.ToString)
         End Try
