@@ -149,9 +149,9 @@ Public Class MyForm_Sync
 
 
             Dim sp As TimeSpan = Now.Subtract(StartTime)
-            ' 75.5 s gives "1 минут 15.500 секунд". Only the minutes component of the TimeSpan is
-            ' shown.
-            Dim timeTaken As String = String.Format("{0} минут {1}.{2} секунд", sp.Minutes, sp.Seconds, sp.Milliseconds)
+            ' 75.5 s gives "1 минут 15.500 секунд". Whole minutes of the TimeSpan are shown, hours
+            ' included.
+            Dim timeTaken As String = String.Format("{0} минут {1}.{2:D3} секунд", CLng(Math.Floor(sp.TotalMinutes)), sp.Seconds, sp.Milliseconds)
 
 
             AddMessage("Синхронизация выполнена успешно!", "Время выполнения: " & timeTaken & vbNewLine & UpdatedMessage)
@@ -395,6 +395,9 @@ Public Class MyForm_Sync
                 ' A failing row gets a RowError and the remaining rows are still sent.
                 adp2.ContinueUpdateOnError = True
                 Dim UpdateResult As Integer = adp2.Update(DataSet2_1)
+                For Each errRow As DataRow In DataSet2_1.Tables(0).GetErrors
+                    Me.ErrorText &= vbNewLine & "Таблица " & Key & ". " & errRow.RowError
+                Next
 
                 '' End of the process 
                 If cout1 = -1 AndAlso tableTemp.Rows.Count > 0 Then
@@ -419,6 +422,7 @@ Public Class MyForm_Sync
                 adp2.Dispose()
             End If
         Catch ex As Exception
+            Me.ErrorText &= vbNewLine & "Таблица " & Key & ". " & ex.Message
             MsgBox(ex.ToString)
         End Try
         Return ErrorText
@@ -467,13 +471,15 @@ Public Class MyForm_Sync
         Dim Sep As String = ""
 
         For Each Value As String In Split(PrimaryKey, ",", , CompareMethod.Text)
-            If row.Table.Columns(Value).DataType Is GetType(String) Then
+            If row.Table.Columns(Value).DataType Is GetType(String) OrElse row.Table.Columns(Value).DataType Is GetType(Guid) Then
                 ' Single quotes are doubled so the value stays a valid string literal in the
                 ' filter.
                 Filter &= Sep & "[" & Value & "] = '" & row(Value).ToString.Replace("'", "''") & "'"
+            ElseIf row.Table.Columns(Value).DataType Is GetType(DateTime) Then
+                Filter &= Sep & "[" & Value & "] = #" & CDate(row(Value)).ToString("MM/dd/yyyy HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "#"
             Else
                 ' Key "ID,Code" gives: [ID] = 42 AND [Code] = 'O''Brien'.
-                Filter &= Sep & "[" & Value & "] = " & row(Value)
+                Filter &= Sep & "[" & Value & "] = " & Convert.ToString(row(Value), System.Globalization.CultureInfo.InvariantCulture)
             End If
             Sep = " AND "
         Next
