@@ -88,14 +88,14 @@ Public Class MyNavigatorForm
     ''' <param name="MyControls">коллекция элементов на форме, которые надо привязать</param>
     ''' <remarks></remarks>
     Public Sub LoadDataBindings(Optional MyControls As Control.ControlCollection = Nothing)
-        ' Static in an instance method keeps one flag per navigator. It is set only at the end of
-        ' a pass that threw nothing, so after the first full binding every later call returns at
-        ' once. A pass that failed is retried on the next call.
+        ' Static in an instance method keeps one flag per navigator. It is set while a pass runs
+        ' and cleared when the pass ends, so only a call made during a pass returns at once.
         Static LoadDataBindings_InProcess As Boolean = False
 
         If LoadDataBindings_InProcess Then
             Exit Sub
         End If
+        LoadDataBindings_InProcess = True
 
         Try
             If MyControls Is Nothing Then
@@ -190,9 +190,10 @@ Public Class MyNavigatorForm
                     End If
                 Next
             End If
-            LoadDataBindings_InProcess = True
         Catch ex As Exception
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, "FormNavigator.LoadDataBindings")
+        Finally
+            LoadDataBindings_InProcess = False
         End Try
     End Sub
     ''' <summary>
@@ -304,12 +305,13 @@ A1:
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            ' Runs after a caught exception too, so the button is restored whether or not the save
+            ' failed.
+            ButOK.Text = TmpText
+            ButOK.Enabled = True
+            ButOK.ForeColor = TmpText1
         End Try
-        ' Runs after a caught exception too, so the button is restored whether or not the save
-        ' failed.
-        ButOK.Text = TmpText
-        ButOK.Enabled = True
-        ButOK.ForeColor = TmpText1
     End Sub
 
 End Class
