@@ -110,6 +110,7 @@ Partial Public Class MyPanelTable
     Function AddLabel(Caption As String) As Label
         Dim lbl As Label = New Label
         Try
+            lbl.Text = Caption
             lbl.AutoSize = True
             lbl.TextAlign = System.Drawing.ContentAlignment.MiddleRight
             lbl.Anchor = AnchorStyles.Right
@@ -219,13 +220,18 @@ Partial Public Class MyPanelTable
             If My_DatabaseFields IsNot Nothing Then _CountItems = My_DatabaseFields.Items.Count
             If _CountItems = 0 Then Exit Sub
 
+            Dim oldControls(Controls.Count - 1) As Control
+            Controls.CopyTo(oldControls, 0)
             Controls.Clear()
+            For Each oc As Control In oldControls
+                oc.Dispose()
+            Next
             Dim maxrows As Integer = 15
             RowCount = _CountItems + 1
 
             If _CountItems > maxrows Then
                 ColumnCount = 4
-                RowCount = _CountItems / maxrows
+                RowCount = maxrows
             Else
                 ColumnCount = 2
                 RowCount = _CountItems
