@@ -76,6 +76,7 @@ Public MustInherit Class MyPropertyEditor
                 End If
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "MyPropertyEditor.EditValue")
         End Try
         '
         Return MyBase.EditValue(context, provider, value)
