@@ -31,8 +31,8 @@ Public Class MyPropertyEditorList
             myListBox.Items.AddRange(RowList)
         End If
 
-        ' FindString matches by prefix; with no match nothing is selected.
-        myListBox.SelectedIndex = myListBox.FindString(CStr(CurrentValue))
+        ' FindStringExact matches the whole text; with no match nothing is selected.
+        myListBox.SelectedIndex = myListBox.FindStringExact(CStr(CurrentValue))
         myListBox.Height = myListBox.PreferredHeight
         Return myListBox
     End Function
