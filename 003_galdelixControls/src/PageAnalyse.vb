@@ -118,6 +118,8 @@ Public Class PageAnalyse
                             End If
                             DTB.AutoCompleteCustomSource.AddRange(New String() {0, frmActiv.Text.Replace(" ", "")})
                         End If
+                    Case Else
+                        DTB.AutoCompleteMode = AutoCompleteMode.None
                 End Select
             End If
         End If
