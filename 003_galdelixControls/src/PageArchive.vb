@@ -39,11 +39,11 @@ Public Class PageArchive
                     GroupName.Items.Add(item.MenuName)
                 End If
             Next
-            ' Setting SelectedItem raises SelectedIndexChanged before AddPageArcFiles has placed
-            ' PageArcFiles1 in the layout.
-            GroupName.SelectedItem = tCurrentCategoryName
-
+            ' AddPageArcFiles places PageArcFiles1 in the layout before setting SelectedItem
+            ' raises SelectedIndexChanged.
             AddPageArcFiles()
+
+            GroupName.SelectedItem = tCurrentCategoryName
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, "PageArchive_Load")
         End Try
@@ -114,12 +114,16 @@ Public Class PageArchive
 
     Private Sub ButDelete_Click(sender As System.Object, e As System.EventArgs) Handles ButDelete.Click
         Try
-            If MsgBox("Удалить выбранные файлы?", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question) = MsgBoxResult.Ok Then
+            If MsgBox("Удалить выбранные файлы?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question) = MsgBoxResult.Ok Then
                 For Each Item As ListViewItem In Result.Items
                     If Item.Checked Then
                         ' FolderName comes from LoadTable, so it is still empty until the archive
                         ' folder has been listed once.
-                        IO.File.Delete(FolderName & "\" & Item.SubItems(0).Text)
+                        If RadioButton_Folder.Checked Then
+                            IO.File.Delete(FolderName & "\" & Item.SubItems(0).Text)
+                        Else
+                            IO.File.Delete(Item.SubItems(0).Text)
+                        End If
                         Item.Remove()
                     End If
                 Next
@@ -152,9 +156,9 @@ Public Class PageArchive
             Result.Items.Clear()
 
             For Each str As String In AllText
-                ' Lines starting with an apostrophe are skipped; every other line, including an
+                ' Lines starting with an apostrophe or Rem are skipped; every other line, including an
                 ' empty one, becomes an entry with "-" in the size and date columns.
-                If (str Like "Rem*") Or (str Like "'*" = False) Then
+                If Not (str Like "Rem*") And (str Like "'*" = False) Then
                     Line(0) = str
                     Line(1) = "-"
                     Line(2) = "-"
