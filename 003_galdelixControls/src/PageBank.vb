@@ -82,7 +82,7 @@ Public Class PageBank
     End Sub
     Private Sub DataGridView1_UserDeletingRow(sender As Object, e As System.Windows.Forms.DataGridViewRowCancelEventArgs)
         ' Cancel keeps the row.
-        If MsgBox("Удалить строку?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "Удаление") = MsgBoxResult.Ok Then
+        If MsgBox("Удалить строку?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel, "Удаление") = MsgBoxResult.Ok Then
             PageNavigator1.MyEditor.Status = "EndEdit"
         Else
             e.Cancel = True
