@@ -59,9 +59,14 @@ Public Class PageEmailSMS
             Dim sendMail As New Email(Email_ExchangeServer.Text)
             result = sendMail.SendEmail(Email_From.Text, Me.Email_To.Text, "Проверка", "Тестовое сообщение", "Отправка сообщения ", "", "")
         Else
-            ' IsSettingEmail only checks that the port is not empty, so non-numeric text makes
-            ' CInt throw here.
-            Dim sendMail As New Email(Email_ServerUserName.Text, Email_ServerPassword.Text, CInt(Email_ServerPort.Text), Email_ServerHost.Text)
+            ' IsSettingEmail only checks that the port is not empty, so the port is parsed here.
+            Dim port As Integer
+            If Not Integer.TryParse(Email_ServerPort.Text, port) Then
+                Me.Cursor = Cursors.Default
+                MsgBox("Введите параметры для доступа к smtp серверу", MsgBoxStyle.Critical, "Администратор")
+                Exit Sub
+            End If
+            Dim sendMail As New Email(Email_ServerUserName.Text, Email_ServerPassword.Text, port, Email_ServerHost.Text)
             result = sendMail.SendEmail(Email_From.Text, Me.Email_To.Text, "Проверка", "Тестовое сообщение", "Отправка сообщения ", "", "")
         End If
         Me.Cursor = Cursors.Default
