@@ -374,6 +374,7 @@ Public Class PageNavigator
         Catch ex As Exception
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, "PageNavigator.LoadDataBindings")
         End Try
+        frmLoadingDataBinding = False
     End Sub
 
     ''' <summary>
@@ -523,7 +524,7 @@ Public Class PageNavigator
         Dim MyDataSet As DataSet
         MyDataSet = INIT.GetDataset(SQL, CommandType.Text, INIT.CurrentMenu.ConnectionID)
         If MyDataSet IsNot Nothing Then
-            If MyDataSet.Tables.Count > 0 Then
+            If MyDataSet.Tables.Count > 0 AndAlso MyDataSet.Tables(0).Rows.Count > 0 Then
                 Dim MyRow As DataRow = MyDataSet.Tables(0).Rows(0)
                 For Each column As DataColumn In MyDataSet.Tables(0).Columns
                     If key = column.ColumnName Then Continue For
@@ -809,7 +810,6 @@ Public Class PageNavigator
                                 Parameters.DataSet.AcceptChanges()
                                 Record_Save = True
                             Else
-                                Parameters.DataSet.AcceptChanges()
                                 MsgBox(Parameters.MyAdapter.CurrentError, MsgBoxStyle.Critical, "Ошибка")
                                 Parameters.MyAdapter.CurrentError = ""
                             End If
@@ -843,28 +843,31 @@ Public Class PageNavigator
     ''' not yet a WordKey, with an empty second field. Existing words are left as they are.
     ''' </summary>
     Public Sub Record_SaveWords()
-        If MsgBox("Сохранить поля в базе данных!", MsgBoxStyle.Exclamation) <> MsgBoxResult.Ok Then Exit Sub
+        If MsgBox("Сохранить поля в базе данных!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Exit Sub
         Dim WordsAdapter As New MyAdapter
         Dim da As System.Data.Common.DbDataAdapter = WordsAdapter.GetDbDataAdapter("SET_Words", CommandType.TableDirect, 0, False)
         Dim ds As New DataSet
-        da.Fill(ds)
-
-        Dim pk As DataColumn() = New DataColumn(0) {}
-        pk(0) = ds.Tables(0).Columns("WordKey")
-        ds.Tables(0).PrimaryKey = pk
-
-        Dim row As DataRow = CType(BindingSource1.Current, DataRowView).Row
-        For Each c As DataColumn In row.Table.Columns
-            Dim foundRows As DataRow = ds.Tables(0).Rows.Find(c.ColumnName)
-            If foundRows Is Nothing Then
-                ds.Tables(0).Rows.Add(c.ColumnName, "")
-            End If
-        Next
         Try
-            da.Update(ds)
+            da.Fill(ds)
+
+            Dim pk As DataColumn() = New DataColumn(0) {}
+            pk(0) = ds.Tables(0).Columns("WordKey")
+            ds.Tables(0).PrimaryKey = pk
+
+            Dim row As DataRow = CType(BindingSource1.Current, DataRowView).Row
+            For Each c As DataColumn In row.Table.Columns
+                Dim foundRows As DataRow = ds.Tables(0).Rows.Find(c.ColumnName)
+                If foundRows Is Nothing Then
+                    ds.Tables(0).Rows.Add(c.ColumnName, "")
+                End If
+            Next
+            Try
+                da.Update(ds)
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        Finally
             da.Dispose()
-        Catch ex As Exception
-            MsgBox(ex.Message)
         End Try
 
     End Sub
