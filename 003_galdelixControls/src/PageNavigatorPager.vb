@@ -59,9 +59,9 @@ Partial Public Class PageNavigatorPager
     Public Sub Setting_DataSource()
         Try
             Dim query = From ol In DataTable1 Skip (Page_CurrentIndex - 1) * Page_Size Take Page_Size
-            ' If the current page lies past the end, step back one page.
+            ' If the current page lies past the end, step back to the last page.
             If query.Count = 0 Then
-                Page_CurrentIndex -= 1
+                Page_CurrentIndex = Math.Max(1, Page_Total)
                 query = From ol In DataTable1 Skip (Page_CurrentIndex - 1) * Page_Size Take (Page_Size * 2)
             End If
 
@@ -87,7 +87,16 @@ Partial Public Class PageNavigatorPager
 
         Try
             ' This also removes the designer's Label1.
+            Dim oldLabels(PanelPager.Controls.Count - 1) As Control
+            PanelPager.Controls.CopyTo(oldLabels, 0)
             PanelPager.Controls.Clear()
+            For Each oldLabel As Control In oldLabels
+                RemoveHandler oldLabel.Click, AddressOf Label_Click
+                RemoveHandler oldLabel.Paint, AddressOf Label_Paint
+                Dim oldFont As System.Drawing.Font = If(oldLabel.Name.StartsWith("Label_"), oldLabel.Font, Nothing)
+                oldLabel.Dispose()
+                If oldFont IsNot Nothing Then oldFont.Dispose()
+            Next
 
             ' With up to seven pages, every page gets a label. Otherwise the labels show a window
             ' of three pages around the current one.
