@@ -109,6 +109,8 @@ Public Class PageProperties
                                 ' Применим набор к ячейке
                                 tb.AutoCompleteCustomSource = MyCollect
                             End If
+                        Case Else
+                            tb.AutoCompleteMode = AutoCompleteMode.None
 
                     End Select
                 End With
@@ -138,6 +140,7 @@ Public Class PageProperties
                 .HideColumns = {"Кол_во"}
                 AddHandler .OnReturnDataTable, AddressOf frmSelect_OnReturnDataTable
                 .ShowDialog()
+                .Dispose()
             End With
         End If
     End Sub
