@@ -3,7 +3,7 @@ Imports System.Data
 Imports System.Runtime.InteropServices
 
 Public Class ReportADODB
-    Shared adStateOpen As Integer = 0
+    Shared adStateOpen As Integer = 1
     Shared adUseServer As Integer = 2
     Shared adUseClient As Integer = 3
     Shared adOpenForwardOnly As Integer = 0
@@ -43,6 +43,7 @@ Public Class ReportADODB
         OpenRecordset = rst               'как результат получим набор записей
         Exit Function
 Err_:       MsgBox(Err.Description)
+        If Not cn Is Nothing AndAlso cn.State = adStateOpen Then cn.Close()
         OpenRecordset = Nothing
     End Function
     ''' <summary>
@@ -52,8 +53,10 @@ Err_:       MsgBox(Err.Description)
         Try
             'Если набор записей ещё открыт
             If Not rst Is Nothing Then
-                If rst.Status = adStateOpen Then
+                If rst.State = adStateOpen Then
+                    Dim cn As Object = rst.ActiveConnection
                     rst.Close                       'закрываем его
+                    If Not cn Is Nothing AndAlso cn.State = adStateOpen Then cn.Close()
                     Marshal.ReleaseComObject(rst)   'Освобождаем СОМ-объект
                 End If
             End If

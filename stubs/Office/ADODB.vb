@@ -76,6 +76,7 @@ Namespace ADODB
         Public Property CursorType As Integer = 0
         Public Property CursorLocation As Integer = 2
         Public Property LockType As Integer = 1
+        Public Property ActiveConnection As Object
         Public ReadOnly Property Fields As New Fields(Me)
         Friend Rows As New List(Of Object())
         Friend Position As Integer
@@ -87,6 +88,7 @@ Namespace ADODB
                 cm = New Command With {.ActiveConnection = ActiveConnection, .CommandText = CStr(Source)}
                 If Options IsNot Nothing AndAlso Not TypeOf Options Is System.Reflection.Missing Then cm.CommandType = CInt(Options)
             End If
+            Me.ActiveConnection = cm.ActiveConnection
             If CursorType IsNot Nothing AndAlso Not TypeOf CursorType Is System.Reflection.Missing Then Me.CursorType = CInt(CursorType)
             Fields.Names.Clear() : Rows.Clear() : Position = 0
             Using cmd = cm.CreateDbCommand(), r = cmd.ExecuteReader()
