@@ -37,7 +37,7 @@ Public Class ReportMoney
                 curMoney1 = Format(curMoney, "0.00")
             End If
             If curMoney1 > 2147483647.99 Then
-                MsgBox("Очень большое число: " & Format(curMoney, "Decimal") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", 48, "Сумма прописью")
+                MsgBox("Очень большое число: " & Format(curMoney, "Standard") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", 48, "Сумма прописью")
                 fRusMoney = "Слишком большое число: " & curMoney
                 Exit Function
             End If
@@ -95,7 +95,7 @@ Public Class ReportMoney
         Dim iGroup As Long
         curMoney1 = Format(CDec(Abs(curMoney)), "0.00")
         If curMoney1 > 2147483647.99 Then
-            MsgBox("Очень большое число: " & Format(curMoney, "Decimal") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", 48, "Сумма прописью")
+            MsgBox("Очень большое число: " & Format(curMoney, "Standard") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", 48, "Сумма прописью")
             fSumText = "Слишком большое число: " & curMoney
             Exit Function
         End If
@@ -445,7 +445,7 @@ Public Class ReportMoney
         'форматирует число с целой частью и 2мя нулями после десятичной точки
         Dim myCopecks As Long
         Dim myString As String
-        myString = Format(curMoney, "0")
+        myString = Format(Fix(curMoney), "0")
         myCopecks = CLng((curMoney - Fix(curMoney)) * 100)
         If myCopecks = 0 Then
             myString = myString & "="
@@ -489,12 +489,12 @@ Public Class ReportMoney
         fLabelNP = myString
     End Function
     ''' <summary>
-    ''' The amount in words and the НДС label are each trimmed and joined directly, e.g. 100 at 20%
+    ''' The amount in words, the НДС label and the sales tax label are each trimmed and joined directly, e.g. 100 at 20%
     ''' with 16.67 gives "Сто рублей 00 копеек, в том числе НДС 20%:  16-67".
     ''' </summary>
     Public Shared Function fLabelRusMoney(ByVal рубСумма As Decimal, ByVal размерНДС As Double, ByVal рубНДС As Decimal, ByVal размерНП As Double, ByVal рубНП As Decimal, ByVal strРазделитель As String) As String
         Dim myString As String
-        myString = Trim(fRusMoney(рубСумма, False)) & Trim(fLabelNDS(размерНДС, рубНДС, strРазделитель))
+        myString = Trim(fRusMoney(рубСумма, False)) & Trim(fLabelNDS(размерНДС, рубНДС, strРазделитель)) & Trim(fLabelNP(размерНП, рубНП, strРазделитель))
         fLabelRusMoney = myString
     End Function
     ''' <summary>
