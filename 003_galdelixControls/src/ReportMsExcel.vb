@@ -33,6 +33,9 @@ Public Class ReportMsExcel
     funReturnResult = funReturnResult1
     Dim pStartRange As String = "A3"
     OpenReport = ""
+    AppExcel = Nothing
+    xlWorkBook = Nothing
+    Dim rsExcel As Object = Nothing
     Try
       Debug_Print("ReportMsExcel. OpenReport.", "НАЧАЛО")
 
@@ -60,7 +63,6 @@ Public Class ReportMsExcel
 
         Dim str_qry As String = rpt.qryList(0)
 
-        Dim rsExcel As Object
         Debug_Print("ReportMsExcel. OpenReport.", "Открываем ADO Recordset")
         rsExcel = ReportADODB.OpenRecordset(str_qry, rpt.ConnectionID)
         If rsExcel IsNot Nothing Then
@@ -148,6 +150,13 @@ Public Class ReportMsExcel
 
     Catch ex As Exception
       Debug_Print("ReportMsExcel. Ошибка", ex.Message)
+      If rsExcel IsNot Nothing Then TryRelease(Sub() ReportADODB.CloseRecordset(rsExcel))
+      If xlWorkBook IsNot Nothing Then TryRelease(Sub() xlWorkBook.Close(False))
+      If AppExcel IsNot Nothing Then TryRelease(Sub() AppExcel.Quit())
+      If xlWorkBook IsNot Nothing Then TryRelease(Sub() System.Runtime.InteropServices.Marshal.ReleaseComObject(xlWorkBook))
+      If AppExcel IsNot Nothing Then TryRelease(Sub() System.Runtime.InteropServices.Marshal.ReleaseComObject(AppExcel))
+      xlWorkBook = Nothing
+      AppExcel = Nothing
     End Try
 
 
@@ -165,6 +174,13 @@ Public Class ReportMsExcel
 
     Catch ex As Exception
       MsgBox(ex.Message)
+    End Try
+  End Sub
+
+  Private Sub TryRelease(ByVal act As Action)
+    Try
+      act()
+    Catch
     End Try
   End Sub
 
