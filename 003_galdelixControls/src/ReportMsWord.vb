@@ -86,7 +86,9 @@ Public Class ReportMsWord
                                 .Select()
                                 ' The template row holding bookmark N1 already exists, so one
                                 ' fewer row is inserted than there are records.
-                                appWord.Selection.InsertRows(rst.RecordCount - 1)
+                                If rst.RecordCount > 0 Then
+                                    appWord.Selection.InsertRows(rst.RecordCount - 1)
+                                End If
                             End With
                         End If
 
@@ -184,6 +186,9 @@ Public Class ReportMsWord
                             ' Relies on RecordCount matching the rows actually returned.
                             rst.MoveNext()
                         Next
+                        If k < UBound(rpt.qryList) Then
+                            ReportADODB.CloseRecordset(rst)
+                        End If
                     End If
                 Next
 
@@ -192,10 +197,10 @@ Public Class ReportMsWord
                 oFields = Nothing
                 ReportADODB.CloseRecordset(rst)
                 ' Сохраняем
-                appWord.ActiveDocument.SaveAs(rpt.PathDoc)
                 If rpt.Password <> "" Then
                     appWord.ActiveDocument.Protect(Password:=rpt.Password, NoReset:=False, Type:=wdAllowOnlyFormFields)
                 End If
+                appWord.ActiveDocument.SaveAs(rpt.PathDoc)
             End If
 
             OpenReport = rpt.PathDoc
