@@ -39,6 +39,10 @@ Public Class ReportMsAccess
 
     Private moMissing As Object = Missing.Value    ' For missing parameters
 
+    <DllImport("user32.dll")>
+    Private Shared Function GetWindowThreadProcessId(ByVal hWnd As IntPtr, ByRef lpdwProcessId As Integer) As Integer
+    End Function
+
     Enum View
         acNormal = 0     '  The object opens in Form view or Datasheet view, depending on the value of the ViewsAllowed property.
         acDesign = 1     '  The object opens in Design view.The object does not run.
@@ -101,8 +105,8 @@ Public Class ReportMsAccess
             End If
 
 
-            ' oAccess is assigned before the database opens. If opening fails, oAccess stays set,
-            ' and later Open calls will not retry OpenDatabase.
+            ' oAccess is assigned before the database opens. If opening fails, oAccess is cleared,
+            ' so later Open calls retry OpenDatabase.
             oAccess = CreateObject("Access.Application")
 
 
@@ -122,6 +126,12 @@ Public Class ReportMsAccess
             ' MsgError.
             MsgBox(e.Message + vbNewLine + "Проверьте файл базы данных: " + Database, vbExclamation, "Открытие базы")
             MsgError = e.Message
+            Try
+                If oAccess IsNot Nothing Then oAccess.Quit(acQuitSaveNone)
+            Catch
+            End Try
+            NAR(oAccess)
+            oAccess = Nothing
         End Try
     End Sub
     Public Sub CloseOpenObjects()
@@ -153,13 +163,22 @@ Public Class ReportMsAccess
         End Try
 
         Try
+            Dim pid As Integer = 0
+            Try
+                GetWindowThreadProcessId(New IntPtr(CLng(oAccess.hWndAccessApp)), pid)
+            Catch
+            End Try
+
             oAccess.Quit(acQuitSaveNone)
 
-            Dim ap As System.Diagnostics.Process()
-            ap = System.Diagnostics.Process.GetProcessesByName("msaccess")
-            ' This kills every process named msaccess, including instances this object did not
-            ' start. Any failure, including oAccess being Nothing, is swallowed.
-            Array.ForEach(ap, Sub(p) p.Kill())
+            ' This kills only the msaccess process of this object's own instance. Any failure,
+            ' including oAccess being Nothing, is swallowed.
+            If pid <> 0 Then
+                Try
+                    System.Diagnostics.Process.GetProcessById(pid).Kill()
+                Catch
+                End Try
+            End If
 
         Catch
         End Try
