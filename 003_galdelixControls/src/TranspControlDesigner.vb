@@ -12,8 +12,8 @@ Friend Class TranspControlDesigner
     Protected Overrides Sub OnMouseDragBegin(ByVal x As Integer, ByVal y As Integer)
         MyBase.OnMouseDragBegin(x, y)
 
+        transpControl = TryCast(Me.Control, MyTransparentControl)
         If Not transpControl Is Nothing Then
-            transpControl = transpControl
             transpControl.drag = True
         End If
     End Sub
