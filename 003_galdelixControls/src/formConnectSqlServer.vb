@@ -76,9 +76,17 @@ Public Class formConnectSqlServer
         End Try
         ' The text box keeps the last built string. ButOK checks that it is not empty, and
         ' SaveConnection stores it.
-        sqlConnectionString.Text = _connectionString
+        SetConnectionStringText(_connectionString)
         Return _connectionString
     End Function
+
+    Private Sub SetConnectionStringText(ByVal text As String)
+        If sqlConnectionString.InvokeRequired Then
+            Me.BeginInvoke(New SetMessageCallback(AddressOf SetConnectionStringText), text)
+        Else
+            sqlConnectionString.Text = text
+        End If
+    End Sub
 
     Private Sub btnSqlServerTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSqlServerTest.Click
         LabelStatus.Text = "Соединение с сервером. Ждите 15-20 секунд ..."
@@ -307,7 +315,7 @@ Public Class formConnectSqlServer
                 End If
                 'Выполнение нескольких Update, Insert, Create Table (любых 
                 'выполняющих действия) запросов без возвращения результатов: 
-                Dim _commands As String() = System.Text.RegularExpressions.Regex.Split(SQL, "GO\r\n", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                Dim _commands As String() = System.Text.RegularExpressions.Regex.Split(SQL, "^[ \t]*GO\r\n", System.Text.RegularExpressions.RegexOptions.IgnoreCase Or System.Text.RegularExpressions.RegexOptions.Multiline)
 
                 Dim AccessCommand As System.Data.Common.DbCommand
                 AccessCommand = _AccessObject.CreateCommand
@@ -396,10 +404,14 @@ Public Class formConnectSqlServer
             ButOK.Enabled = False
         End If
         If SqlServerName.SelectedIndex <> -1 Then
-            ' Choosing a listed server switches to Windows login, which starts a test through
-            ' CheckedChanged. It also proposes a database name with every "Program_" removed from
+            ' Choosing a listed server switches to Windows login and starts a test, through
+            ' CheckedChanged when the mode changes. It also proposes a database name with every "Program_" removed from
             ' the product name, for example Program_Shop becomes Shop.
-            cbxIntegratedSecurity.Checked = True
+            If cbxIntegratedSecurity.Checked Then
+                btnSqlServerTest_Click(Nothing, Nothing)
+            Else
+                cbxIntegratedSecurity.Checked = True
+            End If
             SqlDatabase.Text = Replace(Application.ProductName, "Program_", "")
         End If
     End Sub
@@ -417,7 +429,7 @@ Public Class formConnectSqlServer
                         ' as USE [my]]db].
                         SqlString = "USE [" & Replace(DatabaseName, "]", "]]") & "]" & vbCrLf & "GO" & vbCrLf & SqlString
                         _result = ExecuteQueryGO(SqlString, SqlDatabase.Text)
-                        MsgBox("База данных создана успешно!", vbInformation + vbOKOnly, "Создание базы")
+                        If _result Then MsgBox("База данных создана успешно!", vbInformation + vbOKOnly, "Создание базы")
                 End Select
             Else
                 MsgBox("Файл не существует: " & _path, vbExclamation + vbOKOnly, "Создание базы")
@@ -557,7 +569,7 @@ Public Class formConnectSqlServer
                 i = da.Update(DbDS)   ' Обновляем таблицу данных
 
                 If da.CurrentError <> "" Then
-                    MsgBox(Err.Description, vbCritical + vbOKOnly, "Ошибка")
+                    MsgBox(da.CurrentError, vbCritical + vbOKOnly, "Ошибка")
                     Return False
                 End If
                 Return True
