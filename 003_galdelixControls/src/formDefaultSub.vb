@@ -28,9 +28,10 @@ Public Class formDefaultSub
 
     Private Shared Function SqlLiteral(ByVal value As String) As String
         Dim number As Decimal
-        ' Numbers are written with the invariant culture and no quotes. Anything else is quoted,
-        ' with single quotes doubled, so O'Brien becomes 'O''Brien'.
-        If Decimal.TryParse(value, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture, number) Then
+        ' Values already written as invariant-culture numbers go in with no quotes. Anything else
+        ' is quoted, with single quotes doubled, so O'Brien becomes 'O''Brien'.
+        If Decimal.TryParse(value, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture, number) _
+            AndAlso number.ToString(System.Globalization.CultureInfo.InvariantCulture) = value Then
             Return number.ToString(System.Globalization.CultureInfo.InvariantCulture)
         End If
         Return "'" & Replace(value, "'", "''") & "'"
@@ -99,10 +100,11 @@ Public Class formDefaultSub
     Private Sub ButAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         With PageDataGrid1
             .DataGridView1.ClearSelection()
-            ' Uses the last row, which is the new-row line when adding is allowed. This needs at
-            ' least four columns.
+            ' Uses the last row, which is the new-row line when adding is allowed. With no rows or
+            ' fewer than four columns nothing is selected.
             Dim row As Integer = .DataGridView1.Rows.Count - 1
             Dim col As Integer = 3
+            If row < 0 OrElse col >= .DataGridView1.Columns.Count Then Exit Sub
             .DataGridView1.Rows(row).Cells(col).Selected = True
             .DataGridView1.FirstDisplayedScrollingRowIndex = row
         End With
