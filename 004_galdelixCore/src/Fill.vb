@@ -53,7 +53,7 @@ Public Class Fill
                 End If
             End If
 
-            CType(myDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+            If Not myDataSet Is Nothing Then CType(myDataSet, System.ComponentModel.ISupportInitialize).EndInit()
 
             'Customize AC
             If IsAutoCompleteMode Then
