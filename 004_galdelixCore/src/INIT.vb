@@ -231,12 +231,12 @@ Public Class INIT
     Public Shared ReadOnly Property GetPropertyCurrentMenu(ByVal PropertyName As String, Optional ByVal DefaultValue As String = "") As String
         Get
             Try
-                ' When CurrentMenu is Nothing, the lookup throws and the caller receives the
-                ' text "False", not DefaultValue.
+                ' When CurrentMenu is Nothing, the lookup throws and the caller receives
+                ' DefaultValue.
                 Dim pp As Properties = INIT.AllProperties.Find(Function(p As Properties) p.PropertyName = PropertyName And p.MenuID = INIT.CurrentMenu.MenuID)
                 If pp IsNot Nothing Then Return pp.PropertyValue Else Return DefaultValue
             Catch ex As Exception
-                Return False
+                Return DefaultValue
             End Try
 
         End Get
@@ -335,10 +335,10 @@ Public Class INIT
     Public Shared Function ParseScriptToCommands(
         ByVal script As String
         ) As String()
-        ' Splits on GO followed by CRLF, in any case. Example: "A\r\nGO\r\nB" gives "A\r\n"
+        ' Splits on a line holding GO followed by CRLF, in any case. Example: "A\r\nGO\r\nB" gives "A\r\n"
         ' and "B". A final GO with no line break, or LF-only line endings, leave GO inside the
         ' text.
-        Dim arr As String() = Regex.Split(script, "GO\r\n", RegexOptions.IgnoreCase)
+        Dim arr As String() = Regex.Split(script, "^[ \t]*GO\r\n", RegexOptions.IgnoreCase Or RegexOptions.Multiline)
         Return arr
     End Function
 
@@ -692,6 +692,7 @@ Public Class INIT
 
     ' Возвращает список всех представлений в БД
     Public Shared Function GetListViews() As DataTable
+        ErrorText = ""
         Dim dbConnection As DbConnection = GetDbConnection()
         Dim nc As Boolean = False
         Dim schema As DataTable = Nothing
@@ -852,7 +853,7 @@ Public Class INIT
         Dim arr1() As String
         Dim i As Integer
 
-        If InStr(1, vw.SQL, "PARAMETERS", CompareMethod.Text) > 0 Then
+        If Regex.IsMatch(vw.SQL, "^\s*PARAMETERS\s", RegexOptions.IgnoreCase) Then
             ' arr1(0) is the clause and arr1(1) the query body. Only the text between the
             ' first and second semicolon is kept as SQL.
             arr1 = Regex.Split(vw.SQL, ";")
@@ -1077,7 +1078,8 @@ Public Class INIT
                     ' "Data Source".
                     MyString.TryGetValue("Data source", OldValue)
                     Dim AllFiles As New SortedList
-                    For Each fHijo As String In IO.Directory.GetFiles("App_Data", OldValue, SearchOption.AllDirectories)
+                    Dim SearchFolder As String = IO.Path.Combine(INIT.Folder_Application & "\App_Data", IO.Path.GetDirectoryName(OldValue))
+                    For Each fHijo As String In IO.Directory.GetFiles(SearchFolder, IO.Path.GetFileName(OldValue), SearchOption.AllDirectories)
                         AllFiles.Add(fHijo, IO.Path.GetFullPath(fHijo))
                     Next
                     If AllFiles.Count > 0 Then
