@@ -75,10 +75,10 @@ Public Class MyAdapter
 
 
     Public Function Delete(ByVal row As DataRow) As Boolean
+        Dim IsClose = False
         Try
             CurrentError = ""
             Dim Sql_delete As String
-            Dim IsClose = False
             If CurrentConnection.State = ConnectionState.Closed Then
                 IsClose = True
                 CurrentConnection.Open()
@@ -92,7 +92,7 @@ Public Class MyAdapter
             If PrimaryKey = "" Then
                 'Пробуем взять это поле
                 PrimaryKey = GetRowKey("PrimaryKey")
-                If CurrentSchema.Columns(PrimaryKey).DataType Is Type.GetType("System.String") Then
+                If PrimaryKey <> "" AndAlso CurrentSchema.Columns(PrimaryKey).DataType Is Type.GetType("System.String") Then
                     Sql_delete = "DELETE FROM [" + TableName + "] WHERE [" + PrimaryKey + "]=?"
                 End If
             End If
@@ -103,6 +103,7 @@ Public Class MyAdapter
 
             If PrimaryKey = "" Then
                 MsgBox("Не могу определить PrimaryKey для таблицы")
+                If IsClose Then CurrentConnection.Close()
                 Return False
             End If
 
@@ -116,12 +117,14 @@ Public Class MyAdapter
             Return True
         Catch ex As Exception
             CurrentError = ex.ToString
+            If IsClose Then CurrentConnection.Close()
             Return False
         End Try
     End Function
 
     Public Function Insert(Optional ByVal SQL_Insert As String = "") As Integer
         Dim errorValue As Integer = 0
+        Dim IsClose = False
         Try
             Dim View As New Views
             If SQL_Insert <> "" Then
@@ -131,7 +134,6 @@ Public Class MyAdapter
                 If View Is Nothing Then Return 0
             End If
 
-            Dim IsClose = False
             If CurrentConnection.State = ConnectionState.Closed Then
                 IsClose = True
                 CurrentConnection.Open()
@@ -147,6 +149,7 @@ Public Class MyAdapter
             If idobj.GetType IsNot GetType(DBNull) Then Return CType(idobj, Integer)
         Catch ex As Exception
             CurrentError = ex.ToString
+            If IsClose Then CurrentConnection.Close()
         End Try
         Return errorValue
     End Function
@@ -181,7 +184,7 @@ Public Class MyAdapter
                 If CurrentSchema.PrimaryKey.Length Then
                     Dim TableName = CurrentMainTable
                     Dim oleConnection As OleDbConnection = TryCast(CurrentConnection, OleDbConnection)
-                    If (oleConnection IsNot Nothing) AndAlso (oleConnection.Provider Like "SQLOLEDB*") And TableName.Substring(0, 1) <> "[" Then
+                    If (oleConnection IsNot Nothing) AndAlso (oleConnection.Provider Like "SQLOLEDB*") AndAlso Not TableName.StartsWith("[") Then
                         TableName = "[" + TableName + "]"
                     End If
                     Dim cb As DbCommandBuilder = CurrentFactory.CreateCommandBuilder()
