@@ -21,10 +21,10 @@ Public Class Schema
     Private Shared OleDbConnection1 As System.Data.OleDb.OleDbConnection
     Private Shared IsClose As Boolean
     Private Shared Sub OpenConnection()
-        IsClose = True
+        IsClose = False
         If OleDbConnection1.State = ConnectionState.Closed Then
             OleDbConnection1.Open()
-            IsClose = False
+            IsClose = True
         End If
     End Sub
 
@@ -158,7 +158,7 @@ Public Class Schema
             Case 130, 30 : Return GetType(String)
             Case 128 : Return GetType(Object)
             Case 11 : Return GetType(Boolean)
-            Case 4 : Return GetType(Integer)
+            Case 4 : Return GetType(System.Single)
             Case 3 : Return GetType(Integer)
             Case 7 : Return GetType(System.DateTime)
             Case 6 : Return GetType(System.Double) 'Денежный
@@ -208,6 +208,7 @@ Public Class Schema
     ''' <remarks>для postgreSQL</remarks>
     Public Shared Function GetIndexes(ByVal ConnectionID As Integer, ByVal sTableName As String) As DataTable
         'http://msdn.microsoft.com/en-us/library/cc716729.aspx
+        Dim DbConnection1 As System.Data.Common.DbConnection = Nothing
         Try
             Dim ConnectionString1 As ConnectionStrings = INIT.ConnectionString(ConnectionID)
             If ConnectionString1 Is Nothing Then
@@ -215,7 +216,7 @@ Public Class Schema
                 Return Nothing
             End If
             Dim Factory As System.Data.Common.DbProviderFactory = DbProviderFactories.GetFactory(ConnectionString1.ProviderInvariantName)
-            Dim DbConnection1 As System.Data.Common.DbConnection = Factory.CreateConnection
+            DbConnection1 = Factory.CreateConnection
             DbConnection1.ConnectionString = ConnectionString1.ConnectionString
             If DbConnection1.State = ConnectionState.Closed Then DbConnection1.Open()
             Dim dtShema As DataTable = Nothing
@@ -227,6 +228,7 @@ Public Class Schema
             DbConnection1.Close()
             Return dtShema
         Catch ex As Exception
+            If DbConnection1 IsNot Nothing Then DbConnection1.Dispose()
             MsgBox("Schema.GetIndexes ->" & ex.Message)
             Return Nothing
         End Try
@@ -240,6 +242,7 @@ Public Class Schema
     ''' <remarks>Для доступа к PostgreSQL, но не работает при ConnectionPooling=True</remarks>
     Public Shared Function GetSchemaObjects(ByVal ConnectionID As Integer, Optional ByVal strTypeObject As String = "TABLE") As DataTable
         'http://msdn.microsoft.com/en-us/library/cc716729.aspx - Schema collections in SqlClient
+        Dim DbConnection1 As System.Data.Common.DbConnection = Nothing
         Try
             Dim ConnectionString1 As ConnectionStrings = INIT.ConnectionString(ConnectionID)
             If ConnectionString1 Is Nothing Then
@@ -247,7 +250,7 @@ Public Class Schema
                 Return Nothing
             End If
             Dim Factory As System.Data.Common.DbProviderFactory = DbProviderFactories.GetFactory(ConnectionString1.ProviderInvariantName)
-            Dim DbConnection1 As System.Data.Common.DbConnection = Factory.CreateConnection
+            DbConnection1 = Factory.CreateConnection
             DbConnection1.ConnectionString = ConnectionString1.ConnectionString
             If DbConnection1.State = ConnectionState.Closed Then DbConnection1.Open()
             Dim dtShema As DataTable = Nothing
@@ -257,6 +260,7 @@ Public Class Schema
             DbConnection1.Close()
             Return dtShema
         Catch ex As Exception
+            If DbConnection1 IsNot Nothing Then DbConnection1.Dispose()
             MsgBox("Schema.GetDatabaseObjects ->" & ex.Message, MsgBoxStyle.Critical)
             Return Nothing
         End Try
