@@ -17,13 +17,13 @@ Public Class Views
             Dim ctrl As Control = INIT.FindControl(frm.Controls, p)
             If ctrl IsNot Nothing Then
                 If TypeOf ctrl Is TextBox Then
-                    e = Replace(e, "[@" + p + "]", ctrl.Text, , , CompareMethod.Text)
+                    e = Replace(e, "[@" + p + "]", Replace(ctrl.Text, "'", "''"), , , CompareMethod.Text)
                 ElseIf TypeOf ctrl Is ComboBox Then
-                    e = Replace(e, "[@" + p + "]", CType(ctrl, ComboBox).SelectedValue, , , CompareMethod.Text)
+                    e = Replace(e, "[@" + p + "]", Replace(CStr(CType(ctrl, ComboBox).SelectedValue), "'", "''"), , , CompareMethod.Text)
                 End If
             Else
                 'Сохраняем SQL только до слова WHERE
-                Dim blocks() = Split(SQL, "WHERE", , CompareMethod.Text)
+                Dim blocks() = Split(e, "WHERE", , CompareMethod.Text)
                 e = blocks(0)
             End If
         Next
