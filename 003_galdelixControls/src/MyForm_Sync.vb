@@ -62,7 +62,7 @@ Public Class MyForm_Sync
         Try
             ' The bulk-insert path needs connection 2 to be SQL Server over OLE DB.
             If Not IsSQLServer(1) Then
-                MsgBox("Не определен SQL сервер для соединения 2!", 16, "Ошибка соединения")
+                MsgBox("Не определен SQL сервер для соединения 2!", MsgBoxStyle.Critical, "Ошибка соединения")
                 Exit Sub
             End If
 
@@ -129,7 +129,7 @@ Public Class MyForm_Sync
             ' The caller's Hashtable replaces the list; the old list is cleared first.
             ListTables = Tables
         Else
-            MsgBox("Таблицы не определены!", 16, "MyForm_Sync.START")
+            MsgBox("Таблицы не определены!", MsgBoxStyle.Critical, "MyForm_Sync.START")
             Return ErrorText
         End If
 
@@ -159,7 +159,7 @@ Public Class MyForm_Sync
             ErrorText = vbNewLine & " --- Синхронизация выполнена успешно! --- " & vbNewLine & "Время выполнения: " & timeTaken & vbNewLine & UpdatedMessage
 
         Else
-            MsgBox(Me.ErrorText, 48, "Возникли проблемы при обновлении")
+            MsgBox(Me.ErrorText, MsgBoxStyle.Exclamation, "Возникли проблемы при обновлении")
 
         End If
         Me.Enabled = True
@@ -664,7 +664,7 @@ Public Class MyForm_Sync
     Public Sub AddMessage(ByVal Caption As String, ByVal Text As String, Optional ByVal IsError As Boolean = False)
         Try
             If IsError Then
-                MsgBox(Text, 16, Caption)
+                MsgBox(Text, MsgBoxStyle.Critical, Caption)
             End If
             Me.NotifyIcon1.ShowBalloonTip(1, Caption, Text, ToolTipIcon.Info)
 

@@ -37,7 +37,7 @@ Public Class ReportMoney
                 curMoney1 = Format(curMoney, "0.00")
             End If
             If curMoney1 > 2147483647.99 Then
-                MsgBox("Очень большое число: " & Format(curMoney, "Standard") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", 48, "Сумма прописью")
+                MsgBox("Очень большое число: " & Format(curMoney, "Standard") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", MsgBoxStyle.Exclamation, "Сумма прописью")
                 fRusMoney = "Слишком большое число: " & curMoney
                 Exit Function
             End If
@@ -73,7 +73,7 @@ Public Class ReportMoney
             fRusMoney = Trim(UCase(Mid$(myString, 1, 1)) & Mid$(myString, 2))
             Exit Function
 999:
-            MsgBox(Err.Description, 16, "Сумма прописью")
+            MsgBox(Err.Description, MsgBoxStyle.Critical, "Сумма прописью")
             fRusMoney = "Ошибка в прописи суммы: " & curMoney
 
             Err.Clear()
@@ -95,7 +95,7 @@ Public Class ReportMoney
         Dim iGroup As Long
         curMoney1 = Format(CDec(Abs(curMoney)), "0.00")
         If curMoney1 > 2147483647.99 Then
-            MsgBox("Очень большое число: " & Format(curMoney, "Standard") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", 48, "Сумма прописью")
+            MsgBox("Очень большое число: " & Format(curMoney, "Standard") & vbCr & vbLf & "Максимальное число: 2 147 483 647,99", MsgBoxStyle.Exclamation, "Сумма прописью")
             fSumText = "Слишком большое число: " & curMoney
             Exit Function
         End If
@@ -120,7 +120,7 @@ Public Class ReportMoney
         fSumText = UCase(Mid$(myString, 1, 1)) & Mid$(myString, 2)
         Exit Function
 999:
-        MsgBox(Err.Description, 16, "Сумма прописью")
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Сумма прописью")
         fSumText = "Ошибка в прописи суммы: " & curMoney
 
         Err.Clear()
