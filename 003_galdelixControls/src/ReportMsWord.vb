@@ -186,16 +186,13 @@ Public Class ReportMsWord
                             ' Relies on RecordCount matching the rows actually returned.
                             rst.MoveNext()
                         Next
-                        If k < UBound(rpt.qryList) Then
-                            ReportADODB.CloseRecordset(rst)
-                        End If
+                        ReportADODB.CloseRecordset(rst)
                     End If
                 Next
 
                 ' Refreshes Word fields after all bookmarks hold their values.
                 oFields.Fields.Update()
                 oFields = Nothing
-                ReportADODB.CloseRecordset(rst)
                 ' Сохраняем
                 If rpt.Password <> "" Then
                     appWord.ActiveDocument.Protect(Password:=rpt.Password, NoReset:=False, Type:=wdAllowOnlyFormFields)
