@@ -124,6 +124,8 @@ Public Class MenuLeftTab1
 		' Params holds MenuID, an extra DataSet, and FilterID, where 0 means the form's own query.
 		Dim MenuID As Integer = Params(0)
 		Dim ColumnNames As Hashtable = GetTreeViewColumns(MenuID)
+		' GetTreeViewColumns has already reported a failed settings query.
+		If ColumnNames Is Nothing Then Exit Sub
         Dim CNames As New Hashtable
 		Dim MyFilterID As Integer = Params(2)
 		Dim dt1 As DataTable
@@ -134,8 +136,9 @@ Public Class MenuLeftTab1
 		Else 'Остальные строки - категории из других таблиц (2) и т.д.
 			dt1 = Params(1).Tables(0)
 			For Each col As DataColumn In dt1.Columns
-				' For extra tables, every column is grouped under its own name.
-				ColumnNames.Add(col.ColumnName, col.ColumnName)
+				' For extra tables, every column is grouped under its own name, also one that the
+				' menu's settings already group.
+				ColumnNames(col.ColumnName) = col.ColumnName
 			Next
 		End If
 		For Each col As DataColumn In dt1.Columns
@@ -222,6 +225,9 @@ Public Class MenuLeftTab1
                                     ' Integer values go into the filter unquoted.
                                     nd.Tag = String.Format("([{0}] = {1})", col.ColumnName, MyValue)
                                     nd.Tag = New Object() {nd.Tag, MyFilterID}
+                                ElseIf col.DataType Is GetType(Decimal) Or col.DataType Is GetType(Double) Or col.DataType Is GetType(Boolean) Then
+                                    ' So do decimal, double and boolean values, written as the filter reads them (1.5, True).
+                                    nd.Tag = New Object() {String.Format(Globalization.CultureInfo.InvariantCulture, "([{0}] = {1})", col.ColumnName, row.Item(0)), MyFilterID}
                                 ElseIf col.DataType Is GetType(String) Then
                                     If col.ColumnName.ToLower = "каталог" Or col.ColumnName.ToLower = "category" Or _
                                         MyValue Like "*\*" Or _

@@ -162,8 +162,9 @@ Public Class MyForm_Main
 
 
     ''' <summary>
-    ''' Kills every msaccess, word and excel process the system returns, not only ones this program
-    ''' started. The first Kill that throws stops the loop and leaves the rest running.
+    ''' Kills the msaccess, word and excel processes that have no window: instances that automation
+    ''' left running. A program the user works in has its window and stays open. A Kill that
+    ''' throws is reported, and the loop goes on with the next process.
     ''' </summary>
     Private Sub CloseOpenApplication()
         Try
@@ -172,7 +173,13 @@ Public Class MyForm_Main
                 ' Ищем процессы с именами
                 Dim ArrProcess() As Process = Process.GetProcessesByName(ApplicationName)
                 CntApp += ArrProcess.Length
-                Array.ForEach(ArrProcess, Sub(p) p.Kill())
+                Array.ForEach(ArrProcess, Sub(p)
+                                              Try
+                                                  If p.MainWindowHandle = IntPtr.Zero Then p.Kill()
+                                              Catch ex As Exception
+                                                  MsgBox(ex.Message)
+                                              End Try
+                                          End Sub)
             Next
         Catch ex As Exception
             MsgBox(ex.Message)

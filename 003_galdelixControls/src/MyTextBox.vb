@@ -227,7 +227,7 @@ ByVal Rows() As System.Data.DataRow)
         For Each Item In Me.My_Fields
             Dim MyControl As Control = INIT.FindControl(Me.FindForm.Controls, Item)
             If Rows(0).Table.Columns.Contains(Item) AndAlso Not MyControl Is Nothing Then
-                MyControl.Text = Rows(0)(Item)
+                MyControl.Text = Convert.ToString(Rows(0)(Item))
             End If
         Next
         ' The event is raised again after the fields are filled, so handlers on this control see
@@ -345,7 +345,7 @@ ByVal e As System.EventArgs)
             .Add(FormatType.Int, "^[0-9\-]{0,16}$")
             .Add(FormatType.Unsigned, "^[0-9]{0,16}$")
             .Add(FormatType.Email, "^([a-z0-9_\.-]+)@([a-z0-9_\.-]+)\.([a-z\.]{2,6})$")
-            .Add(FormatType.url, "^(https?:\/\/)?([\da-z\.-]+)\.([a-z\.]{2,6})([\/\w \.-]*)*\/?$")
+            .Add(FormatType.url, "^(https?:\/\/)?([\da-z\.-]+)\.([a-z\.]{2,6})([\/\w \.-]*)\/?$")
             .Add(FormatType.ipaddress, "^(?:(?:25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)\.){3}(?:25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)$")
             .Add(FormatType.xmltag, "^<([a-z]+)([^>]+)*(?:>(.*)<\/\1>|\s+\/>)$")
         End With
@@ -368,9 +368,9 @@ ByVal e As System.EventArgs)
             If My_RegularExpression = "" Then Return True
             If Contents Is Nothing Then Return True
             If Contents = "" Then Return True
-            ' Spaces are removed before matching so that numbers grouped with spaces still pass
-            ' the digit-only patterns.
-            If My_FormatType = FormatType.Int Or My_FormatType = FormatType.Unsigned Or My_FormatType = FormatType.Money Then Contents = Contents.Replace(" ", "")
+            ' Spaces and the culture's group separator are removed before matching so that
+            ' grouped numbers, as LostFocus writes them, still pass the digit-only patterns.
+            If My_FormatType = FormatType.Int Or My_FormatType = FormatType.Unsigned Or My_FormatType = FormatType.Money Then Contents = Contents.Replace(" ", "").Replace(Globalization.NumberFormatInfo.CurrentInfo.NumberGroupSeparator, "")
 
             Dim RE As New System.Text.RegularExpressions.Regex(My_RegularExpression)
             Dim m As System.Text.RegularExpressions.Match
@@ -430,9 +430,9 @@ ByVal e As System.EventArgs)
         End If
     End Sub
     Private Sub MyTextbox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
-        ' Numeric text loses its grouping spaces while it is being edited. LostFocus adds them
-        ' back.
-        If My_FormatType = FormatType.Int Or My_FormatType = FormatType.Unsigned Or My_FormatType = FormatType.Money Then Me.Text = Me.Text.Replace(" ", "")
+        ' Numeric text loses its grouping spaces and separators while it is being edited.
+        ' LostFocus adds them back.
+        If My_FormatType = FormatType.Int Or My_FormatType = FormatType.Unsigned Or My_FormatType = FormatType.Money Then Me.Text = Me.Text.Replace(" ", "").Replace(Globalization.NumberFormatInfo.CurrentInfo.NumberGroupSeparator, "")
         If Not ContextMenuStrip Is Nothing Then
             ' With a menu present, an empty box gets "?" and opens the selection dialog at once.
             ' Otherwise the menu pops up 5 pixels below the box.
@@ -447,13 +447,18 @@ ByVal e As System.EventArgs)
     Private Sub MyTextbox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
         ' An empty box is left as it is, so no zero is ever written in.
         If Text = "" Then Exit Sub
-        If My_FormatType = FormatType.Int Or My_FormatType = FormatType.Unsigned Then
-            ' Int and Unsigned text goes through CInt, and Money text through CDbl, before it is
-            ' re-formatted with My_Format, so the shown value is regrouped on leaving.
-            Text = Format(CInt(Text), My_Format)
-        ElseIf My_FormatType = FormatType.Money Then
-            Text = Format(CDbl(Text), My_Format)
-        End If
+        Try
+            If My_FormatType = FormatType.Int Or My_FormatType = FormatType.Unsigned Then
+                ' Int and Unsigned text goes through CInt, and Money text through CDbl, before it
+                ' is re-formatted with My_Format, so the shown value is regrouped on leaving.
+                Text = Format(CInt(Text), My_Format)
+            ElseIf My_FormatType = FormatType.Money Then
+                Text = Format(CDbl(Text), My_Format)
+            End If
+        Catch ex As Exception
+            ' Text that does not convert, such as letters or a number beyond the Integer range,
+            ' stays as typed.
+        End Try
     End Sub
     Private Sub MyTextbox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' MyHeight = 0 marks the first key press. The original Multiline state and height are

@@ -165,7 +165,8 @@ Partial Public Class PageDataGrid
             ' Entering edit mode and dropping the list lets a single click open a combo column's
             ' list.
             DataGridView1.BeginEdit(True)
-            If (DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True) Then
+            ' A read-only cell does not enter edit mode, so it has no list to drop.
+            If (DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected = True) AndAlso DataGridView1.EditingControl IsNot Nothing Then
                 CType(DataGridView1.EditingControl, DataGridViewComboBoxEditingControl).DroppedDown = True
             End If
         End If
@@ -263,7 +264,7 @@ Partial Public Class PageDataGrid
                         Column = New DataGridViewTextBoxColumn
                         Column.Visible = False
                     Case Columns.MyStyle.Password
-
+                        Column = New DataGridViewTextBoxColumn
                     Case Columns.MyStyle.Money
                         Column = New DataGridViewTextBoxColumn
                         Column.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -410,10 +411,9 @@ Partial Public Class PageDataGrid
     End Sub
 
     ''' <summary>
-    ''' Called through PageNavigator1.OnSetDefaultValue. Unlike the grid's DefaultValuesNeeded, an
-    ''' empty default is not skipped here. Settings loaded from SET_Columns are never Nothing
-    ''' because of the &amp; "" conversion, so every listed column that exists in the table is
-    ''' overwritten.
+    ''' Called through PageNavigator1.OnSetDefaultValue. As in the grid's DefaultValuesNeeded, an
+    ''' empty default is skipped, so a numeric or date column is not given "". Every other listed
+    ''' column that exists in the table is overwritten.
     ''' </summary>
     Public Overloads Sub DataGridView1_SetDefaultValue(ByRef Row As DataRow)
         Dim Column As Columns
@@ -421,7 +421,7 @@ Partial Public Class PageDataGrid
             Dim Name As String = MyColumns(MyColumns.Keys(I)).Name
             If Row.Table.Columns.Contains(Name) Then
                 Column = MyColumns(MyColumns.Keys(I))
-                If Column.DefaultValue IsNot Nothing Then
+                If Column.DefaultValue <> "" Then
                     Row.Item(Name) = ParserDefaultValue(Column.DefaultValue)
                 End If
             End If
@@ -553,9 +553,9 @@ Partial Public Class PageDataGrid
             Dim row As Integer = DataGridView1.CurrentCell.RowIndex
             Dim col As Integer = DataGridView1.CurrentCell.ColumnIndex
             For Each line As String In lines
-                ' Pasting stops at the last grid row or at the first empty line; no rows are
-                ' added.
-                If row >= DataGridView1.RowCount OrElse line.Length <= 0 Then
+                ' Pasting stops at the last grid row, at the new-row line or at the first empty
+                ' line; no rows are added.
+                If row >= DataGridView1.RowCount OrElse DataGridView1.Rows(row).IsNewRow OrElse line.Length <= 0 Then
                     Exit For
                 End If
 
@@ -568,7 +568,7 @@ Partial Public Class PageDataGrid
 
                     Dim cell As DataGridViewCell = Me.DataGridView1(col + i, row)
                     If cell.ReadOnly = False Then
-                        If cell.Value.ToString <> cells(i) Then
+                        If Convert.ToString(cell.Value) <> cells(i) Then
                             ' Values are converted to the cell's ValueType. A FormatException (under
                             ' Mono an ArgumentException from the bound column) ends the paste, and
                             ' cells already set keep their new values.
@@ -751,8 +751,10 @@ Partial Public Class PageDataGrid
                     ' conflict go to the caller.
                     PageNavigator1.Parameters.MyAdapter.CurrentAdapter.Update(PageNavigator1.BindingSource1.DataSource)
                 Catch ex As System.Data.DBConcurrencyException
-                    ' On a conflict the local row is marked unchanged. It keeps the values shown
-                    ' in the grid and will not be sent again.
+                    ' On a conflict the user is told that the edit was not saved. The local row is
+                    ' then marked unchanged: it keeps the values shown in the grid and will not be
+                    ' sent again.
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation, "PageDataGrid.DataGridView1_RowLeave")
                     ex.Row.AcceptChanges()
                 End Try
 

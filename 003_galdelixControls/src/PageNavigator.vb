@@ -748,13 +748,14 @@ Public Class PageNavigator
     End Sub
 
     ''' <summary>
-    ''' On a concurrency conflict, the failing row is accepted as it stands so it is no longer
-    ''' pending.
+    ''' On a concurrency conflict, the user is told that the edit was not saved, and the failing
+    ''' row is accepted as it stands so it is no longer pending.
     ''' </summary>
     Public Sub Record_Save1()
         Try
             Parameters.MyAdapter.CurrentAdapter.Update(BindingSource1.DataSource)
         Catch dbEx As DBConcurrencyException
+            MsgBox(dbEx.Message, MsgBoxStyle.Exclamation, "PageNavigator.Record_Save1")
             dbEx.Row.AcceptChanges()
         End Try
     End Sub

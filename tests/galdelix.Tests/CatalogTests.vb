@@ -75,6 +75,12 @@ Public Class CatalogTests
         Pump()
         Assert.Equal(1, g.Rows.Count)
         Assert.Equal(2, g.Rows(0).Cells("idКонтрагент").Value)
+        ' Узел денежной колонки "Сумма" фильтрует так же.
+        firm.Checked = False
+        tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Сумма").Nodes.Cast(Of TreeNode).Single(Function(n) n.Text.StartsWith("1500")).Checked = True
+        Pump()
+        Assert.Equal(1, g.Rows.Count)
+        Assert.Equal(1, g.Rows(0).Cells("idКонтрагент").Value)
         Assert.Empty(TestDb.Shown)
     End Sub
 
@@ -325,8 +331,16 @@ Public Class CatalogTests
 
     <Fact>
     Public Sub J10_ColumnStylesExportAndRowLeaveSave()
+        ' Колонка "Результат" в стиле пароля (10), список "Компания" только для чтения.
+        INIT.ExecuteNonQuery(0, "UPDATE [SET_Columns] SET [ColumnStyle]=10 WHERE [GroupID]='Каталог_Результаты' AND [ColumnName]='РезультатКонтакта'")
+        INIT.ExecuteNonQuery(0, "UPDATE [SET_Columns] SET [IsReadOnly]=1 WHERE [GroupID]='Каталог_Результаты' AND [ColumnName]='idФирма'")
         Dim frm As FormCatalog = OpenCatalog(1)
         Dim g As DataGridView = frm.PageDataGrid1.DataGridView1
+        Assert.Equal("Результат", g.Columns("РезультатКонтакта").HeaderText)
+        ' Щелчок по ячейке списка только для чтения: список не раскрывается, ошибки нет.
+        g.CurrentCell = g("idФирма", 0)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(g.Columns("idФирма").Index, 0)})
+        Assert.Null(g.EditingControl)
         ' Стили колонок из SET_Columns: дата, число, список по представлению, "*" прячет прочие.
         Assert.Equal("d", g.Columns("ДатаКонтакта").DefaultCellStyle.Format)
         Assert.Equal("Дата контакта", g.Columns("ДатаКонтакта").HeaderText)

@@ -223,6 +223,17 @@ Public Class FormsTests
         Assert.True(Valid(Mail, "user@test.ru")) : Assert.False(Valid(Mail, "user@")) : Assert.Equal(Drawing.Color.DarkBlue, Mail.ForeColor)
         Dim Plain As MyTextbox = Box("Название", MyTextbox.FormatType.NoSet)
         Assert.True(Valid(Plain, "что угодно"))
+        ' Уход из поля (LostFocus) группирует число разделителем культуры, и оно проходит проверку; буквы остаются как есть.
+        Dim Leave As Reflection.MethodInfo = GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Int.Text = "1234" : Leave.Invoke(Int, {EventArgs.Empty})
+        Assert.Equal(1234.ToString("#,0"), Int.Text) : Assert.True(Int.Valid)
+        Int.Text = "abc" : Leave.Invoke(Int, {EventArgs.Empty})
+        Assert.Equal("abc", Int.Text) : Assert.False(Int.Valid)
+        ' Длинный путь адреса с недопустимым знаком в конце проверяется сразу.
+        Dim Site As MyTextbox = Box("Сайт", MyTextbox.FormatType.url)
+        Site.Text = "http://www.test.ru/" & New String("a"c, 30) & "!"
+        Dim Check As Threading.Tasks.Task(Of Boolean) = Threading.Tasks.Task.Run(Function() Site.Valid)
+        Assert.True(Check.Wait(5000)) : Assert.False(Check.Result)
     End Sub
 
     <Fact>
@@ -241,28 +252,44 @@ Public Class FormsTests
         Dim tb As MyTextbox = Find(Of MyTextbox)(f, "Название")
         Assert.Equal("ИП Иванов", tb.Text)
         ' Пользователь отмечает АО Василёк в окне выбора и нажимает OK
+        Assert.Equal("ООО Ромашка,АО Василёк,ИП Лютиков", Pick(tb, Function(r) r("Название") & "" = "АО Василёк"))
+        Assert.Equal("АО Василёк", tb.Text)
+        ' Фирма без названия (NULL): поле становится пустым
+        INIT.ExecuteNonQuery(1, "UPDATE [Фирмы] SET [Фирма]=NULL WHERE [Фирма]='ИП Лютиков'")
+        Pick(tb, Function(r) r("Название") Is DBNull.Value)
+        Assert.Equal("", tb.Text)
+        Assert.Empty(TestDb.Shown)
+    End Sub
+
+    ' Окно выбора поля tb (когда оно показано): отмечается первая строка, для которой choose верно, и нажимается OK. Возвращает названия списка.
+    Private Function Pick(ByVal tb As MyTextbox, ByVal choose As Func(Of DataRow, Boolean)) As String
         Dim listed As String = ""
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
-                               Dim sel As FormMyCombobox_Select = Application.OpenForms.OfType(Of FormMyCombobox_Select).FirstOrDefault
-                               If sel Is Nothing Then Exit Sub
+                               Dim sel As FormMyCombobox_Select = Application.OpenForms.OfType(Of FormMyCombobox_Select).FirstOrDefault(Function(s) s.Visible)
+                               ' Пока окно грузит список (его Load ждёт загрузку, прокачивая сообщения), OK не нажимается.
+                               If sel Is Nothing OrElse New Diagnostics.StackTrace().GetFrames.Any(Function(f) f.GetMethod.Name = "OnLoad") Then Exit Sub
                                t.Stop()
                                Dim goods As Control = sel.Controls.Find("PageDataGrid1_Goods", True).Single
                                Try
                                    Dim rows = Data(goods)
                                    listed = String.Join(",", rows.Select(Function(r) r("Название") & ""))
-                                   rows.First(Function(r) r("Название") = "АО Василёк")("Кол_во") = 1
+                                   rows.First(choose)("Кол_во") = 1
                                Finally
-                                   sel.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Single(Function(n) Not goods.Contains(n)).ButOK.PerformClick()
+                                   Try
+                                       sel.Controls.Find("PageNavigator1", True).OfType(Of PageNavigator).Single(Function(n) Not goods.Contains(n)).ButOK.PerformClick()
+                                   Catch ex As Exception
+                                       ' Ошибка заполнения полей видна тесту, окно закрывается.
+                                       TestDb.Shown.Add(ex.Message)
+                                       sel.Close()
+                                   End Try
                                End Try
                            End Sub
         t.Start()
         tb.ContextMenuStrip.Items("EditMenuItem").PerformClick()
         t.Stop()
-        Assert.Equal("ООО Ромашка,АО Василёк,ИП Лютиков", listed)
-        Assert.Equal("АО Василёк", tb.Text)
-        Assert.Empty(TestDb.Shown)
-    End Sub
+        Return listed
+    End Function
 
     <Fact>
     Public Sub J18_BankList_ReferenceEditor_ImportsBanksWorkbook()

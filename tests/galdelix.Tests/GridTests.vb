@@ -80,6 +80,13 @@ Public Class GridTests
             Pump()
             Assert.Equal("Тетрадь", dgv(col, 1).Value)
             Assert.Equal("Блокнот", dgv(col, 2).Value)
+            ' Вставка в строку новой записи (её ячейки пусты) записей не добавляет, ошибки нет.
+            Dim count As Integer = dgv.RowCount
+            Clipboard.SetText("Ручка")
+            dgv.CurrentCell = dgv(col, dgv.NewRowIndex)
+            dgv.ContextMenuStrip.Items("pasteCtrlVToolStripMenuItem").PerformClick()
+            Pump()
+            Assert.Equal(count, dgv.RowCount)
             Assert.Empty(TestDb.Shown)
         End Using
     End Sub
