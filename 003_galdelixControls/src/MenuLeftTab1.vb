@@ -221,13 +221,11 @@ Public Class MenuLeftTab1
                             End If
                             If Not CNames.ContainsKey(MyValue) Then
                                 Dim nd As New TreeNode(MyValue)
-                                If col.DataType Is GetType(Integer) Or col.DataType Is GetType(Short) Or col.DataType Is GetType(Long) Then
-                                    ' Integer values go into the filter unquoted.
-                                    nd.Tag = String.Format("([{0}] = {1})", col.ColumnName, MyValue)
+                                If col.DataType Is GetType(Integer) Or col.DataType Is GetType(Short) Or col.DataType Is GetType(Long) Or col.DataType Is GetType(Decimal) Or col.DataType Is GetType(Double) Or col.DataType Is GetType(Boolean) Then
+                                    ' Number and boolean values go into the filter unquoted, written as the filter
+                                    ' reads them (1.5, True).
+                                    nd.Tag = String.Format(Globalization.CultureInfo.InvariantCulture, "([{0}] = {1})", col.ColumnName, row.Item(0))
                                     nd.Tag = New Object() {nd.Tag, MyFilterID}
-                                ElseIf col.DataType Is GetType(Decimal) Or col.DataType Is GetType(Double) Or col.DataType Is GetType(Boolean) Then
-                                    ' So do decimal, double and boolean values, written as the filter reads them (1.5, True).
-                                    nd.Tag = New Object() {String.Format(Globalization.CultureInfo.InvariantCulture, "([{0}] = {1})", col.ColumnName, row.Item(0)), MyFilterID}
                                 ElseIf col.DataType Is GetType(String) Then
                                     If col.ColumnName.ToLower = "каталог" Or col.ColumnName.ToLower = "category" Or _
                                         MyValue Like "*\*" Or _
